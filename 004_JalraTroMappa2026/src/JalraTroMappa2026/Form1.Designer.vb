@@ -1,0 +1,52 @@
+Namespace JalraTroMappa2026
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents FolderBrowserDialog1 As FolderBrowserDialog
+    Friend WithEvents ToolStrip2 As ToolStrip
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As ToolStripButton
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents RisorseWindowsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MSPaintToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WordPadToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BloccoNoteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents CalcolatriceToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExcelToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WordToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents CADXXToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CartellaJalraTroToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents QualitàToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents QualitàOrdineNumericoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents QuoteMedieComuniToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DocumentiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem6 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As ToolStripMenuItem
+    Friend WithEvents ToolStripButton8 As ToolStripButton
+    Friend WithEvents IOPreToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As ToolStripSeparator
+    Friend WithEvents RifereLoginToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RifareLoginToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GeoPortaleToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStripButton7 As ToolStripButton
+    Friend WithEvents NormalizzaPregeoCONFIGToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents InternalVersionToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ScadeIlToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VersioneToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RegistratiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MostraVersioneToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DownloadPregeoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents INostriVideoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LeNostraGuideToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As ToolStripMenuItem
+End Class
+End Namespace

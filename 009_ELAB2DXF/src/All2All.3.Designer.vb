@@ -1,0 +1,4 @@
+Partial Class All2All
+    Inherits System.Windows.Forms.Form
+
+End Class

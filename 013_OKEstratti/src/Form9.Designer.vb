@@ -1,0 +1,53 @@
+Partial Class Form9
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As Label
+    Friend WithEvents ListBox2 As ListBox
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents ToolStrip1 As ToolStrip
+    Friend WithEvents ToolStripButton7 As ToolStripButton
+    Friend WithEvents ListBox3 As ListBox
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents Label4 As Label
+    Friend WithEvents ToolStrip2 As ToolStrip
+    Friend WithEvents ToolStripButton15 As ToolStripButton
+    Friend WithEvents ToolStripButton2 As ToolStripButton
+    Friend WithEvents FolderBrowserDialog1 As FolderBrowserDialog
+    Friend WithEvents ToolStripButton19 As ToolStripButton
+    Friend WithEvents ToolStripButton21 As ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ListBox4 As ListBox
+    Friend WithEvents ListBox5 As ListBox
+    Friend WithEvents ListBox6 As ListBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents ListBox7 As ListBox
+    Friend WithEvents ToolStripButton29 As ToolStripButton
+    Friend WithEvents ListBox1 As ListBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents ToolStripButton33 As ToolStripButton
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Label13 As Label
+    Friend WithEvents ToolStripButton4 As ToolStripButton
+    Friend WithEvents ToolStripButton20 As ToolStripButton
+    Friend WithEvents ToolStripButton26 As ToolStripButton
+    Friend WithEvents Label15 As Label
+    Friend WithEvents ToolStripButton28 As ToolStripButton
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents ToolStripButton6 As ToolStripDropDownButton
+    Friend WithEvents ArchiviaParticelleToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ArchiviaDitteSuEstrattoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripButton3 As ToolStripDropDownButton
+    Friend WithEvents ModificaEMPToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ImmaginePNGToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RendiAutoallestitoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EliminaGeometriaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripButton27 As ToolStripDropDownButton
+    Friend WithEvents AttivaPregeoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AssociaProvinciaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DuplicaEstrattoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PregeoEstrattiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NuovaCartellaEstrattiToolStripMenuItem As ToolStripMenuItem
+End Class
