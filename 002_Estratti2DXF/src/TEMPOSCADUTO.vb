@@ -24,9 +24,10 @@ Module TEMPOSCADUTO
         Logato = -1
         Avviso = ""
         StrComputer = "."
-        WMI = GetObject("winmgmts:{impersonationLevel=Impersonate}!//" & StrComputer)
         Dim objItems As Object, Disc As Object, Partz As Object, Item As Object, Partizione As Object, Partition As Object
-
+        ' Where WMI cannot be reached the disk query finds no disk, and the rules below decide.
+        Try
+        WMI = GetObject("winmgmts:{impersonationLevel=Impersonate}!//" & StrComputer)
         objItems = WMI.ExecQuery("SELECT Caption, DeviceID, PNPDeviceID FROM Win32_DiskDrive")
         For Each Disc In objItems
             PDB = "ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & Disc.DeviceID & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition"
@@ -38,6 +39,8 @@ Module TEMPOSCADUTO
                 Next
             Next
         Next
+        Catch ex As Exception
+        End Try
 
         Call VerificaConnessione()
 
@@ -172,9 +175,10 @@ Module TEMPOSCADUTO
         Logato = -1
         Avviso = ""
         StrComputer = "."
-        WMI = GetObject("winmgmts:{impersonationLevel=Impersonate}!//" & StrComputer)
         Dim objItems As Object, Disc As Object, Partz As Object, Item As Object, Partizione As Object, Partition As Object
-
+        ' Where WMI cannot be reached the disk query finds no disk, and the rules below decide.
+        Try
+        WMI = GetObject("winmgmts:{impersonationLevel=Impersonate}!//" & StrComputer)
         objItems = WMI.ExecQuery("SELECT Caption, DeviceID, PNPDeviceID FROM Win32_DiskDrive")
         For Each Disc In objItems
             PDB = "ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & Disc.DeviceID & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition"
@@ -186,6 +190,8 @@ Module TEMPOSCADUTO
                 Next
             Next
         Next
+        Catch ex As Exception
+        End Try
 
         Dim DataOggiscr As String
         DataOggiscr = Today

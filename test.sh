@@ -1,0 +1,26 @@
+#!/usr/bin/env bash
+# Installs what is missing, builds the whole suite and runs the tests under mono and Xvfb.
+# Ends with one line "N passed, N failed".
+set -uo pipefail
+cd "$(dirname "$0")"
+need=""
+for p in mono-complete xvfb xauth poppler-utils openssl; do
+  dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
+done
+if [ -n "$need" ]; then
+  apt-get update -q >/dev/null && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $need >/dev/null || exit 1
+fi
+dotnet build JalraTro.sln -m:1 -v:q -nologo || exit 1
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+export MONO_IOMAP=all
+timeout 1800 xvfb-run -a mono "$runner" bin/Tests.dll -noshadow -xml bin/TestResults.xml
+rc=$?
+python3 - <<'PY'
+import xml.etree.ElementTree as ET
+try:
+    a = ET.parse('bin/TestResults.xml').getroot().find('assembly')
+    print(f"{a.get('passed')} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed")
+except Exception as e:
+    print('0 passed, 1 failed')
+PY
+exit $rc

@@ -1,0 +1,20 @@
+Imports System.IO
+
+Public Class Licenza002
+    <Fact>
+    Sub LoginNewRifiutaSenzaDischiNeLicenza()
+        NuovaCasa()
+        CreaCartellaJalraTro()
+        Dim Dialoghi = ChiudendoDialoghi(Sub() LoginNew())
+        Assert.True(Logato < 1, "Logato = " & Logato)
+        Assert.Contains(Dialoghi, Function(D) D.Contains("Errore durante il download"))
+    End Sub
+
+    <Fact>
+    Sub LoginRifiutaSenzaDischiNeLicenza()
+        NuovaCasa()
+        CreaCartellaJalraTro()
+        ChiudendoDialoghi(Sub() Login())
+        Assert.True(Logato < 1, "Logato = " & Logato)
+    End Sub
+End Class
