@@ -1,7 +1,6 @@
 Imports System.Drawing.Imaging
 Imports System.IO
 
-Imports RenlaTia.Funzioni
 Imports RenlaTia.Comandi
 
 Partial Module Comandi

@@ -85,7 +85,7 @@ Public Class DXFIN
                         ' Coordinates live on Configura and are never reset here, so a code the
                         ' entity lacks keeps the previous entity's value.
                         If EntitaCorrente = "LINE" And InStr(LayerL, "|" & Layer & "|") > 0 Then
-                            AggiungiLinea(.X1, .Y1, .Z1, .X2, .Y2, .Z2, , .ColoreDefault, .TratteggioDefault, .SpessoreDefault)
+                            AggiungiLinea(.X1, .Y1, .Z1, .X2, .Y2, .Z2, "", .ColoreDefault, .TratteggioDefault, .SpessoreDefault)
                             EntitaCorrente = ""
                         End If
                         EntitaCorrente = Trim(Fileletto(Riga + 1))
@@ -158,7 +158,7 @@ Public Class DXFIN
                         ' start empty and are filled by the text passes below.
                         If EntitaCorrente = "POINT" And InStr(Layer1, "|" & Layer & "|") > 0 Then
                             .Nome = ""
-                            AggiungiPunto(.Nome, .X1, .Y1, .Z1, , "DADXF")
+                            AggiungiPunto(.Nome, .X1, .Y1, .Z1, "", "DADXF")
                         End If
                         EntitaCorrente = Trim(Fileletto(Riga + 1))
 

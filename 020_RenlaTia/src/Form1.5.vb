@@ -155,7 +155,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub EsportaEStrattoDXFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EsportaEStrattoDXFToolStripMenuItem.Click
-        EsportaEstratto_DXF()
+        EsportaEstrattoDXF()
     End Sub
 
     Private Sub ScadenzaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ScadenzaToolStripMenuItem1.Click
