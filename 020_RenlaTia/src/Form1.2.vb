@@ -26,7 +26,7 @@ Partial Public Class Form1
         Comunidat.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         NomeGuida = "Manuale.PDF"
         ScaricaGuida()
     End Sub

@@ -30,7 +30,7 @@ Partial Public Class Form1
     ''' CentroX, CentroY is the drawing point at the top-left pixel, and Scala is pixels per drawing
     ''' unit. Screen Y grows downward while drawing Y grows upward.
     ''' </summary>
-    Private Sub PictureBox1_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PictureBox1_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseWheel
         ' The drawing point under the pointer is taken before Scala changes and put back under the
         ' pointer afterwards, so the wheel zooms about the cursor. Example: CentroX 100, Scala 2
         ' and pointer X 50 give 125. At Scala 2.2, CentroX becomes 125 - 50 / 2.2 = 102.27.
@@ -107,7 +107,7 @@ Partial Public Class Form1
     Private Sub ToolStripButton19_Click(sender As Object, e As EventArgs) Handles ToolStripButton19.Click
         Call ConfiguraGrafica.ZoomImmagineEstratto()
     End Sub
-    Private Sub StampaRasterEStrattoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StampaRasterEStrattoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaRasterEStrattoToolStripMenuItem.Click
         Dim Comando As String = Me.Text
         Dim TEMP()
         TEMP = Split(Comando, ".")
@@ -140,7 +140,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem19_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem19_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem19.Click
         Dim Commando As String
         Dim TESTO As String
         Dim dlg1 As New SaveFileDialog  'SALVA FILE
@@ -170,7 +170,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem21_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem21_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem21.Click
 
         Dim dlg1 As New OpenFileDialog  'APRI FILE
 
@@ -224,7 +224,7 @@ Partial Public Class Form1
     Private Sub ToolStripButton22_Click(sender As Object, e As EventArgs)
         Call InterrompiComando()
     End Sub
-    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem22.Click
 
         Call SalvareDisegnoAperto()
         ' ContinuaSiNo = -1 means the user cancelled the save prompt, and nothing else is done.
@@ -250,7 +250,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ImportaFileCSVTXTPNEQDToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ImportaFileCSVTXTPNEQDToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportaFileCSVTXTPNEQDToolStripMenuItem.Click
         Call ApriEstrattoCSV()
         ArchivioEntita.ZoomTuttoSiNo = 1
         Call RigeneraTutto()
@@ -260,7 +260,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub IncollaDaFoglioDiCalcoloToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub IncollaDaFoglioDiCalcoloToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncollaDaFoglioDiCalcoloToolStripMenuItem.Click
         Call CreaEstrattodaEXCEL()
         Me.Refresh()
     End Sub
@@ -273,11 +273,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
         Call Salvatutto()
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem9_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
 
         Call CaricaNomeDelFile() 'carica il nome del file
         If ContinuaSiNo = -1 Then
@@ -286,7 +286,7 @@ Partial Public Class Form1
         Call Salvatutto()
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
         Call NuovoLavoro()
     End Sub
 
@@ -304,7 +304,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem10.Click
         Call SalvareDisegnoAperto()
         If ContinuaSiNo = -1 Then
             Exit Sub
@@ -313,7 +313,7 @@ Partial Public Class Form1
         Call Riapri.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem25_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem25_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem25.Click
         Call SalvareDisegnoAperto()
         If ContinuaSiNo = -1 Then
             Exit Sub
@@ -352,7 +352,7 @@ Partial Public Class Form1
         Call EseguiComando()
     End Sub
 
-    Private Sub GestioneToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GestioneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestioneToolStripMenuItem.Click
 
         lavori.ShowDialog()
     End Sub
@@ -370,13 +370,13 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub EliminaSelezioneToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub EliminaSelezioneToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EliminaSelezioneToolStripMenuItem1.Click
         Comando_Disegno = Elimina_Selezione
         Call EseguiComando()
 
     End Sub
 
-    Private Sub SpostaToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub SpostaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SpostaToolStripMenuItem1.Click
         Comando_Disegno = Disegna_Sposta
         ' -1 is the VB value of True; the window selection below sets FinestraSiNo to False
         ' instead.
@@ -424,25 +424,25 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub NuovaImmagineToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub NuovaImmagineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuovaImmagineToolStripMenuItem.Click
         Call ImportaImmagini()
 
     End Sub
 
-    Private Sub EditToolStripMenuItem1_Click_1(sender As Object, e As EventArgs)
+    Private Sub EditToolStripMenuItem1_Click_1(sender As Object, e As EventArgs) Handles EditToolStripMenuItem1.Click
         Call EditImmagini()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Comando_Disegno = Disegno_Punto_Top
         Call EseguiComando()
     End Sub
 
-    Private Sub PuntoToolStripMenuItem5_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles PuntoToolStripMenuItem5.Click
         Comando_Disegno = Disegno_Punto_Top
         Call EseguiComando()
     End Sub
-    Private Sub IncollaDaDioptraToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub IncollaDaDioptraToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncollaDaDioptraToolStripMenuItem.Click
 
         Dim CARTELLA As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         Dim ImportFileCoordinate As String = CARTELLA & "\DP2000\TEMP\COPIAINFILE.TXT"
@@ -510,7 +510,7 @@ Partial Public Class Form1
         ArchivioEntita.ZoomTuttoSiNo = 1
         Call RigeneraTutto()
     End Sub
-    Private Sub ToolStripMenuItem40_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem40_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem40.Click
         Call CopiaInFile()
     End Sub
 
@@ -518,7 +518,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem42_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem42_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem42.Click
         Comando_Disegno = Disegno_Linea
         ' The hatch dialog is shown before the line command starts.
         Tratteggio.ShowDialog()
@@ -530,112 +530,112 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ParallelaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ParallelaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParallelaToolStripMenuItem.Click
         Comando_Disegno = Punto_Parallela
         Etichetta_Comando = "Punto Parallela"
         Call EseguiComando()
     End Sub
 
-    Private Sub EliminaToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub EliminaToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles EliminaToolStripMenuItem.Click
         Comando_Disegno = Elimina_Punto
         Call EseguiComando()
     End Sub
 
-    Private Sub NodoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub NodoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NodoToolStripMenuItem.Click
         Comando_Disegno = Punto_NEQ
         Call EseguiComando()
     End Sub
 
-    Private Sub AperturaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AperturaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AperturaToolStripMenuItem.Click
         Comando_Disegno = Punto_Apertura
         Etichetta_Comando = "Punto Apertura"
         Call EseguiComando()
     End Sub
 
-    Private Sub PiedeToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub PiedeToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PiedeToolStripMenuItem1.Click
         Comando_Disegno = Punto_Piede
         Etichetta_Comando = "Punto Piede"
         Call EseguiComando()
     End Sub
 
-    Private Sub IncrocioToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub IncrocioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles IncrocioToolStripMenuItem1.Click
         Comando_Disegno = Punto_Incrocio
         Etichetta_Comando = "Punto Incrocio"
         Call EseguiComando()
     End Sub
 
-    Private Sub BilateraToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub BilateraToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles BilateraToolStripMenuItem1.Click
         Comando_Disegno = Punto_Bilatera
         Etichetta_Comando = "Punto Bilatera"
         Call EseguiComando()
     End Sub
 
-    Private Sub MedioToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub MedioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles MedioToolStripMenuItem1.Click
         Comando_Disegno = Punto_Medio
         Etichetta_Comando = "Punto Medio"
         Call EseguiComando()
     End Sub
 
-    Private Sub SquadroToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub SquadroToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SquadroToolStripMenuItem1.Click
         Comando_Disegno = Punto_Squadro
         Etichetta_Comando = "Punto Squadro"
         Call EseguiComando()
     End Sub
 
-    Private Sub CopiaPerFoglioDiCalcoloToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CopiaPerFoglioDiCalcoloToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaPerFoglioDiCalcoloToolStripMenuItem.Click
         Comando_Disegno = Copia_Per_Foglio_Calcolo
         Call EseguiComando()
     End Sub
 
-    Private Sub EliminaToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub EliminaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EliminaToolStripMenuItem1.Click
         Comando_Disegno = Linea_Elimina
         Call EseguiComando()
     End Sub
 
-    Private Sub FinestraToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub FinestraToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles FinestraToolStripMenuItem.Click
         Comando_Disegno = Seleziona_Finestra
         PrimoPunto = 0
         FinestraSiNo = False
         Call EseguiComando()
     End Sub
 
-    Private Sub TuttoToolStripMenuItem2_Click(sender As Object, e As EventArgs) 'TUTTO
+    Private Sub TuttoToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles TuttoToolStripMenuItem2.Click 'TUTTO
 
         Call Seleziona.Seleziona_Tutto()
     End Sub
 
-    Private Sub StazioniToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StazioniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StazioniToolStripMenuItem.Click
 
         Call Seleziona.Seleziona_Stazioni()
     End Sub
 
-    Private Sub StazionePuntiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StazionePuntiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StazionePuntiToolStripMenuItem.Click
 
         Call Seleziona.Seleziona_Stazione_Punti()
     End Sub
 
-    Private Sub PuntiFiducialiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntiFiducialiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntiFiducialiToolStripMenuItem.Click
         'FILTRA I PUNTI FIDUCIALI
 
         Call Seleziona.Seleziona_PF()
     End Sub
 
-    Private Sub EscludiPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EscludiPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EscludiPuntiToolStripMenuItem.Click
 
         Call Seleziona.Seleziona_Escludi_Punti()
     End Sub
 
-    Private Sub GPSToolStripMenuItem_Click(sender As Object, e As EventArgs) 'GPS
+    Private Sub GPSToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GPSToolStripMenuItem.Click 'GPS
 
         Call Seleziona.Seleziona_GPS()
     End Sub
 
-    Private Sub TuttiIPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TuttiIPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TuttiIPuntiToolStripMenuItem.Click
 
         Call Seleziona.Seleziona_Tutti_Punti()
     End Sub
 
-    Private Sub MantieniSoloIPuntiToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub MantieniSoloIPuntiToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles MantieniSoloIPuntiToolStripMenuItem.Click
 
         Call Seleziona.Seleziona_Mantieni_Punti()
     End Sub

@@ -186,28 +186,28 @@ Partial Public Class Form1
     Private Sub MisurateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MisurateToolStripMenuItem.Click
         Comandi.EstrattoMisurate()
     End Sub
-    Private Sub ImportaMappaESplosaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ImportaMappaESplosaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportaMappaESplosaToolStripMenuItem.Click
         Comando_Disegno = Importa_Mappa_Esplosa
         Comandi.EseguiComando()
     End Sub
 
-    Private Sub PulisciMappaToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub PulisciMappaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PulisciMappaToolStripMenuItem1.Click
         Comando_Disegno = Pulisci_Mappa
         Comandi.EseguiComando()
     End Sub
 
-    Private Sub VettorizzaLineaToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub VettorizzaLineaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles VettorizzaLineaToolStripMenuItem1.Click
         Comando_Disegno = Vettorizza_Linea
         Comandi.EseguiComando()
     End Sub
 
-    Private Sub EliminaPixelToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EliminaPixelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaPixelToolStripMenuItem.Click
         Comando_Disegno = Elimina_Pixel
         EseguiComando()
     End Sub
 
 
-    Private Sub MisurateDa1PFToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub MisurateDa1PFToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles MisurateDa1PFToolStripMenuItem.Click
         Comando_Disegno = Info_MisurateDa1PF
         EseguiComando()
     End Sub
@@ -229,7 +229,7 @@ Partial Public Class Form1
     ''' writes the same fields with X first. The selection is cleared on every path, including when
     ''' nothing is selected or the dialog is cancelled.
     ''' </summary>
-    Private Sub CSVPNEQDToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CSVPNEQDToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CSVPNEQDToolStripMenuItem.Click
         Dim linea As String
         Dim testo As String = ""
         Dim Nomefile As String
@@ -272,7 +272,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub CSVPENQDToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CSVPENQDToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CSVPENQDToolStripMenuItem.Click
 
         Dim linea As String
         Dim testo As String = ""
@@ -311,14 +311,14 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub PuntoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoToolStripMenuItem.Click
         Comando_Disegno = Info_ElencoPunti
         ' ShowDialog is modal, so RigeneraTutto runs only after the list window is closed.
         ElencoPunti.ShowDialog()
         RigeneraTutto()
     End Sub
 
-    Private Sub LineaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LineaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LineaToolStripMenuItem.Click
         ContinuaSiNo = 1
         DP_SALVAUNDO()
         ' DP_SALVAUNDO can change ContinuaSiNo. Any value other than 1 stops the command before
@@ -340,7 +340,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ContorniToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ContorniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ContorniToolStripMenuItem.Click
         ContinuaSiNo = 1
         DP_SALVAUNDO()
         If ContinuaSiNo <> 1 Then Exit Sub
@@ -378,7 +378,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub QuotaDaAToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub QuotaDaAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles QuotaDaAToolStripMenuItem.Click
         Dim Valore As String
         Dim Valore1 As String
 
@@ -448,7 +448,7 @@ Partial Public Class Form1
         Ridisegna2()
     End Sub
 
-    Private Sub DalPuntoAlPuntoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DalPuntoAlPuntoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DalPuntoAlPuntoToolStripMenuItem.Click
         Dim Valore As String
         Dim Valore1 As String
 
@@ -492,7 +492,7 @@ Partial Public Class Form1
         Ridisegna2()
     End Sub
 
-    Private Sub QuotaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub QuotaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles QuotaToolStripMenuItem.Click
         Dim Spostamento As Double
         Dim Valore1 As String
         Dim t As Long
@@ -563,7 +563,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub PuntoPlanimetricoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoPlanimetricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoPlanimetricoToolStripMenuItem.Click
         With Configura
             Dim s As Integer
             For s = 0 To PuntoTot - 1
@@ -584,7 +584,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub RendiPuntoAltimetricoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RendiPuntoAltimetricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RendiPuntoAltimetricoToolStripMenuItem.Click
         With Configura
             Dim s As Integer
             For s = 0 To PuntoTot - 1
@@ -599,7 +599,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PuntiPlanimetriciPToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntiPlanimetriciPToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntiPlanimetriciPToolStripMenuItem.Click
         With Configura
             Dim s As Long
 
@@ -617,7 +617,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ToolStripMenuItem23_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem23_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem23.Click
         DisAssociaEstratto()
         InterrompiComando()
 
@@ -659,7 +659,7 @@ Partial Public Class Form1
 
 
 
-    Private Sub TracciamentoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TracciamentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TracciamentoToolStripMenuItem.Click
         Dim stringa As String = ""
 
         Dim linea As String
@@ -698,11 +698,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub LibrettoDaDisegnoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LibrettoDaDisegnoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LibrettoDaDisegnoToolStripMenuItem.Click
         LibrettoDaDisegno.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem11_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem11_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
         ' The field book goes out through provviso.txt. WaitForExit blocks until the external
         ' program closes, and the file is then read back into Libretto, so changes made there are
         ' loaded. The file is written as ASCII but read with the default encoding.

@@ -6,7 +6,7 @@ Imports Microsoft.VisualBasic.Devices
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub LibrettoPerSoleCoordinateToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LibrettoPerSoleCoordinateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LibrettoPerSoleCoordinateToolStripMenuItem.Click
         ModestaEntita()
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class Form1
     Private Sub ToolStripMenuItem44_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub PoligonaliToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PoligonaliToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PoligonaliToolStripMenuItem.Click
         Dim J As Long
         For J = 0 To RigeneraTot - 1
             ' Kind 7 records point into ContornoSette through IndiceEntita. The flag is set on
@@ -40,7 +40,7 @@ Partial Public Class Form1
         Ridisegna2()
     End Sub
 
-    Private Sub TuttiIContorniToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TuttiIContorniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TuttiIContorniToolStripMenuItem.Click
         Dim J As Long
         ' Like the polygonal selection above, but without the description filter.
         For J = 0 To RigeneraTot - 1
@@ -59,7 +59,7 @@ Partial Public Class Form1
     ''' parts into the work folder under the *_Associati names, then reloads and regenerates. A
     ''' cancelled dialog leaves everything unchanged.
     ''' </summary>
-    Private Sub AssociaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AssociaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AssociaToolStripMenuItem.Click
         ' Importa associato
         Dim DICOM As New OpenFileDialog()
         DICOM.Title = "Indica il File da Associare"
@@ -132,7 +132,7 @@ Partial Public Class Form1
     Private Sub ToolStripMenuItem28_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub ToolStripMenuItem49_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem49_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem49.Click
         Comando_Disegno = InquadraSu2PF
         EseguiComando()
 
@@ -141,7 +141,7 @@ Partial Public Class Form1
     ''' Imports points and lines from a DXF. Points are taken only from THPUNTO blocks; lines take
     ''' the colour in ColoreDefault.
     ''' </summary>
-    Private Sub DXFIxvevanToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DXFIxvevanToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DXFIxvevanToolStripMenuItem.Click
         Dim DXFFile As String = ""
         Dim Percorso As String
         Dim i As Long
@@ -218,18 +218,18 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub NuovaPolilineaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub NuovaPolilineaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuovaPolilineaToolStripMenuItem.Click
         Comando_Disegno = Disegna_Polilinea
         EseguiComando()
 
     End Sub
 
-    Private Sub ToolStripStatusLabel6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusLabel6_Click(sender As Object, e As EventArgs) Handles ToolStripStatusLabel6.Click
         Layers.ShowDialog()
 
     End Sub
 
-    Private Sub ZoomTUTTOToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ZoomTUTTOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZoomTUTTOToolStripMenuItem.Click
         Zoom_Tutto()
     End Sub
 
@@ -238,14 +238,14 @@ Partial Public Class Form1
         EseguiComando()
     End Sub
 
-    Private Sub IoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub IoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IoToolStripMenuItem.Click
         IOWelnoren()
     End Sub
 
     Private Sub UuToolStripMenuItem_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub FinestraToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub FinestraToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles FinestraToolStripMenuItem1.Click
         Comando_Disegno = Disegno_Zoom_Finestra
         EseguiComando()
 
@@ -493,7 +493,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripStatusLabel4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusLabel4_Click(sender As Object, e As EventArgs) Handles ToolStripStatusLabel4.Click
         ElencoColoriConNome.ShowDialog()
         ' Colours are assigned and the single-colour command starts only when the dialog was
         ' confirmed with 1.
@@ -521,7 +521,7 @@ Partial Public Class Form1
     Private Sub ToolStripStatusLabel9_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub ToolStripStatusLabel7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusLabel7_Click(sender As Object, e As EventArgs) Handles ToolStripStatusLabel7.Click
         ListaFont.ShowDialog()
         If ContinuaSiNo = 1 Then
             ' Regeneration follows the assignment so the new fonts show at once.

@@ -111,7 +111,7 @@ Partial Public Class Form1
         EseguiComando()
     End Sub
 
-    Private Sub ElencoPOLILINEEToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ElencoPOLILINEEToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ElencoPOLILINEEToolStripMenuItem.Click
         Dim MioP As Process
         ContinuaSiNo = 1
         ' DP_SALVAUNDO can change ContinuaSiNo. Any value other than 1 stops the listing before
@@ -359,7 +359,7 @@ Partial Public Class Form1
         Process.Start(Application.StartupPath & "\OK_Monografie.EXE")
     End Sub
 
-    Private Sub ScaricoTAFMisurateToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ScaricoTAFMisurateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScaricoTAFMisurateToolStripMenuItem.Click
         Dim Testo As String
         OpenFileDialog1.Title = "Importa File XPF"
         OpenFileDialog1.Filter = "File TAF (*.XPF)|*.XPF"

@@ -664,7 +664,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripButton59_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton59_Click(sender As Object, e As EventArgs) Handles ToolStripButton59.Click
         Tratteggio.ShowDialog()
 
         If ContinuaSiNo <> 1 Then

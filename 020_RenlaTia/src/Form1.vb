@@ -151,7 +151,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
         IncrocioX = e.X
         IncrocioY = e.Y
         If Label1.Visible = True Then
@@ -229,7 +229,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub PictureBox1_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub PictureBox1_Paint(sender As Object, e As PaintEventArgs) Handles PictureBox1.Paint
         Dim X1, Y1, X2, Y2, D1, D2, D3 As Single
         Dim P1 As Long
         ' Each segment joins consecutive points, so the loop stops at count - 2. With fewer than
@@ -384,7 +384,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ChiudiToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub ChiudiToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles ChiudiToolStripMenuItem.Click
         Me.Close()
 
     End Sub
