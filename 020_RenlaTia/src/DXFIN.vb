@@ -517,6 +517,18 @@ Public Class DXFIN
         Next
 
 
+        ' Each LWPOLYLINE of those layers becomes a polyline of the drawing, "x=y," per vertex as
+        ' AggiungiPolilinea stores them.
+        Dim SETTE As String = ""
+        For Each Riga As String In ListBox1.Items
+            If Riga = "LWPOLYLINE" Then
+                If UBound(Split(SETTE, ",")) > 1 Then AggiungiPolilinea(SETTE)
+                SETTE = ""
+            ElseIf Riga.StartsWith("|") Then
+                SETTE = SETTE & Split(Riga, "|")(2) & "=" & Split(Riga, "|")(1) & ","
+            End If
+        Next
+        If UBound(Split(SETTE, ",")) > 1 Then AggiungiPolilinea(SETTE)
     End Sub
 
 

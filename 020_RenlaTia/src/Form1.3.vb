@@ -295,8 +295,9 @@ Partial Public Class Form1
                                     OsnapPunto()
                                     TerzoPuntoX = PuntoMouseX
                                     TerzoPuntoY = PuntoMouseY
+                                    PuntoPiede()
                                     ' The entity is picked once; staying at step 1 means each
-                                    ' further click only replaces TerzoPunto.
+                                    ' further click projects a new point.
                                     PrimoPunto = 1
                                     Label1.Text = "Linea Proietta" + vbCrLf + "Indica un Punto"
                             End Select

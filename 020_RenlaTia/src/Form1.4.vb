@@ -256,8 +256,8 @@ Partial Public Class Form1
         Call RigeneraTutto()
     End Sub
 
-    Private Sub ImportaEstrattoSMPDiPregeoToolStripMenuItem_Click(sender As Object, e As EventArgs)
-
+    Private Sub ImportaEstrattoSMPDiPregeoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FileSMPToolStripMenuItem.Click
+        ApriEstrattoSMP()
     End Sub
 
     Private Sub IncollaDaFoglioDiCalcoloToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncollaDaFoglioDiCalcoloToolStripMenuItem.Click
@@ -265,12 +265,12 @@ Partial Public Class Form1
         Me.Refresh()
     End Sub
 
-    Private Sub ImportaFileAGGDiPregeoToolStripMenuItem_Click(sender As Object, e As EventArgs)
-
+    Private Sub ImportaFileAGGDiPregeoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FileAGGToolStripMenuItem.Click
+        ApriEstrattoAGG()
     End Sub
 
-    Private Sub ImportaFileXMPDiPregeoToolStripMenuItem_Click(sender As Object, e As EventArgs)
-
+    Private Sub ImportaFileXMPDiPregeoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FileXMPToolStripMenuItem.Click
+        ApriEstrattoXMP()
     End Sub
 
     Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click

@@ -141,7 +141,7 @@ Partial Public Class Form1
     ''' Imports points and lines from a DXF. Points are taken only from THPUNTO blocks; lines take
     ''' the colour in ColoreDefault.
     ''' </summary>
-    Private Sub DXFIxvevanToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DXFIxvevanToolStripMenuItem.Click
+    Private Sub DXFIxvevanToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DXFIxvevanToolStripMenuItem.Click, PuntiDXFToolStripMenuItem.Click
         Dim DXFFile As String = ""
         Dim Percorso As String
         Dim i As Long
@@ -229,7 +229,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ZoomTUTTOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZoomTUTTOToolStripMenuItem.Click
+    Private Sub ZoomTUTTOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZoomTUTTOToolStripMenuItem.Click, ZoomTuttoToolStripMenuItem1.Click
         Zoom_Tutto()
     End Sub
 
@@ -453,7 +453,7 @@ Partial Public Class Form1
         EseguiComando()
     End Sub
 
-    Private Sub ToolStripButton16_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton16.Click
+    Private Sub ToolStripButton16_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton16.Click, AliasingToolStripMenuItem.Click
         AliasingSiNo()
 
     End Sub
@@ -464,7 +464,8 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripButton20_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton20_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton20.Click
+        ImageFrame_SiNo()
     End Sub
 
     Private Sub ToolStripButton21_Click(sender As Object, e As EventArgs) Handles ToolStripButton21.Click

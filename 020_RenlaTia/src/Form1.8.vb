@@ -521,8 +521,8 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripButton52_Click(sender As Object, e As EventArgs)
-
+    Private Sub ToolStripButton52_Click(sender As Object, e As EventArgs) Handles ToolStripButton52.Click, CongelaRasterToolStripMenuItem.Click
+        CongelaImmagini_SiNo()
     End Sub
 
     Private Sub ToolStripButton53_Click(sender As Object, e As EventArgs)
@@ -603,7 +603,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripButton54_Click(sender As Object, e As EventArgs) Handles ToolStripButton54.Click
+    Private Sub ToolStripButton54_Click(sender As Object, e As EventArgs) Handles ToolStripButton54.Click, AreaParticelleToolStripMenuItem.Click
         AreaParticelle_Sino()
     End Sub
 
@@ -676,8 +676,8 @@ Partial Public Class Form1
         EseguiComando()
     End Sub
 
-    Private Sub ToolStripButton60_Click(sender As Object, e As EventArgs)
-
+    Private Sub ToolStripButton60_Click(sender As Object, e As EventArgs) Handles ToolStripButton60.Click
+        LimitiDisegno()
     End Sub
 
     Private Sub ToolStripButton61_Click(sender As Object, e As EventArgs) Handles ToolStripButton61.Click

@@ -27,6 +27,7 @@ Partial Public Class Form1
 
         CaricaRisorsePregeo()
         CaricaGeoTGC()
+        ApplicaToolBar()
         Call RedimEstratto()
         With Configura
             ' The last job is reopened only when no argument was given. With UltiMoSINO not 1 and
