@@ -12,7 +12,7 @@ if [ -n "$need" ]; then
 fi
 dotnet build JalraTro.sln -m:1 -v:q -nologo || exit 1
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-export MONO_IOMAP=all
+export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH"
 timeout 1800 xvfb-run -a mono "$runner" bin/Tests.dll -noshadow -xml bin/TestResults.xml
 rc=$?
 python3 - <<'PY'

@@ -1,0 +1,34 @@
+' Stand-in for the outside programs that the suite's jobs start and that are not in this code or not on Linux:
+' Pregeo (pregeo.exe, IOPRE2.exe, ELAB.EXE, ark_comter.exe), Docfa (docfa40.exe, aggiornadocfa.exe, DP2000.exe,
+' DocfaPDF.exe), the suite's programs JalraTroLibretti, JalraTroVisualizza, OK_Geovisualizza, ASEDM, CES, Consistenza,
+' Consisto, Planimetrie2DXF, OK_DocfaBackup, OK_BackGeo, OK_BackGeoConfigura, PellaRix, IOPre, SOKKIASET5X,
+' OK_GEOLIBRETTI, OUTDXF, GPStoCSV, and Windows' notepad, mspaint, write, WINWORD, EXCEL, explorer and the web browser
+' (xdg-open, which mono hands an address or a document to). The build copies it into bin/ under each of those names;
+' stubs/path/ puts the bare names on PATH.
+' It shows the name it was started by and its arguments (for a text file, its text), adds them to $HOME/StandIn.log,
+' and ends when closed, after STANDIN_SECONDI seconds when that is set, or at once when there is no display.
+Module StandIn
+    Sub Main(Argomenti As String())
+        Dim Nome = IO.Path.GetFileName(Reflection.Assembly.GetEntryAssembly().Location)
+        Dim Riga = Nome & " " & String.Join(" ", Argomenti)
+        IO.File.AppendAllText(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "StandIn.log"), Riga & vbLf)
+        If Environment.GetEnvironmentVariable("DISPLAY") = "" Then Exit Sub
+
+        Dim Testo = "Stand-in di " & Nome & vbCrLf & "Argomenti: " & String.Join(" ", Argomenti) & vbCrLf
+        For Each Argomento In Argomenti
+            ' A file with no NUL byte is shown as text.
+            If IO.File.Exists(Argomento) AndAlso Not IO.File.ReadAllBytes(Argomento).Contains(CByte(0)) Then
+                Testo &= vbCrLf & "--- " & Argomento & vbCrLf & IO.File.ReadAllText(Argomento).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
+            End If
+        Next
+        Dim Finestra As New Form With {.Text = Nome, .Width = 700, .Height = 500}
+        Finestra.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Both, .Dock = DockStyle.Fill, .Text = Testo})
+        Dim Secondi As Integer
+        If Integer.TryParse(Environment.GetEnvironmentVariable("STANDIN_SECONDI"), Secondi) AndAlso Secondi > 0 Then
+            Dim Orologio As New Timer With {.Interval = Secondi * 1000}
+            AddHandler Orologio.Tick, Sub() Finestra.Close()
+            Orologio.Start()
+        End If
+        Application.Run(Finestra)
+    End Sub
+End Module
