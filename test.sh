@@ -11,9 +11,13 @@ if [ -n "$need" ]; then
   apt-get update -q >/dev/null && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $need >/dev/null || exit 1
 fi
 dotnet build JalraTro.sln -m:1 -v:q -nologo || exit 1
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# The runner goes into bin/, so that Application.StartupPath in a test is the suite's folder.
+cp -u "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
 export MONO_IOMAP=all
-timeout 1800 xvfb-run -a mono "$runner" bin/Tests.dll -noshadow -xml bin/TestResults.xml
+# A fresh home for the run: the programs write $HOME/JalraTro.
+export HOME=$(mktemp -d /tmp/jalratro-home.XXXX)
+bash stubs/casa.sh "$HOME"
+timeout 1800 xvfb-run -a mono bin/xunit.console.exe bin/Tests.dll -noshadow -xml bin/TestResults.xml
 rc=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET

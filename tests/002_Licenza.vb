@@ -1,9 +1,6 @@
-Imports System.IO
-
 Public Class Licenza002
     <Fact>
     Sub LoginNewRifiutaSenzaDischiNeLicenza()
-        NuovaCasa()
         CreaCartellaJalraTro()
         Dim Dialoghi = ChiudendoDialoghi(Sub() LoginNew())
         Assert.True(Logato < 1, "Logato = " & Logato)
@@ -12,7 +9,6 @@ Public Class Licenza002
 
     <Fact>
     Sub LoginRifiutaSenzaDischiNeLicenza()
-        NuovaCasa()
         CreaCartellaJalraTro()
         ChiudendoDialoghi(Sub() Login())
         Assert.True(Logato < 1, "Logato = " & Logato)

@@ -1,20 +1,21 @@
-Imports System.IO
-
-' Helpers of the tests: a test home for the JalraTro folders, and a closer for the modal dialogs
+' Helpers of the tests: a JalraTro folder of the test's own, and a closer for the modal dialogs
 ' (MsgBox, MessageBox, ShowDialog) that a job opens on the test's own thread.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Module Dialoghi
-    ''' <summary>Makes a new empty folder and points HOME (MyDocuments under mono) at it.</summary>
+    ''' <summary>Makes a new folder with a JalraTro tree (stubs/casa.sh), points the code's
+    ''' JalraTro folder globals at it and returns it.</summary>
     Function NuovaCasa() As String
         Dim Casa = Path.Combine(Path.GetTempPath(), "jalratro-test-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Casa)
-        Environment.SetEnvironmentVariable("HOME", Casa)
-        Return Casa
+        Process.Start("bash", Path.Combine(Application.StartupPath, "..", "stubs", "casa.sh") & " " & Casa).WaitForExit()
+        CartellaJalraTro = Path.Combine(Casa, "JalraTro")
+        CartellaJalraTroRISORSE = CartellaJalraTro & "\RISORSE"
+        Return CartellaJalraTro
     End Function
 
     ''' <summary>Runs Azione; each modal form that opens meanwhile is closed and its text and
-    ''' labels are returned, one dialog a line.</summary>
+    ''' message are returned, one dialog an item.</summary>
     Function ChiudendoDialoghi(Azione As Action, Optional Risposta As DialogResult = DialogResult.OK) As List(Of String)
         Dim Visti As New List(Of String)
         Dim Orologio As New Timer With {.Interval = 200}

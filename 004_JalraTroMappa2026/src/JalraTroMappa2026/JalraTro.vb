@@ -63,13 +63,17 @@ Module JalraTro
         ' result code is discarded.
         If Dir(FileLocale) <> "" Then Kill(FileLocale)
 
-        DownloadFileThread.Urldownloadtofile(0, FileRemoto, FileLocale, 0, 0)
+        DownLoadDiretto2()
 
     End Sub
     Sub DownLoadDiretto2()
         ' Unlike DownLoadDiretto, an existing FileLocale is not deleted first. Both need
-        ' FileRemoto and FileLocale set beforehand.
-        DownloadFileThread.Urldownloadtofile(0, FileRemoto, FileLocale, 0, 0)
+        ' FileRemoto and FileLocale set beforehand. Where urlmon.dll does not exist the download
+        ' fails as an offline one does: no file.
+        Try
+            DownloadFileThread.Urldownloadtofile(0, FileRemoto, FileLocale, 0, 0)
+        Catch ex As DllNotFoundException
+        End Try
     End Sub
 
 End Module
