@@ -15,14 +15,21 @@ Module Dialoghi
     End Function
 
     ''' <summary>Runs Azione; each modal form that opens meanwhile is closed and its text and
-    ''' message are returned, one dialog an item.</summary>
-    Function ChiudendoDialoghi(Azione As Action, Optional Risposta As DialogResult = DialogResult.OK) As List(Of String)
+    ''' message are returned, one dialog an item. A file dialog (mono's own form) gets the next
+    ''' name of File, if any, typed in and confirmed.</summary>
+    Function ChiudendoDialoghi(Azione As Action, Optional Risposta As DialogResult = DialogResult.OK, Optional File As String() = Nothing) As List(Of String)
+        Dim Scelte As New Queue(Of String)(If(File, {}))
         Dim Visti As New List(Of String)
         Dim Orologio As New Timer With {.Interval = 200}
         AddHandler Orologio.Tick,
             Sub()
                 For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If F.Modal Then
+                    If F.Modal AndAlso F.GetType().Name = "DialogForm" AndAlso Scelte.Count > 0 Then
+                        Dim Nome = Controlli(F).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
+                        Visti.Add(F.Text & "|" & Scelte.Peek())
+                        Nome.Text = Scelte.Dequeue()
+                        Controlli(F).OfType(Of Button).First(Function(B) B.Text = "Open" Or B.Text = "Save").PerformClick()
+                    ElseIf F.Modal Then
                         Dim Messaggio = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                         Visti.Add(F.Text & "|" & If(Messaggio Is Nothing, String.Join("|", TestiDi(F)), Messaggio.GetValue(F)))
                         F.DialogResult = Risposta
@@ -41,11 +48,15 @@ Module Dialoghi
     End Function
 
     Private Function TestiDi(C As Control) As IEnumerable(Of String)
-        Dim Testi As New List(Of String)
+        Return Controlli(C).Where(Function(Figlio) Figlio.Text <> "").Select(Function(Figlio) Figlio.Text)
+    End Function
+
+    Private Function Controlli(C As Control) As List(Of Control)
+        Dim Tutti As New List(Of Control)
         For Each Figlio As Control In C.Controls
-            If Figlio.Text <> "" Then Testi.Add(Figlio.Text)
-            Testi.AddRange(TestiDi(Figlio))
+            Tutti.Add(Figlio)
+            Tutti.AddRange(Controlli(Figlio))
         Next
-        Return Testi
+        Return Tutti
     End Function
 End Module
