@@ -273,7 +273,7 @@ Public Class Form5
         Particelle.ShowDialog()
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Tecnico.ShowDialog()
+        Tecnici.ShowDialog()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

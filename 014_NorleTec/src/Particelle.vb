@@ -120,7 +120,7 @@ Public Class Particelle
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
-        Dim A As String, i As Long, M, cx As String, cc As String, ci As String
+        Dim A As String, i As Long, M As Object, cx As String, cc As String, ci As String
 
         ListBox2.Items.Clear()
         If ListBox1.SelectedIndex < 0 Then Exit Sub

@@ -11,6 +11,8 @@ Public Class Tecnici
     End Sub
 
     Private Sub Tecnici_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Callers that open Tecnici to choose a technician read -1 as cancelled until one is set.
+        ContinuaSiNo = -1
         RicaricaTecnici()
     End Sub
 
@@ -28,7 +30,7 @@ Public Class Tecnici
 
         ListBox2.Items.Clear()
         Me.Text = CartellaJalraTroRISORSE & "\TECNICI.TXT"
-        TESTOMERBAN = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT")
+        If Dir(CartellaJalraTroRISORSE & "\TECNICI.TXT") <> "" Then TESTOMERBAN = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT")
         TESTOMERBAN = UCase(TESTOMERBAN)
         Elenco = Split(TESTOMERBAN, vbCrLf)
         ' The piece after the final vbCrLf is skipped. SalvaElenco ends every line with vbCrLf, so
@@ -199,6 +201,7 @@ Public Class Tecnici
             .TecnicoNumeroIscrizione = a(4)
             .Tecnico = .TecnicoCognome & " " & .TecnicoNome
             SalvaTecnicoInPregeoINI()
+            ContinuaSiNo = 1
             Dim AVV As Process = Process.Start("NOTEPAD.EXE", PercorsoWindows & "\pregeo.ini")
         End With
     End Sub
