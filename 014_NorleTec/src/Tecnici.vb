@@ -88,7 +88,7 @@ Public Class Tecnici
             End If
         End With
         If Clipboard.ContainsText Then
-            If Dir(CartellaJalraTro & "\RISORSE\tecnici.TXT") <> "" Then
+            If Dir(CartellaJalraTro & "\RISORSE\TECNICI.TXT") <> "" Then
                 TESTOMERBAN = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\RISORSE\TECNICI.TXT")
             End If
             FileText = Clipboard.GetText
@@ -122,7 +122,7 @@ Public Class Tecnici
         ArchiviaTecnico()
     End Sub
     ''' <summary>
-    ''' Overwrites TECNICI.txt with the list contents, one line each.
+    ''' Overwrites TECNICI.TXT with the list contents, one line each.
     ''' </summary>
     Public Sub SalvaElenco()
         Dim Sorgnt As Long
@@ -130,7 +130,7 @@ Public Class Tecnici
         For Sorgnt = 0 To ListBox2.Items.Count - 1
             TESTOMERBAN = TESTOMERBAN & ListBox2.Items(Sorgnt) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.txt", TESTOMERBAN, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", TESTOMERBAN, False, System.Text.Encoding.ASCII)
     End Sub
     Public Sub ArchiviaTecnico()
         Dim LibrettoTecnicoInLinea As String = ""
@@ -141,11 +141,11 @@ Public Class Tecnici
         LibrettoTecnicoInLinea = Spl.TecnicoCognome & " " & Spl.TecnicoNome & "|" & Spl.TecnicoQualifica & "|" & Spl.TecnicoProvincia & "|" & Spl.TecnicoCodiceFiscale & "|" & Spl.TecnicoNumeroIscrizione & "|" & Spl.TecnicoSiglaProvincia & "|" & Spl.TecnicoEmail & "|" & Spl.TecnicoTelefono & "|"
         MsgBox(LibrettoTecnicoInLinea)
 
-        If Dir(CartellaJalraTroRISORSE & "\TECNICI.txt") <> "" Then
-            ArchivioTecnici = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.txt")
+        If Dir(CartellaJalraTroRISORSE & "\TECNICI.TXT") <> "" Then
+            ArchivioTecnici = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT")
         End If
         ArchivioTecnici = ArchivioTecnici & LibrettoTecnicoInLinea & vbCrLf
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.txt", ArchivioTecnici, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", ArchivioTecnici, False, System.Text.Encoding.ASCII)
         RicaricaTecnici()
     End Sub
 
@@ -155,7 +155,7 @@ Public Class Tecnici
         Dim uu
         Dim Elenco
         Dim Campi
-        If Dir(CartellaJalraTro & "\RISORSE\tecnici.TXT") <> "" Then
+        If Dir(CartellaJalraTro & "\RISORSE\TECNICI.TXT") <> "" Then
             uu = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\RISORSE\TECNICI.TXT")
         End If
 
