@@ -11,6 +11,8 @@ Public Class Tecnici
     End Sub
 
     Private Sub Tecnici_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Callers that open Tecnici to choose a technician read -1 as cancelled until one is set.
+        ContinuaSiNo = -1
         RicaricaTecnici()
     End Sub
 
@@ -28,7 +30,7 @@ Public Class Tecnici
 
         ListBox2.Items.Clear()
         Me.Text = CartellaJalraTroRISORSE & "\TECNICI.TXT"
-        TESTOMERBAN = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT")
+        If Dir(CartellaJalraTroRISORSE & "\TECNICI.TXT") <> "" Then TESTOMERBAN = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT")
         TESTOMERBAN = UCase(TESTOMERBAN)
         Elenco = Split(TESTOMERBAN, vbCrLf)
         ' The piece after the final vbCrLf is skipped. SalvaElenco ends every line with vbCrLf, so
@@ -86,7 +88,7 @@ Public Class Tecnici
             End If
         End With
         If Clipboard.ContainsText Then
-            If Dir(CartellaJalraTro & "\RISORSE\tecnici.TXT") <> "" Then
+            If Dir(CartellaJalraTro & "\RISORSE\TECNICI.TXT") <> "" Then
                 TESTOMERBAN = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\RISORSE\TECNICI.TXT")
             End If
             FileText = Clipboard.GetText
@@ -120,7 +122,7 @@ Public Class Tecnici
         ArchiviaTecnico()
     End Sub
     ''' <summary>
-    ''' Overwrites TECNICI.txt with the list contents, one line each.
+    ''' Overwrites TECNICI.TXT with the list contents, one line each.
     ''' </summary>
     Public Sub SalvaElenco()
         Dim Sorgnt As Long
@@ -128,7 +130,7 @@ Public Class Tecnici
         For Sorgnt = 0 To ListBox2.Items.Count - 1
             TESTOMERBAN = TESTOMERBAN & ListBox2.Items(Sorgnt) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.txt", TESTOMERBAN, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", TESTOMERBAN, False, System.Text.Encoding.ASCII)
     End Sub
     Public Sub ArchiviaTecnico()
         Dim LibrettoTecnicoInLinea As String = ""
@@ -139,11 +141,11 @@ Public Class Tecnici
         LibrettoTecnicoInLinea = Spl.TecnicoCognome & " " & Spl.TecnicoNome & "|" & Spl.TecnicoQualifica & "|" & Spl.TecnicoProvincia & "|" & Spl.TecnicoCodiceFiscale & "|" & Spl.TecnicoNumeroIscrizione & "|" & Spl.TecnicoSiglaProvincia & "|" & Spl.TecnicoEmail & "|" & Spl.TecnicoTelefono & "|"
         MsgBox(LibrettoTecnicoInLinea)
 
-        If Dir(CartellaJalraTroRISORSE & "\TECNICI.txt") <> "" Then
-            ArchivioTecnici = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.txt")
+        If Dir(CartellaJalraTroRISORSE & "\TECNICI.TXT") <> "" Then
+            ArchivioTecnici = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT")
         End If
         ArchivioTecnici = ArchivioTecnici & LibrettoTecnicoInLinea & vbCrLf
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.txt", ArchivioTecnici, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", ArchivioTecnici, False, System.Text.Encoding.ASCII)
         RicaricaTecnici()
     End Sub
 
@@ -153,7 +155,7 @@ Public Class Tecnici
         Dim uu
         Dim Elenco
         Dim Campi
-        If Dir(CartellaJalraTro & "\RISORSE\tecnici.TXT") <> "" Then
+        If Dir(CartellaJalraTro & "\RISORSE\TECNICI.TXT") <> "" Then
             uu = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\RISORSE\TECNICI.TXT")
         End If
 
@@ -199,6 +201,7 @@ Public Class Tecnici
             .TecnicoNumeroIscrizione = a(4)
             .Tecnico = .TecnicoCognome & " " & .TecnicoNome
             SalvaTecnicoInPregeoINI()
+            ContinuaSiNo = 1
             Dim AVV As Process = Process.Start("NOTEPAD.EXE", PercorsoWindows & "\pregeo.ini")
         End With
     End Sub
