@@ -4,6 +4,12 @@ Imports Microsoft.Win32
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    ' The wheel reaches the control that has the focus: the canvas takes it when the pointer
+    ' enters it, so wheel zoom and the keys act on the drawing.
+    Private Sub PictureBox1_MouseEnter(sender As Object, e As EventArgs) Handles PictureBox1.MouseEnter
+        PictureBox1.Focus()
+    End Sub
+
     ' Under Mono a dialog that ends by disposing itself (as most of this program's dialogs do)
     ' leaves the main window disabled, which .NET does not; it is enabled again as soon as no
     ' modal form is open.
