@@ -158,7 +158,7 @@ Partial Module Comandi
                 Form1.Label1.Text = "Spessore Entità singola" & vbCrLf & "Seleziona Entità"
                 Form1.Label1.Visible = True
 
-            Case Disegna_Colore_Singolo
+            Case Assegna_Font_Singolo
                 '-----------------------
                 Form1.Label1.Text = "Font Entità singola" & vbCrLf & "Seleziona Entità"
                 Form1.Label1.Visible = True

@@ -244,7 +244,7 @@ Partial Module Comandi
 
         NomeSt = CartellaJalraTro & "\temp\" & "CopiaPoliLinee.TXT"
         w = My.Computer.FileSystem.OpenTextFileWriter(NomeSt, False, System.Text.Encoding.ASCII)
-        For n = 0 To SetteTot - 1
+        For n = 0 To PolilineaTot - 1
             If Polilinea(n).Selezionato = 1 Then
                 CompattaPolilinea(n)
                 oGniDato = Configura.ArchivioCompattato

@@ -935,6 +935,7 @@ Module ConfiguraGrafica
             .ColoreDefault = .ColorePuntiEstratto
             ElencoColoriConNome.ShowDialog()
             If ContinuaSiNo = 1 Then .ColorePuntiEstratto = .ColoreDefault
+            .ColoreDefault = ColoreAppoggio
             Comando_Disegno = 0
             RigeneraTutto()
         End With

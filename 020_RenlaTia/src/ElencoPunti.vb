@@ -160,7 +160,9 @@ Public Class ElencoPunti
                 Punto(r).ColoreNome = Trim(DataGridView1.Rows(i).Cells(10).Value)
                 Punto(r).HNome = Val(Replace(DataGridView1.Rows(i).Cells(12).Value, ",", "."))
                 Punto(r).Font = DataGridView1.Rows(i).Cells(11).Value
-                ' Congelato, Bloccato, Eliminato and columns 17-18 are not written back.
+                Punto(r).Congelato = Val(DataGridView1.Rows(i).Cells(13).Value)
+                Punto(r).Bloccato = Val(DataGridView1.Rows(i).Cells(14).Value)
+                ' Eliminato and columns 17-18 are not written back.
                 Punto(r).Selezionato = Val(DataGridView1.Rows(i).Cells(15).Value)
             Next i
         End If
@@ -322,5 +324,23 @@ Public Class ElencoPunti
         If ContinuaSiNo <> 1 Then Exit Sub
         Comando_Disegno = Comando_Font
         ApplicaModifiche()
+    End Sub
+    ' Blocca, Sblocca and Congela mark the selected rows; SalvaElencoPunti writes them back.
+    Private Sub BloccaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BloccaToolStripMenuItem.Click
+        ImpostaColonna(14, "1")
+    End Sub
+
+    Private Sub SbloccaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SbloccaToolStripMenuItem.Click
+        ImpostaColonna(14, "0")
+    End Sub
+
+    Private Sub CongelaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CongelaToolStripMenuItem.Click
+        ImpostaColonna(13, "1")
+    End Sub
+
+    Private Sub ImpostaColonna(Colonna As Integer, Valore As String)
+        For Each Cella As DataGridViewCell In DataGridView1.SelectedCells
+            DataGridView1.Rows(Cella.RowIndex).Cells(Colonna).Value = Valore
+        Next
     End Sub
 End Class

@@ -73,6 +73,8 @@ Partial Public Class Form1
                             CaricaEstrattoOriginale()
                         Case ".DAT"
                             ApriEstrattoDat()
+                            ' ApriEstrattoDat empties Commando; the booklet is the same file.
+                            Module1.Commando = A
                             CaricaDaLibrettoDat()
                         Case ".PDF"
                             ApriModulistica()

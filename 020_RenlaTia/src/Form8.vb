@@ -20,4 +20,10 @@ Public Class Form8
             Ridisegna2()
         End If
     End Sub
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        ' The scale found with the buttons is kept: RigeneraTutto takes ScalaImmagine back from
+        ' the extract.
+        EstrattoWegis.Scala = ScalaImmagine
+        Me.Close()
+    End Sub
 End Class

@@ -510,8 +510,9 @@ Module Module1
         QualeIniz = Commando
 
         Commando = ""
-        ' The file name is read from FileRemoto. A preset Commando only skips the dialog, so
-        ' FileRemoto must already hold the PDF.
+        ' The file name is read from FileRemoto: a preset Commando (the PDF given at the start)
+        ' goes there and skips the dialog.
+        If QualeIniz <> "" Then FileRemoto = QualeIniz
         If QualeIniz = "" Then
             Dim OpenFileDialog1 As New OpenFileDialog
 
