@@ -1,7 +1,16 @@
-Imports RenlaTia
-
 ' Part 020 RenlaTia: the jobs behind the licence check, called as the program joins them.
 Public Class RenlaTia020
+    ''' <summary>A fresh JalraTro folder, the default settings and an empty job in its own folder.</summary>
+    Private Shared Function NuovoLavoro() As String
+        NuovaCasa()
+        RenlaTia.Carica.CaricaGeoTGC()
+        RenlaTia.Comandi.AzzeraTutto()
+        RenlaTia.Module1.RedimEstratto()
+        Configura.CartellaLavoro = CartellaJalraTro & "\TempGeoCad\LAVORI\1"
+        Directory.CreateDirectory(Configura.CartellaLavoro)
+        Return Configura.CartellaLavoro
+    End Function
+
     Private Shared Function Mostra(Of T As Form)(F As T) As T
         F.Show()
         Return F
@@ -9,13 +18,117 @@ Public Class RenlaTia020
 
     <Fact>
     Sub ScalaGraficaMoltiplicaLaScalaPerDistanzaRealeSuMisurata()
-        DistanzaMisurata = 10
-        ScalaImmagine = 1.5
-        Dim F = Mostra(New Form2())
+        RenlaTia.Module1.DistanzaMisurata = 10
+        RenlaTia.Module1.ScalaImmagine = 1.5
+        Dim F = Mostra(New RenlaTia.Form2())
         F.TextBox1.Text = "20"
         F.Button1.PerformClick()
-        Assert.Equal(3.0, ScalaImmagine, 6)
-        Assert.Equal(3.0, EstrattoWegis.Scala, 6)
+        Assert.Equal(3.0, RenlaTia.Module1.ScalaImmagine, 6)
+        Assert.Equal(3.0, RenlaTia.ArchivioEntita.EstrattoWegis.Scala, 6)
         Assert.Equal(1, ContinuaSiNo)
+    End Sub
+
+    <Fact>
+    Sub ImportaCSVPENQDESalvaERiapreIlLavoroTGC()
+        Dim Lavoro = NuovoLavoro()
+        ' The program upper-cases the path: a relative upper-case name stays the same.
+        Dim Csv = "PUNTI.CSV"
+        Dim Prima = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetDirectoryName(CartellaJalraTro)
+        File.WriteAllText(Csv, "1,1000.5,2000,10,PICCHETTO" & vbCrLf & "2,1050,2000,10.5,SPIGOLO" & vbCrLf)
+        RenlaTia.Module1.NomeDelFile = Csv
+        Dim F = Mostra(New RenlaTia.CSV())
+        F.Text = Csv
+        F.CheckBox1.Checked = False
+        F.ToolStripButton1.PerformClick()
+        Environment.CurrentDirectory = Prima
+        Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
+        Assert.Equal(1000.5, RenlaTia.ArchivioEntita.Punto(0).X1, 6)
+        Assert.Equal(2000.0, RenlaTia.ArchivioEntita.Punto(0).Y1, 6)
+
+        RenlaTia.Module1.NomeLavoro = CartellaJalraTro & "\RenlaTia\LAVORI\PROVA.TGC"
+        Directory.CreateDirectory(CartellaJalraTro & "\RenlaTia\LAVORI")
+        RenlaTia.undo.Salvatutto()
+        Assert.True(File.Exists(CartellaJalraTro & "\RenlaTia\LAVORI\PROVA.TGC"))
+        RenlaTia.Comandi.AzzeraTutto()
+        Assert.Equal(0, RenlaTia.ArchivioEntita.PuntoTot)
+        RenlaTia.Module1.NomeLavoro = CartellaJalraTro & "\RenlaTia\LAVORI\PROVA.TGC"
+        RenlaTia.Carica.CaricaDisegno()
+        Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
+        Assert.Equal("SPIGOLO", RenlaTia.ArchivioEntita.Punto(1).Descrizione)
+    End Sub
+
+    <Fact>
+    Sub PuntiNotiNEQERelativoAggiungonoPuntiConNomiSeguenti()
+        NuovoLavoro()
+        Configura.NuovoNomePunto = "100"
+        Configura.Incrementa = 1
+        Dim N = Mostra(New RenlaTia.PuntoNotoNEQ())
+        N.TextBox1.Text = "2000" : N.TextBox2.Text = "1000" : N.TextBox3.Text = "5"
+        N.Button1.PerformClick()
+        PrimoPuntoX = 1000 : PrimoPuntoY = 2000 : PrimoPuntoZ = 5
+        Dim R = Mostra(New RenlaTia.PuntoNotoRel())
+        R.TextBox1.Text = "10" : R.TextBox2.Text = "-4" : R.TextBox3.Text = "1"
+        R.Button1.PerformClick()
+        Dim P = RenlaTia.ArchivioEntita.Punto
+        Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
+        Assert.Equal({"100", "101"}, {P(0).Nome, P(1).Nome})
+        Assert.Equal({1000.0, 2000.0, 5.0}, {P(0).X1, P(0).Y1, P(0).Z1})
+        Assert.Equal({996.0, 2010.0, 6.0}, {P(1).X1, P(1).Y1, P(1).Z1})
+    End Sub
+
+    <Fact>
+    Sub LineaPiuVicinaSelezionataEdEliminataSeNonBloccata()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiLinea(0, 0, 0, 10, 0, 0, "", "Red", 0, 1)
+        RenlaTia.ArchivioEntita.AggiungiLinea(0, 5, 0, 10, 5, 0, "", "Red", 0, 1)
+        RenlaTia.Rigenerazione.RigeneraTutto()
+        Configura.Intorno = 4
+        PrimoPuntoX = 5 : PrimoPuntoY = 4
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Linea_Seleziona
+        RenlaTia.IlPiuvicinoTutto.CalcolaDisDaRetta()
+        Assert.Equal({0, 1}, {RenlaTia.ArchivioEntita.Linea(0).Selezionato, RenlaTia.ArchivioEntita.Linea(1).Selezionato})
+        RenlaTia.ArchivioEntita.Linea(1).Bloccato = 1
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Linea_Elimina
+        RenlaTia.IlPiuvicinoTutto.CalcolaDisDaRetta()
+        Assert.Equal(0, RenlaTia.ArchivioEntita.Linea(1).Eliminato)
+        PrimoPuntoY = 1
+        RenlaTia.IlPiuvicinoTutto.CalcolaDisDaRetta()
+        Assert.Equal(-1, RenlaTia.ArchivioEntita.Linea(0).Eliminato)
+    End Sub
+
+    <Fact>
+    Sub ContornoConfermatoDiventaPolilineaOSette()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiContorno("1", 0, 0, 0, "")
+        RenlaTia.ArchivioEntita.AggiungiContorno("2", 10, 0, 0, "")
+        RenlaTia.ArchivioEntita.AggiungiContorno("3", 10, 5, 0, "")
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Disegna_Polilinea
+        Dim M = Mostra(RenlaTia.My.MyProject.Forms.MostraContorno)
+        Assert.Equal("Area = 25.000", M.ListBox1.Items(3))
+        M.Button1.PerformClick()
+        Assert.Equal(1, RenlaTia.ArchivioEntita.PolilineaTot)
+        Assert.Equal("0=0,10=0,10=5,", RenlaTia.ArchivioEntita.Polilinea(0).SETTE)
+        RenlaTia.ArchivioEntita.AggiungiContorno("1", 0, 0, 0, "")
+        RenlaTia.ArchivioEntita.AggiungiContorno("2", 10, 0, 0, "")
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Contorno7
+        M = Mostra(RenlaTia.My.MyProject.Forms.MostraContorno)
+        M.TextBox1.Text = "FABBRICATO"
+        M.Button1.PerformClick()
+        Assert.Equal("1,2,", RenlaTia.ArchivioEntita.ContornoSette(RenlaTia.ArchivioEntita.SetteTot - 1).SETTE)
+        Assert.Equal("FABBRICATO", RenlaTia.ArchivioEntita.ContornoSette(RenlaTia.ArchivioEntita.SetteTot - 1).Descrizione)
+    End Sub
+
+    <Fact>
+    Sub VerificaEstrattoLeggeDataPFEParticelle()
+        Dim Lavoro = NuovoLavoro()
+        Dim Rilascio = Today.AddDays(-10).ToString("ddMMyyyy")
+        File.WriteAllText(Lavoro & "/ESTRATTO.EMP", "0|" & Rilascio & "|X|" & vbCrLf & "8|PF01/0010/A001|1|2|" & vbCrLf & "6|PARTICELLA|12|" & vbCrLf)
+        Dim V = Mostra(New RenlaTia.VerificaEstratto())
+        Dim Righe = V.ListBox1.Items.Cast(Of String).ToList()
+        Assert.Contains("ESTRATTO.PNG : MANCANTE", Righe)
+        Assert.Contains("Estratto valido, scade tra 170 giorni", Righe)
+        Assert.Contains("Punti Fiduciali : 1", Righe)
+        Assert.Contains("Particelle : 1", Righe)
     End Sub
 End Class

@@ -1352,7 +1352,7 @@ Module Calcolo
             FileRemoto = Path.ChangeExtension(FileRemoto, "PNG")
             If Dir(FileRemoto) <> "" Then FileCopy(FileRemoto, .CartellaLavoro + "\ESTRATTO.PNG")
             FileRemoto = Path.ChangeExtension(FileRemoto, "TXT")
-            If Dir(FileRemoto) <> "" Then FileCopy(FileRemoto, .CartellaLavoro + "\LIBRETTO.TXT")
+            If Dir(FileRemoto) <> "" Then FileCopy(FileRemoto, .CartellaLavoro + "\Libretto.TXT")
             CaricaPuntiDP2000()
             ArchivioEntita.CaricaLineeDP2000()
             Carica.CaricaEstrattoOriginale()

@@ -248,7 +248,7 @@ Module Carica
         Mappe_TXT = ""
         RasterTot = 0
 
-        Dim mypath As String = Configura.CartellaLavoro & "\MAPPE.txt"
+        Dim mypath As String = Configura.CartellaLavoro & "\MAPPE.TXT"
 
         If Dir(mypath) <> "" Then
 
@@ -642,10 +642,10 @@ Passa:
                     End If
                 End If
 
-                LibrettoSplit.Estratto = My.Computer.FileSystem.ReadAllText(.CartellaLavoro & "\ESTRATTO.emp")
+                LibrettoSplit.Estratto = My.Computer.FileSystem.ReadAllText(.CartellaLavoro & "\ESTRATTO.EMP")
                 NomeImagine = LibrettoSplit.Estratto
 
-                EstrattoWegis.RasterEMP = My.Computer.FileSystem.ReadAllText(.CartellaLavoro & "\ESTRATTO.emp")
+                EstrattoWegis.RasterEMP = My.Computer.FileSystem.ReadAllText(.CartellaLavoro & "\ESTRATTO.EMP")
                 Dim Split_Raster = Split(EstrattoWegis.RasterEMP, vbCrLf)
                 ' Placement comes from the last line before the final CRLF: 2=Y, 3=X, 4=scale.
                 NomeImagine = Split_Raster(UBound(Split_Raster) - 1)
@@ -1349,7 +1349,7 @@ Passa:
         Dim nuovareg As String
         With Configura
 
-            If Dir(.CartellaLavoro & "\MemoPunto.TXT") <> "" Then
+            If Dir(.CartellaLavoro & "\MEMOPUNTO.TXT") <> "" Then
                 MemoPunto = My.Computer.FileSystem.ReadAllText(.CartellaLavoro & "\MEMOPUNTO.TXT")
             End If
 

@@ -212,7 +212,7 @@ Partial Module Comandi
             If Punto(n).Selezionato = 1 Then
                 CompattaPunti(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next
@@ -224,7 +224,7 @@ Partial Module Comandi
             If Linea(n).Selezionato = 1 Then
                 CompattaLinee(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next
@@ -236,7 +236,7 @@ Partial Module Comandi
             If ContornoSette(n).Selezionato = 1 Then
                 CompattaSette(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next
@@ -248,7 +248,7 @@ Partial Module Comandi
             If Polilinea(n).Selezionato = 1 Then
                 CompattaPolilinea(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next

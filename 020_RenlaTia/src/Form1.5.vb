@@ -632,11 +632,11 @@ Partial Public Class Form1
         With Configura
             ' Kill raises an error when the file is missing, so each delete is guarded by a Dir
             ' check.
-            If Dir(.CartellaLavoro & "\Estratto.PNG", vbNormal) <> "" Then
-                Kill(.CartellaLavoro & "\Estratto.PNG")
+            If Dir(.CartellaLavoro & "\ESTRATTO.PNG", vbNormal) <> "" Then
+                Kill(.CartellaLavoro & "\ESTRATTO.PNG")
             End If
-            If Dir(.CartellaLavoro & "\Estratto.emp", vbNormal) <> "" Then
-                Kill(.CartellaLavoro & "\Estratto.emp")
+            If Dir(.CartellaLavoro & "\ESTRATTO.EMP", vbNormal) <> "" Then
+                Kill(.CartellaLavoro & "\ESTRATTO.EMP")
             End If
         End With
     End Sub

@@ -189,8 +189,8 @@ Partial Public Class Form1
                 If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                     ' The PNG and its .emp companion are saved under the same base name the user
                     ' chose, so they stay paired.
-                    FileCopy(Configura.CartellaLavoro & "\estratto.PNG", SaveFileDialog1.FileName)
-                    FileCopy(Configura.CartellaLavoro & "\estratto.emp", Path.ChangeExtension(SaveFileDialog1.FileName, "EMP"))
+                    FileCopy(Configura.CartellaLavoro & "\ESTRATTO.PNG", SaveFileDialog1.FileName)
+                    FileCopy(Configura.CartellaLavoro & "\ESTRATTO.EMP", Path.ChangeExtension(SaveFileDialog1.FileName, "EMP"))
 
                 End If
 

@@ -176,16 +176,16 @@ Module Module1
             End If
             ' The image is always taken from the PNG beside the chosen file, whatever extension
             ' was picked.
-            FileCopy(Path.ChangeExtension(QualeIniz, "PNG"), Configura.CartellaLavoro & "\Estratto.PNG")
+            FileCopy(Path.ChangeExtension(QualeIniz, "PNG"), Configura.CartellaLavoro & "\ESTRATTO.PNG")
 
             ' Without an EMP beside the image, a minimal file with a type-0 and a type-6 record is
             ' written, so later parsing always finds a header.
             If Dir(Path.ChangeExtension(QualeIniz, "EMP")) = "" Then
-                My.Computer.FileSystem.WriteAllText(Configura.CartellaLavoro & "\Estratto.EMP", "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf, False, System.Text.Encoding.ASCII)
+                My.Computer.FileSystem.WriteAllText(Configura.CartellaLavoro & "\ESTRATTO.EMP", "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf, False, System.Text.Encoding.ASCII)
             Else
-                FileCopy(Path.ChangeExtension(QualeIniz, "EMP"), Configura.CartellaLavoro & "\Estratto.EMP")
+                FileCopy(Path.ChangeExtension(QualeIniz, "EMP"), Configura.CartellaLavoro & "\ESTRATTO.EMP")
             End If
-            Dim NomeEMP As String = Configura.CartellaLavoro & "\Estratto.EMP"
+            Dim NomeEMP As String = Configura.CartellaLavoro & "\ESTRATTO.EMP"
             If System.IO.File.Exists(NomeEMP) Then
                 EMP = My.Computer.FileSystem.ReadAllText(NomeEMP)
                 ' LibrettoSplit.Estratto gets the whole file, proposal included, before the split.

@@ -147,7 +147,7 @@ errore:
         Dim P As Long
         Dim ArchivioCompattato As String
         Dim FileScrivi As System.IO.StreamWriter
-        FileScrivi = My.Computer.FileSystem.OpenTextFileWriter(Configura.CartellaLavoro + "\Punti.TXT", False, System.Text.Encoding.ASCII)
+        FileScrivi = My.Computer.FileSystem.OpenTextFileWriter(Configura.CartellaLavoro + "\PUNTI.TXT", False, System.Text.Encoding.ASCII)
         ' Deleted points (Eliminato not 0) are skipped, so a line's position in Punti.TXT need not
         ' match the index P.
         For P = 0 To PuntoTot - 1
@@ -155,7 +155,7 @@ errore:
                 CompattaPunti(P)
                 ArchivioCompattato = Configura.ArchivioCompattato
                 XDP = XDP + "<PUNTO>" + ArchivioCompattato + vbCrLf
-                FileScrivi.WriteLine(ArchivioCompattato)
+                FileScrivi.Write(ArchivioCompattato & vbCrLf)
             End If
         Next
         FileScrivi.Close()
@@ -181,12 +181,12 @@ errore:
         Dim L As Long
         Dim ArchivioCompattato As String
         Dim FileScrivi As System.IO.StreamWriter
-        FileScrivi = My.Computer.FileSystem.OpenTextFileWriter(Configura.CartellaLavoro + "\Linee.TXT", False, System.Text.Encoding.ASCII)
+        FileScrivi = My.Computer.FileSystem.OpenTextFileWriter(Configura.CartellaLavoro + "\LINEE.TXT", False, System.Text.Encoding.ASCII)
         For L = 0 To LineaTot - 1
             If ArchivioEntita.Linea(L).Eliminato = 0 Then
                 CompattaLinee(L)
                 ArchivioCompattato = Configura.ArchivioCompattato
-                FileScrivi.WriteLine(ArchivioCompattato)
+                FileScrivi.Write(ArchivioCompattato & vbCrLf)
                 XDP = XDP + "<LINEA>" + ArchivioCompattato + vbCrLf
             End If
         Next
@@ -210,12 +210,12 @@ errore:
         Dim L As Long
         Dim ArchivioCompattato As String
         Dim FileScrivi As System.IO.StreamWriter
-        FileScrivi = My.Computer.FileSystem.OpenTextFileWriter(Configura.CartellaLavoro + "\Sette.TXT", False, System.Text.Encoding.ASCII)
+        FileScrivi = My.Computer.FileSystem.OpenTextFileWriter(Configura.CartellaLavoro + "\SETTE.TXT", False, System.Text.Encoding.ASCII)
         For L = 0 To SetteTot - 1
             If ArchivioEntita.ContornoSette(L).Eliminato = 0 Then
                 CompattaSette(L)
                 ArchivioCompattato = Configura.ArchivioCompattato
-                FileScrivi.WriteLine(ArchivioCompattato)
+                FileScrivi.Write(ArchivioCompattato & vbCrLf)
                 XDP = XDP + "<SETTE>" + ArchivioCompattato + vbCrLf
             End If
         Next
@@ -243,7 +243,7 @@ errore:
             If ArchivioEntita.Polilinea(P).Eliminato = 0 Then
                 CompattaPolilinea(P)
                 ArchivioCompattato = Configura.ArchivioCompattato
-                FileScrivi.WriteLine(ArchivioCompattato)
+                FileScrivi.Write(ArchivioCompattato & vbCrLf)
                 XDP = XDP + "<POLILINEA>" + ArchivioCompattato + vbCrLf
             End If
         Next
@@ -268,7 +268,7 @@ errore:
         LineaZoom = CentroX.ToString + "|" + CentroY.ToString + "|" + Scala.ToString + "|"
         LineaZoom = Replace(LineaZoom, ",", ".")
         XDP = XDP + "<ZOOM>" + Replace(LineaZoom, "|", ",") + vbCrLf
-        FileZoom = Configura.CartellaLavoro + "\Zoom.TXT"
+        FileZoom = Configura.CartellaLavoro + "\zoom.TXT"
         My.Computer.FileSystem.WriteAllText(FileZoom, LineaZoom, False, System.Text.Encoding.ASCII)
     End Sub
     'SALVO INFO GENERALI
