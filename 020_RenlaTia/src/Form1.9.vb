@@ -91,7 +91,7 @@ Partial Public Class Form1
     Private Sub MappeInDXFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MappeInDXFToolStripMenuItem.Click
         Dim Scelta As New OpenFileDialog With {.Filter = "File DXF (*.DXF)|*.DXF"}
         If Scelta.ShowDialog() <> DialogResult.OK Then Exit Sub
-        FileRemoto = UCase(Scelta.FileName)
+        FileRemoto = Scelta.FileName
         DXFIN.PolilineedaDaDX()
         DXFIN.Dispose()
         ZoomTuttoSiNo = 1
