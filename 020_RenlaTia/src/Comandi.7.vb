@@ -25,9 +25,9 @@ Partial Module Comandi
         '------------------------------------------------------------------
         With RoutineComuni.Configura
             ' Dir returns "" when a file is absent, so both files must exist or nothing happens.
-            If Dir(.CartellaLavoro & "\" & "Estratto.EMP") <> "" And Dir(.CartellaLavoro & "\" & "Estratto.PNG") <> "" Then
-                FileCopy(.CartellaLavoro & "\" & "Estratto.EMP", JalraTro.CartellaJalraTro & "\temp\" & "ESTRATTO.EMP")
-                FileCopy(.CartellaLavoro & "\" & "Estratto.PNG", JalraTro.CartellaJalraTro & "\temp\" & "ESTRATTO.PNG")
+            If Dir(.CartellaLavoro & "\" & "ESTRATTO.EMP") <> "" And Dir(.CartellaLavoro & "\" & "ESTRATTO.PNG") <> "" Then
+                FileCopy(.CartellaLavoro & "\" & "ESTRATTO.EMP", JalraTro.CartellaJalraTro & "\temp\" & "ESTRATTO.EMP")
+                FileCopy(.CartellaLavoro & "\" & "ESTRATTO.PNG", JalraTro.CartellaJalraTro & "\temp\" & "ESTRATTO.PNG")
                 Form5.Show()
                 Comando = JalraTro.CartellaJalraTro & "\temp\" & "ESTRATTO.EMP"
                 pid = Process.Start(Application.StartupPath & "\JalraTroMappa.EXE", Comando)
