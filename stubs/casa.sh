@@ -13,4 +13,8 @@ for n in archivi Archivi; do lega "$j" ARCHIVI "$n"; done
 for n in lavori Lavori; do lega "$j" LAVORI "$n"; done
 for n in ZipUnzip zipunzip; do lega "$j" ZIPUNZIP "$n"; done
 lega "$j/RISORSE" CFG cfg
+# Archives of 014 NorleTec (and 002's visure) that the code spells in several cases.
+mkdir -p "$j/ARCHIVI/PARTICELLE" "$j/ARCHIVI/VISURE" "$j/ARCHIVI/XML" "$j/ARCHIVI/DXF" "$j/ARCHIVI/LibrettiPDF"
+for n in Particelle particelle; do lega "$j/ARCHIVI" PARTICELLE "$n"; done
+lega "$j/ARCHIVI" VISURE Visure; lega "$j/ARCHIVI" XML xml; lega "$j/ARCHIVI" DXF dxf; lega "$j/ARCHIVI" LibrettiPDF librettipdf
 exit 0

@@ -1,4 +1,15 @@
 Public Class NorleTec014
+    ' Calls a form's own handler, Private as the designer wires it.
+    Private Sub Gestore(Modulo As Form, Nome As String, Argomenti As EventArgs)
+        Modulo.GetType().GetMethod(Nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Modulo, {Modulo, Argomenti})
+    End Sub
+
+    Private Const VisuraXML As String = "<?xml version=""1.0"" encoding=""UTF-8""?><Visura>" &
+        "<TitoloVisura Titolo=""VisuraPerImmobile"" Data=""2026-12-15"" Ora=""10.00""/>" &
+        "<IdentificativoDefinitivo Provincia=""RM"" Comune=""ROMA"" CodiceComune=""H501"" Foglio=""12"" ParticellaNum=""345""><Partita>77</Partita>" &
+        "<ClassamentoT Qualita=""SEMINATIVO"" Classe=""3"" SuperficieMQ=""1.234"" RedditoDominicaleEuro=""10,50"" RedditoAgrarioEuro=""5,20""/></IdentificativoDefinitivo>" &
+        "<Intestato><Nominativo>ROSSI MARIO</Nominativo><CF>RSSMRA70A01H501U</CF><DirittiReali Quota=""1/1"" Descrizione=""Proprieta'"" FineDiritto=""""/></Intestato></Visura>"
+
     <Fact>
     Sub TecniciElencaSenzaDoppioniESenzaSceltaAnnulla()
         NuovaCasa()
@@ -15,5 +26,52 @@ Public Class NorleTec014
         Dim T As New NorleTec.Tecnici
         ChiudendoDialoghi(Sub() T.ShowDialog())
         Assert.Equal(0, T.ListBox2.Items.Count)
+    End Sub
+
+    <Fact>
+    Sub ParticelleMostraSenzaDoppioniERiscriveLaRigaModificata()
+        NuovaCasa()
+        File.WriteAllText(CartellaJalraTro & "\ARCHIVI\PARTICELLE\PARTICELLE-RM-H501.txt", "6|PARTICELLA|1|01|PRATO|100|" & vbCrLf & "6|PARTICELLA|1|01|PRATO|100|" & vbCrLf & "6|PARTICELLA|2|02|BOSCO|200|" & vbCrLf)
+        Dim P As New NorleTec.Particelle
+        P.Show()
+        P.ListBox1.SelectedIndex = 0
+        Assert.Equal(2, P.ListBox2.Items.Count)
+        P.ListBox2.SelectedIndex = 1
+        P.TextBox1.Text = "6|PARTICELLA|2|02|VIGNETO|200|"
+        Gestore(P, "TextBox1_KeyDown", New KeyEventArgs(Keys.Enter))
+        P.Close()
+        Assert.Equal("6|PARTICELLA|1|01|PRATO|100|" & vbCrLf & "6|PARTICELLA|2|02|VIGNETO|200|" & vbCrLf, File.ReadAllText(CartellaJalraTro & "\ARCHIVI\PARTICELLE\PARTICELLE-RM-H501.txt"))
+    End Sub
+
+    <Fact>
+    Sub ParticelleImportaDaVisuraXMLECopiaPerFoglioElettronico()
+        Dim Cartella = NuovaCasa()
+        File.WriteAllText(Cartella & "\visura.xml", VisuraXML)
+        Dim P As New NorleTec.Particelle
+        P.Show()
+        ChiudendoDialoghi(Sub() P.ToolStripButton2.PerformClick(), File:={Cartella & "\visura.xml"})
+        Assert.Equal("6|PARTICELLA|345|03|SEMINATIVO  |1234|1234|10,50|5,20|SN|" & vbCrLf, File.ReadAllText(Cartella & "\ARCHIVI\PARTICELLE\PARTICELLE-RM-ROMA-00120-345.TXT"))
+        P.ListBox1.SelectedIndex = 0
+        ChiudendoDialoghi(Sub() P.ToolStripButton5.PerformClick())
+        P.Close()
+        Assert.Equal("6" & vbTab & "PARTICELLA" & vbTab & "345" & vbTab & "03" & vbTab & "SEMINATIVO  " & vbTab & "1234" & vbTab & "1234" & vbTab & "10" & vbTab & "50" & vbTab & "5" & vbTab & "20" & vbTab & "SN" & vbTab & vbCrLf, Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Sub DitteImportaDaEstrattiECopiaPerPregeo()
+        Dim Cartella = NuovaCasa()
+        Directory.CreateDirectory(Cartella & "\EST")
+        File.WriteAllText(Cartella & "\EST\H501_12.EMP", "0|ESTRATTO|X|H501|0012|" & vbCrLf & "6|DITTA|345|ROSSI MARIO, ROMA|RSSMRA70A01H501U|Proprieta' per 1/1|" & vbCrLf & "6|PARTICELLA|345|" & vbCrLf)
+        File.WriteAllText(Cartella & "\EST\AUTO.EMP", "0|AUTOALLESTITO|X|H501|0099|" & vbCrLf & "6|DITTA|1|BIANCHI|CF|P|" & vbCrLf)
+        Dim D As New NorleTec.Ditte
+        D.Show()
+        D.FolderBrowserDialog1.SelectedPath = Cartella & "\EST"
+        ChiudendoDialoghi(Sub() D.ToolStripButton2.PerformClick(), DialogResult.Cancel)
+        Assert.Equal({"DITTE-H501-0012.txt"}, D.ListBox1.Items.Cast(Of String).ToArray)
+        D.ListBox1.SelectedIndex = 0
+        D.ListBox2.SelectedIndex = 0
+        Dim Dialoghi = ChiudendoDialoghi(Sub() D.CopiaPerPregeoToolStripMenuItem.PerformClick())
+        D.Close()
+        Assert.Equal("ROSSI MARIO  ROMA CF RSSMRA70A01H501U Proprieta' per 1/1", Clipboard.GetText())
     End Sub
 End Class

@@ -48,12 +48,12 @@ Public Class AttiApprovazione
             End If
             If ss(UBound(ss)) = "PDF" Or ss(UBound(ss)) = "TXT" Then ' Allora dovrebbe essere un Censuario
                 S = Replace(S, ".PDF", ".TXT")
-                ss = Split(S, "\")
+                ss = Split(Replace(S, "/", "\"), "\")
                 ' Dir returns an empty string for a missing file, so the TXT and the PDF are each
                 ' copied only if present; FileCopy overwrites a same-named file in the archive.
                 If Dir(S) <> "" Then FileCopy(S, CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" + ss(UBound(ss)))
                 S = Replace(S, ".TXT", ".PDF")
-                ss = Split(S, "\")
+                ss = Split(Replace(S, "/", "\"), "\")
                 If Dir(S) <> "" Then FileCopy(S, CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" + ss(UBound(ss)))
                 ' Selecting the matching PDF name raises SelectedIndexChanged, which loads its
                 ' TXT; names are compared upper-cased because the list keeps their original case.

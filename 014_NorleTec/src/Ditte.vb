@@ -24,7 +24,7 @@ Public Class Ditte
 
         For Each Categoria As String In My.Computer.FileSystem.GetFiles(CartellaDitte)
             If InStr(UCase(Categoria), ".TXT") > 0 And InStr(Categoria, "DITTE-") > 0 Then
-                Dim NomeCat = Split(Categoria, "\")
+                Dim NomeCat = Split(Replace(Categoria, "/", "\"), "\")
                 If FileLen(Categoria) > 10 Then
                     ListBox1.Items.Add(NomeCat(UBound(NomeCat)))
                 End If

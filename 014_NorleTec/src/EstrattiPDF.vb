@@ -33,7 +33,7 @@ Public Class EstrattiPDF
             ' Names are stored uppercase, so the extension Select Case in the preview and the
             ' reselect after a drop both compare uppercase text.
             StringaTemp = UCase(foundFile)
-            Elenco = Split(StringaTemp, "\")
+            Elenco = Split(Replace(StringaTemp, "/", "\"), "\")
             ListBox1.Items.Add(Elenco(UBound(Elenco)))
         Next
     End Sub
@@ -175,7 +175,7 @@ Public Class EstrattiPDF
                     Exit Sub
                 End If
 
-                Elenco = Split(NomeAreaTemp, "\")
+                Elenco = Split(Replace(NomeAreaTemp, "/", "\"), "\")
                 FileCopy(NomeAreaTemp, DrivePregeoProg & "\fiducial\EstrattiPDF\" & Elenco(UBound(Elenco)))
 
                 Call AggiornaelencoEstratti()

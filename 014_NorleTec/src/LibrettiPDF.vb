@@ -18,7 +18,7 @@ Public Class LibrettiPDF
             ' Names are uppercased so that the sorted list and the case-insensitive matches after
             ' a drop stay consistent.
             MoF = UCase(MoF)
-            ArrayMoF = Split(MoF, "\") : Me.ListBox1.Items.Add(ArrayMoF(UBound(ArrayMoF)))
+            ArrayMoF = Split(Replace(MoF, "/", "\"), "\") : Me.ListBox1.Items.Add(ArrayMoF(UBound(ArrayMoF)))
         Next
     End Sub
 
@@ -140,7 +140,7 @@ Public Class LibrettiPDF
                 ' Documents that carry an update proposal are refused here.
                 If PDF_Proposta <> "" Then MsgBox("Il documento contiene una Proposta di Aggiornamento!" & vbCrLf & vbCrLf & "Archiviare in Modulistica PDF!") : Exit Sub
 
-                s = Split(MoF, "\")
+                s = Split(Replace(MoF, "/", "\"), "\")
                 ' Dropped and single-file imports keep their original name, and a copy with the
                 ' same name replaces the archived file.
                 FileCopy(MoF, CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & s(UBound(s)))
@@ -259,7 +259,7 @@ Public Class LibrettiPDF
             PDF_Modulistica = My.Computer.FileSystem.ReadAllText(PathFileSelezionato)
             EsplodiPDFPubblicoPregeo()
             If PDF_TempLibretto = "" Then MsgBox("Il documento non contiene Libretto delle Misure!") : Exit Sub
-            Dim arrNameFile = Split(PathFileSelezionato, "\")
+            Dim arrNameFile = Split(Replace(PathFileSelezionato, "/", "\"), "\")
             FileCopy(PathFileSelezionato, CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & arrNameFile(UBound(arrNameFile)))
         End If
         ' The list is refreshed even when the dialog is cancelled.

@@ -188,7 +188,7 @@ Public Class Modulistica
                     Exit Sub
                 End If
 
-                a = Split(ss, "\")
+                a = Split(Replace(ss, "/", "\"), "\")
                 FileCopy(ss, Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & a(UBound(a)))
                 AggiornaElencoFile()
 
@@ -250,7 +250,7 @@ Public Class Modulistica
                 MsgBox("Il documento non contiene Libretto delle Misure!")
                 Exit Sub
             Else
-                rifiutg = Split(rifi, "\")
+                rifiutg = Split(Replace(rifi, "/", "\"), "\")
                 FileCopy(rifi, Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & rifiutg(UBound(rifiutg)))
             End If
 

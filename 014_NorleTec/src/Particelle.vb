@@ -104,6 +104,8 @@ Public Class Particelle
         ListBox2.Items.Clear()
         For Each ff As String In My.Computer.FileSystem.GetFiles(CartellaParticelle)
             'ff è il percorso e il nome del file esistente 
+            ' Mono gives the path with "/"; the lines below look for "\".
+            ff = Replace(ff, "/", "\")
             If InStr(UCase(ff), ".TXT") > 0 And InStr(ff, "\PARTICELLE-") > 0 Then
 
                 nomefile = ff

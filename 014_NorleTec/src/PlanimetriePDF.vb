@@ -19,7 +19,7 @@ Public Class PlanimetriePDF
             If System.IO.Path.GetExtension(UCase(elemento)) = ".PDF" Then
                 ' Names are upper-cased, so the list shows and sorts them in capitals.
                 sFile = UCase(elemento)      'prende il file
-                vett = Split(sFile, "\")             'taglia il nome retrogrado al backslash
+                vett = Split(Replace(sFile, "/", "\"), "\")             'taglia il nome retrogrado al backslash
                 ListBox1.Items.Add(vett(UBound(vett)))  'aggiunge alla listbox
             End If    'trovato pdf
         Next elemento    'prossimo nome
