@@ -74,4 +74,38 @@ Public Class NorleTec014
         D.Close()
         Assert.Equal("ROSSI MARIO  ROMA CF RSSMRA70A01H501U Proprieta' per 1/1", Clipboard.GetText())
     End Sub
+
+    <Fact>
+    Sub AttiApprovazioneMostraIlCensuarioInTabella()
+        Dim Cartella = NuovaCasa()
+        Directory.CreateDirectory(Cartella & "\ARCHIVI\ApprovazioniTXT")
+        File.WriteAllText(Cartella & "\ARCHIVI\ApprovazioniTXT\ATTO.PDF", "%PDF-1.4")
+        File.WriteAllText(Cartella & "\ARCHIVI\ApprovazioniTXT\ATTO.TXT", "Frazionamento" & vbCrLf & "O 1 2 3 4 5 6 7" & vbCrLf & "Elenco lotti di nuova formazione" & vbCrLf & "O 9 9 9 9 9 9 9" & vbCrLf)
+        Dim A As New NorleTec.AttiApprovazione
+        A.Show()
+        A.ListBox1.SelectedIndex = 0
+        A.Close()
+        Assert.Equal({"Frazionamento", Replace("Operaz Princ Sub Provvi Defin ha a ca Natura Provvi Defin Qualità Classe Euro Euro Deduzioni", " ", vbTab), "O" & vbTab & "1" & vbTab & "2" & vbTab & vbTab & vbTab & "3" & vbTab & "4" & vbTab & "5" & vbTab & "6" & vbTab & vbTab & vbTab & "7"}, A.ListBox2.Items.Cast(Of String).ToArray)
+    End Sub
+
+    <Fact>
+    Sub EstrattiPDFImportaEMostraEMPePNG()
+        Dim Cartella = NuovaCasa()
+        File.WriteAllText(Cartella & "\MAPPA.PDF", "%PDF-1.4")
+        Directory.CreateDirectory(Cartella & "\ARCHIVI\EstrattiPDF")
+        File.WriteAllText(Cartella & "\ARCHIVI\EstrattiPDF\H501.EMP", "0|ESTRATTO|" & vbCrLf & "6|PARTICELLA|345|" & vbCrLf)
+        Dim E As New NorleTec.EstrattiPDF
+        E.Show()
+        Dim Dati As New DataObject(DataFormats.FileDrop, New String() {Cartella & "/MAPPA.PDF"})
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Gestore(E, "EstrattiPDF_DragDrop", New DragEventArgs(Dati, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)))
+        Assert.Contains(Dialoghi, Function(D) D.Contains("File copiato!"))
+        Assert.True(File.Exists(Cartella & "\ARCHIVI\EstrattiPDF\MAPPA.PDF"))
+        E.ListBox1.SelectedItem = "H501.EMP"
+        Assert.Equal({"0|ESTRATTO|", "6|PARTICELLA|345|"}, E.ListBox2.Items.Cast(Of String).ToArray)
+        Call New Bitmap(3, 2).Save(Cartella & "/ARCHIVI/EstrattiPDF/H501.PNG")
+        E.ToolStripButton6.PerformClick()
+        E.ListBox1.SelectedItem = "H501.PNG"
+        Assert.Equal(New Size(3, 2), E.PictureBox1.Image.Size)
+        E.Close()
+    End Sub
 End Class

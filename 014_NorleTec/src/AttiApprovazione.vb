@@ -79,6 +79,7 @@ Public Class AttiApprovazione
         P = CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\"
         Me.Text = P
         ListBox1.Items.Clear()
+        IO.Directory.CreateDirectory(P)
         For Each FileName As String In My.Computer.FileSystem.GetFiles(P)
             S = UCase(FileName)
             ' Only PDF files are listed, whatever the case of their extension; their TXT twins are
@@ -104,7 +105,7 @@ Public Class AttiApprovazione
         TIT = "Operaz Princ Sub Provvi Defin ha a ca Natura Provvi Defin Qualità Classe Euro Euro Deduzioni" + vbCrLf
         TIT2 = "Operaz Princ Sub Provvi Defin ha a ca Natura Codice Numero Qualità Classe Euro Euro Deduzioni" + vbCrLf
         If ListBox1.SelectedIndex < 0 Then Exit Sub
-        S22 = UCase(CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" & ListBox1.Items(ListBox1.SelectedIndex))
+        S22 = CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" & UCase(ListBox1.Items(ListBox1.SelectedIndex))
         If Dir(Path.ChangeExtension(S22, "TXT")) = "" Then
             If MsgBox("Il file " + vbCrLf + vbCrLf + Path.ChangeExtension(S22, "TXT") + vbCrLf + "Non è stato trovato!" + vbCrLf + "Vuoi generarlo dal corrispondente PDF?", vbCritical + vbYesNo + vbQuestion, "Generazione file TXT") = vbYes Then
                 S22 = Path.ChangeExtension(S22, ".PDF")
@@ -311,7 +312,7 @@ Public Class AttiApprovazione
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
         Dim S22 As String
         If ListBox1.SelectedIndex < 0 Then Exit Sub
-        S22 = UCase(CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" & ListBox1.Items(ListBox1.SelectedIndex))
+        S22 = CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" & UCase(ListBox1.Items(ListBox1.SelectedIndex))
         S22 = Path.ChangeExtension(S22, ".PDF")
         Dim pdf = Process.Start(S22)
         ' Blocks until the viewer exits, so the reload shows files changed meanwhile.

@@ -28,7 +28,7 @@ Public Class EstrattiPDF
         Me.Text = CartellaJalraTro & "\ARCHIVI\EstrattiPDF\"
         ' Cleared first so a refresh does not duplicate entries.
         ListBox1.Items.Clear()
-
+        IO.Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\EstrattiPDF\")
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(CartellaJalraTro & "\ARCHIVI\EstrattiPDF\")
             ' Names are stored uppercase, so the extension Select Case in the preview and the
             ' reselect after a drop both compare uppercase text.
@@ -53,7 +53,7 @@ Public Class EstrattiPDF
 
         If ListBox1.SelectedIndex < 0 Then Exit Sub
 
-        StringaTemp = UCase(CartellaJalraTro & "\ARCHIVI\EstrattiPDF\" & ListBox1.Items(ListBox1.SelectedIndex))
+        StringaTemp = CartellaJalraTro & "\ARCHIVI\EstrattiPDF\" & UCase(ListBox1.Items(ListBox1.SelectedIndex))
 
         ' The last piece after a dot is taken as the extension; a name with no dot matches no case
         ' and leaves the preview unchanged.
@@ -76,7 +76,7 @@ Public Class EstrattiPDF
                 PictureBox1.Height = WebBrowser1.Height
                 PictureBox1.Width = WebBrowser1.Width
                 PictureBox1.Visible = True
-                PictureBox1.Image = Bitmap.FromFile(NFile)
+                PictureBox1.Image = Bitmap.FromFile(Replace(NFile, "\", Path.DirectorySeparatorChar))
             Case "EMP"
                 ListBox2.Items.Clear()
                 WebBrowser1.Visible = False
@@ -162,7 +162,7 @@ Public Class EstrattiPDF
             Elenco = Split(NomeAreaTemp, ".")
             If Elenco(UBound(Elenco)) = "PDF" Then
 
-                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(NomeAreaTemp)
+                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(Replace(NomeAreaFatta, Chr(34), ""))
 
                 'AZZERO TUTTI I VALORI CHE POI POSSONO ESSERE SOVRASCRITTI
                 Call Pregeo.EsplodiPDFPubblicoPregeo()
@@ -176,7 +176,7 @@ Public Class EstrattiPDF
                 End If
 
                 Elenco = Split(Replace(NomeAreaTemp, "/", "\"), "\")
-                FileCopy(NomeAreaTemp, DrivePregeoProg & "\fiducial\EstrattiPDF\" & Elenco(UBound(Elenco)))
+                FileCopy(Replace(NomeAreaFatta, Chr(34), ""), CartellaJalraTro & "\ARCHIVI\EstrattiPDF\" & Elenco(UBound(Elenco)))
 
                 Call AggiornaelencoEstratti()
 
@@ -212,7 +212,7 @@ Public Class EstrattiPDF
 
         If ListBox1.SelectedIndex < 0 Then Exit Sub
 
-        StringaTemp = UCase(CartellaJalraTro & "\ARCHIVI\EstrattiPDF\" & ListBox1.Items(ListBox1.SelectedIndex))
+        StringaTemp = CartellaJalraTro & "\ARCHIVI\EstrattiPDF\" & UCase(ListBox1.Items(ListBox1.SelectedIndex))
 
         FormatoFile = Split(StringaTemp, ".")
         Select Case FormatoFile(UBound(FormatoFile))
@@ -252,7 +252,7 @@ Public Class EstrattiPDF
             'Leggo dagli appunti il formato immagine
             Immagine = Clipboard.GetImage
             PictureBox1.Image = Immagine
-            PictureBox1.Image.Save(FileLocale)
+            PictureBox1.Image.Save(Replace(FileLocale, "\", Path.DirectorySeparatorChar))
 
 
             Call AggiornaelencoEstratti()

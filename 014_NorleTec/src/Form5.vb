@@ -373,6 +373,7 @@ Public Class Form5
         Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\CMF\")
         Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\GEOJSON\")
         Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\XML\")
+        Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\P7M\")
         p7mDialog.Title = "Indica i file P7m da analizzare"
         p7mDialog.Filter = "Estratti P7m|*.P7m"
         p7mDialog.Multiselect = True

@@ -14,6 +14,7 @@ Public Class LibrettiPDF
     Sub AggiornaListaLibretti()
         Me.Text = CartellaJalraTro & "\ARCHIVI\LibrettiPDF\"
         Me.ListBox1.Items.Clear() : Dim ArrayMoF, SS
+        IO.Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\LibrettiPDF\")
         For Each MoF As String In My.Computer.FileSystem.GetFiles(CartellaJalraTro & "\ARCHIVI\LibrettiPDF\")
             ' Names are uppercased so that the sorted list and the case-insensitive matches after
             ' a drop stay consistent.

@@ -13,6 +13,7 @@ Public Class PlanimetriePDF
 
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()
+        IO.Directory.CreateDirectory(CartellaJalraTro + "\ARCHIVI\PlanimetriePDF\")
         For Each elemento As String In My.Computer.FileSystem.GetFiles(
             CartellaJalraTro + "\ARCHIVI\PlanimetriePDF\")
             'finche' elabora
