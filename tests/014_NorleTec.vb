@@ -108,4 +108,59 @@ Public Class NorleTec014
         Assert.Equal(New Size(3, 2), E.PictureBox1.Image.Size)
         E.Close()
     End Sub
+
+    <Fact>
+    Sub LibrettiElaboratiApreLaCartellaDelComandoEMostraIlLibretto()
+        Dim Cartella = NuovaCasa()
+        Directory.CreateDirectory(Cartella & "\LAVORI\2024")
+        File.WriteAllText(Cartella & "\LAVORI\2024\RILIEVO.DAT", "0|LIBRETTO|")
+        NorleTec.CartellaDaAprire = Cartella & "\LAVORI"
+        Dim L As New NorleTec.LibrettiElaborati
+        L.Show()
+        NorleTec.CartellaDaAprire = ""
+        L.ListBox1.SelectedIndex = 0
+        L.Close()
+        Assert.Equal("2024" & Path.DirectorySeparatorChar & "RILIEVO.DAT", L.ListBox1.Items(0))
+        Assert.Equal("0|LIBRETTO|", L.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Sub FusioneEStrattiArchiviaLEstrattoColSuoPNG()
+        Dim Cartella = NuovaCasa()
+        File.WriteAllText(Cartella & "\FUSIONE.EMP", "0|FUSIONE|")
+        File.WriteAllText(Cartella & "\FUSIONE.PNG", "")
+        Dim F As New NorleTec.FusioneEStratti
+        F.Show()
+        ChiudendoDialoghi(Sub() F.ToolStripButton2.PerformClick(), File:={Cartella & "/FUSIONE.EMP"})
+        F.ListBox1.SelectedItem = "FUSIONE.EMP"
+        F.Close()
+        Assert.Equal({"FUSIONE.EMP", "FUSIONE.PNG"}, F.ListBox1.Items.Cast(Of String).ToArray)
+        Assert.Equal("0|FUSIONE|", F.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Sub EsploraVisureArchiviaEMostraLaVisuraXML()
+        Dim Cartella = NuovaCasa()
+        File.WriteAllText(Cartella & "\visura.xml", VisuraXML)
+        Dim V As New NorleTec.EsploraVisure
+        V.Show()
+        ChiudendoDialoghi(Sub() V.ToolStripButton2.PerformClick(), File:={Cartella & "/visura.xml"})
+        V.ListBox1.SelectedIndex = 0
+        V.Close()
+        Assert.Equal({"VisuraPerImmobile_RM_H501_0012_345_2026-12-15.XML"}, V.ListBox1.Items.Cast(Of String).ToArray)
+        Assert.Contains("Particella   : 345", V.TextBox1.Text)
+        Assert.Contains("6|DITTA|345|ROSSI MARIO|RSSMRA70A01H501U|Proprieta' per 1/1|", File.ReadAllText(Cartella & "\ARCHIVI\DITTE\RM_H501_0012_345.TXT"))
+    End Sub
+
+    <Fact>
+    Sub FogliDXFArchiviaEMostraLIntestazione()
+        Dim Cartella = NuovaCasa()
+        File.WriteAllText(Cartella & "\F12.DXF", "999" & vbCrLf & "FOGLIO 12" & vbCrLf & "0" & vbCrLf & "SECTION" & vbCrLf)
+        Dim D As New NorleTec.FOGLIDXF
+        D.Show()
+        ChiudendoDialoghi(Sub() D.ToolStripButton2.PerformClick(), File:={Cartella & "/F12.DXF"})
+        D.ListBox1.SelectedIndex = 0
+        D.Close()
+        Assert.Equal("999" & vbCrLf & "FOGLIO 12" & vbCrLf & "0" & vbCrLf & "SECTION", D.TextBox1.Text)
+    End Sub
 End Class

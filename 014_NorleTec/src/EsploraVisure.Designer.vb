@@ -40,6 +40,7 @@ Partial Class EsploraVisure
         Me.ListBox1.Location = New System.Drawing.Point(12, 12)
         Me.ListBox1.Name = "ListBox1"
         Me.ListBox1.Size = New System.Drawing.Size(420, 436)
+        Me.ListBox1.Sorted = True
         Me.ListBox1.TabIndex = 0
         '
         'TextBox1
