@@ -163,4 +163,21 @@ Public Class NorleTec014
         D.Close()
         Assert.Equal("999" & vbCrLf & "FOGLIO 12" & vbCrLf & "0" & vbCrLf & "SECTION", D.TextBox1.Text)
     End Sub
+
+    ' A Pregeo form PDF carries its booklet, proposal and owners as tagged text.
+    Private Const ModelloPDF As String = "%PDF-1.4 [TAG1000]|0|15122026|1234|H501|0012||ROSSI MARIO|GEOMETRA|<nr>9|0||||10.00|TM|GPS|[/TAG]" &
+        "[TAG2000]|8|PROPOSTA|345|<nr>[/TAG][TAG4000]|9|ROSSI MARIO|<nr>9|VERDI ANNA|[/TAG]"
+
+    <Fact>
+    Sub LibrettiPDFImportaMostraEVerificaIlLibretto()
+        Dim Cartella = NuovaCasa()
+        File.WriteAllText(Cartella & "/libretto.pdf", Replace(ModelloPDF, "[TAG2000]|8|PROPOSTA|345|<nr>[/TAG]", ""))
+        Dim L As New NorleTec.LibrettiPDF
+        L.Show()
+        ChiudendoDialoghi(Sub() L.ImportaLibrettoSingoloToolStripMenuItem.PerformClick(), File:={Cartella & "/libretto.pdf"})
+        L.ListBox1.SelectedItem = "LIBRETTO.PDF"
+        L.Close()
+        Assert.Equal({"0|15122026|1234|H501|0012||ROSSI MARIO|GEOMETRA|", "9|0||||10.00|TM|GPS|"}, L.ListBox2.Items.Cast(Of String).ToArray)
+        Assert.Equal(File.ReadAllText(Cartella & "\TEMP\Report.TXT"), String.Join(vbCrLf, L.ListBox3.Items.Cast(Of String)))
+    End Sub
 End Class

@@ -54,9 +54,9 @@ Public Class LibrettiPDF
 
         LibrettoSplit.Libretto = PDF_TempLibretto
         VerificaLibrettoMisure()
-        ' report.TXT is read only after VerificaLibrettoMisure, and LibrettoSplit.Libretto must be
+        ' Report.TXT is read only after VerificaLibrettoMisure, and LibrettoSplit.Libretto must be
         ' set before that call.
-        Dim s = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\report.TXT")
+        Dim s = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\TEMP\Report.TXT")
         Righe = Split(s, vbCrLf)
         ListBox3.Items.Clear()
         ListBox3.Items.AddRange(Righe)
@@ -100,7 +100,7 @@ Public Class LibrettiPDF
         If PDF_TempLibretto = "" Then MsgBox("Il documento non contiene Libretto delle Misure!") : Exit Sub
         ' The ASCII encoding turns any non-ASCII character into "?".
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\Libretto.TXT", PDF_TempLibretto, False, System.Text.Encoding.ASCII)
-        Dim Processo = Process.Start("NOTEPAD.EXE", CartellaJalraTro & "\temp\libretto.TXT")
+        Dim Processo = Process.Start("NOTEPAD.EXE", CartellaJalraTro & "\temp\Libretto.TXT")
     End Sub
 
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
@@ -185,7 +185,7 @@ Public Class LibrettiPDF
     End Sub
 
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3.Click
-        Dim PathFile As String = CartellaJalraTro & "\temp\report.TXT"
+        Dim PathFile As String = CartellaJalraTro & "\TEMP\Report.TXT"
         Process.Start(PathFile)
     End Sub
 
@@ -256,12 +256,12 @@ Public Class LibrettiPDF
         ' Visualizza la finestra di dialogo e controlla il risultato
         If dialog.ShowDialog() = DialogResult.OK Then
             Me.Refresh()
-            Dim PathFileSelezionato = UCase(dialog.FileName) ' memorizza il PATH & Nome del file selezionato
+            Dim PathFileSelezionato = dialog.FileName ' memorizza il PATH & Nome del file selezionato
             PDF_Modulistica = My.Computer.FileSystem.ReadAllText(PathFileSelezionato)
             EsplodiPDFPubblicoPregeo()
             If PDF_TempLibretto = "" Then MsgBox("Il documento non contiene Libretto delle Misure!") : Exit Sub
             Dim arrNameFile = Split(Replace(PathFileSelezionato, "/", "\"), "\")
-            FileCopy(PathFileSelezionato, CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & arrNameFile(UBound(arrNameFile)))
+            FileCopy(PathFileSelezionato, CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & UCase(arrNameFile(UBound(arrNameFile))))
         End If
         ' The list is refreshed even when the dialog is cancelled.
         AggiornaListaLibretti()

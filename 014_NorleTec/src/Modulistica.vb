@@ -60,7 +60,7 @@ Public Class Modulistica
 
         'ADD ALLA LISTBOX
         VerificaLibrettoMisure()
-        Dim StringaLetta As String = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\report.TXT")
+        Dim StringaLetta As String = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\TEMP\Report.TXT")
 
 
         a = Split(StringaLetta, vbCrLf)
@@ -520,7 +520,7 @@ Public Class Modulistica
     End Sub
 
     Private Sub ListBox6_Click(sender As Object, e As EventArgs) Handles ListBox6.Click
-        System.Diagnostics.Process.Start(CartellaJalraTro & "\temp\REPORT.TXT")
+        System.Diagnostics.Process.Start(CartellaJalraTro & "\TEMP\Report.TXT")
 
     End Sub
 End Class
