@@ -166,7 +166,7 @@ Public Class NorleTec014
 
     ' A Pregeo form PDF carries its booklet, proposal and owners as tagged text.
     Private Const ModelloPDF As String = "%PDF-1.4 [TAG1000]|0|15122026|1234|H501|0012||ROSSI MARIO|GEOMETRA|<nr>9|0||||10.00|TM|GPS|[/TAG]" &
-        "[TAG2000]|8|PROPOSTA|345|<nr>[/TAG][TAG4000]|9|ROSSI MARIO|<nr>9|VERDI ANNA|[/TAG]"
+        "[TAG2000]|6|PARTICELLA|345|03|SEMINATIVO|<nr>6|DITTA|345|ROSSI MARIO|RSSMRA70A01H501U|<nr>6|ESTRATTO DI MAPPA AGGIORNATO|<nr>6|PARTICELLA|U|346|[/TAG]"
 
     <Fact>
     Sub LibrettiPDFImportaMostraEVerificaIlLibretto()
@@ -179,5 +179,40 @@ Public Class NorleTec014
         L.Close()
         Assert.Equal({"0|15122026|1234|H501|0012||ROSSI MARIO|GEOMETRA|", "9|0||||10.00|TM|GPS|"}, L.ListBox2.Items.Cast(Of String).ToArray)
         Assert.Equal(File.ReadAllText(Cartella & "\TEMP\Report.TXT"), String.Join(vbCrLf, L.ListBox3.Items.Cast(Of String)))
+    End Sub
+
+    ' Modulistica keeps the forms in Fiducial's folder c:\fiducial\modulistica, a folder of the working folder here.
+    Private Function CartellaModulistica() As String
+        Dim Cartella = NuovaCasa()
+        Environment.CurrentDirectory = Cartella
+        Directory.CreateDirectory("c:/fiducial/modulistica")
+        Pregeo.DrivePregeoProg = "c:"
+        File.WriteAllText("c:/fiducial/modulistica/MODULO.PDF", ModelloPDF)
+        Return Cartella
+    End Function
+
+    <Fact>
+    Sub ModulisticaMostraLibrettoPropostaERapporto()
+        Dim Cartella = CartellaModulistica()
+        Dim M As New NorleTec.Modulistica
+        M.Show()
+        M.ListBox1.SelectedIndex = 0
+        M.Close()
+        Assert.Equal({"0|15122026|1234|H501|0012||ROSSI MARIO|GEOMETRA|", "9|0||||10.00|TM|GPS|"}, M.ListBox2.Items.Cast(Of String).ToArray)
+        Assert.Equal({"6|PARTICELLA|345|03|SEMINATIVO|", "6|DITTA|345|ROSSI MARIO|RSSMRA70A01H501U|"}, M.ListBox4.Items.Cast(Of String).ToArray)
+        Assert.Equal({"6|ESTRATTO DI MAPPA AGGIORNATO", "6|PARTICELLA|U|346|"}, M.ListBox5.Items.Cast(Of String).ToArray)
+        Assert.Equal(File.ReadAllText(Cartella & "\TEMP\Report.TXT"), String.Join(vbCrLf, M.ListBox6.Items.Cast(Of String)))
+    End Sub
+
+    <Fact>
+    Sub ModulisticaArchiviaDitteEParticelle()
+        Dim Cartella = CartellaModulistica()
+        Dim M As New NorleTec.Modulistica
+        M.Show()
+        ChiudendoDialoghi(Sub() M.TutteLeDitteCheTroviToolStripMenuItem.PerformClick())
+        ChiudendoDialoghi(Sub() M.TutteLeParticelleCheTroviToolStripMenuItem.PerformClick())
+        M.Close()
+        Assert.Equal("6|DITTA|345|ROSSI MARIO|RSSMRA70A01H501U|" & vbCrLf, File.ReadAllText(Cartella & "\ARCHIVI\DITTE\DITTE--H501-00012-345.TXT"))
+        Assert.Equal("6|PARTICELLA|345|03|SEMINATIVO|" & vbCrLf & "6|PARTICELLA|U|346|" & vbCrLf, File.ReadAllText(Cartella & "\ARCHIVI\PARTICELLE\PARTICELLE--H501-00012-345.TXT"))
     End Sub
 End Class

@@ -360,6 +360,7 @@ Public Class Modulistica
     End Sub
 
     Private Sub ScriviArchivio(cartella As String, nome As String, testo As String)
+        Directory.CreateDirectory(cartella)
         Dim baseCompleta As String = Path.GetFullPath(cartella).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
         Dim percorso As String = Path.GetFullPath(Path.Combine(cartella, nome))
         If Not percorso.StartsWith(baseCompleta, StringComparison.OrdinalIgnoreCase) Then Exit Sub
