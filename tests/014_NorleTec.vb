@@ -29,6 +29,22 @@ Public Class NorleTec014
     End Sub
 
     <Fact>
+    Sub TecniciModificaCFENumeroConForm1()
+        NuovaCasa()
+        File.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", "ROSSI MARIO|GEOMETRA|RM||" & vbCrLf)
+        Dim T As New NorleTec.Tecnici
+        T.Show()
+        T.ListBox2.SelectedIndex = 0
+        Dim Dialoghi = ChiudendoDialoghi(Sub() T.ToolStripButton8.PerformClick(), DialogResult.Cancel)
+        Assert.Equal(-1, ContinuaSiNo)
+        Assert.Equal({"Modifica Codice Fiscale|Annulla|OK|Codice Fiscale"}, Dialoghi)
+        Dialoghi = ChiudendoDialoghi(Sub() T.ToolStripButton8.PerformClick())
+        T.Close()
+        Assert.Equal(2, Dialoghi.Count)
+        Assert.Equal("ROSSI MARIO|GEOMETRA|RM|-|-|" & vbCrLf, File.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT"))
+    End Sub
+
+    <Fact>
     Sub ParticelleMostraSenzaDoppioniERiscriveLaRigaModificata()
         NuovaCasa()
         File.WriteAllText(CartellaJalraTro & "\ARCHIVI\PARTICELLE\PARTICELLE-RM-H501.txt", "6|PARTICELLA|1|01|PRATO|100|" & vbCrLf & "6|PARTICELLA|1|01|PRATO|100|" & vbCrLf & "6|PARTICELLA|2|02|BOSCO|200|" & vbCrLf)
