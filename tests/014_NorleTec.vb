@@ -231,4 +231,56 @@ Public Class NorleTec014
         Assert.Equal("6|DITTA|345|ROSSI MARIO|RSSMRA70A01H501U|" & vbCrLf, File.ReadAllText(Cartella & "\ARCHIVI\DITTE\DITTE--H501-00012-345.TXT"))
         Assert.Equal("6|PARTICELLA|345|03|SEMINATIVO|" & vbCrLf & "6|PARTICELLA|U|346|" & vbCrLf, File.ReadAllText(Cartella & "\ARCHIVI\PARTICELLE\PARTICELLE--H501-00012-345.TXT"))
     End Sub
+
+    ' A one-page PDF with one text line for each of Righe.
+    Private Sub PDFConTesto(Nome As String, ParamArray Righe As String())
+        Dim Testo = "BT /F1 12 Tf 14 TL 72 712 Td " & String.Join(" T* ", Righe.Select(Function(R) "(" & R & ") Tj")) & " ET"
+        File.WriteAllText(Nome, "%PDF-1.4" & vbLf & "1 0 obj<</Type/Catalog/Pages 2 0 R>>endobj" & vbLf & "2 0 obj<</Type/Pages/Kids[3 0 R]/Count 1>>endobj" & vbLf &
+            "3 0 obj<</Type/Page/Parent 2 0 R/MediaBox[0 0 612 792]/Contents 4 0 R/Resources<</Font<</F1 5 0 R>>>>>>endobj" & vbLf &
+            "4 0 obj<</Length " & Testo.Length & ">>stream" & vbLf & Testo & vbLf & "endstream endobj" & vbLf &
+            "5 0 obj<</Type/Font/Subtype/Type1/BaseFont/Helvetica>>endobj" & vbLf & "trailer<</Root 1 0 R>>" & vbLf & "%%EOF" & vbLf)
+    End Sub
+
+    <Fact>
+    Sub PlanimetriePDFRaccoglieIDatiDalTesto()
+        Dim Cartella = NuovaCasa()
+        Directory.CreateDirectory(Cartella & "\ARCHIVI\PlanimetriePDF")
+        PDFConTesto(Cartella & "/ARCHIVI/PlanimetriePDF/PLANIMETRIA.PDF", "Data presentazione: 01/12/2026", "Comune di ROMA - Foglio: 12 - Particella: 345 - Subalterno: 2 > Piano T")
+        Dim P As New NorleTec.PlanimetriePDF
+        P.Show()
+        P.ListBox1.SelectedIndex = 0
+        P.Close()
+        Assert.Equal({"Data presentazione: 01/12/2026", "Comune di ROMA ", " Foglio: 12 ", " Particella: 345 ", " Subalterno: 2 "}, P.ListBox3.Items.Cast(Of String).ToArray)
+    End Sub
+
+    <Fact>
+    Sub VisurePDFMostraTestoETipoDiVisura()
+        Dim Cartella = NuovaCasa()
+        PDFConTesto(Cartella & "/ARCHIVI/VISURE/VISURA.PDF", "Visura per immobile", "Comune di ROMA")
+        Dim V As New NorleTec.VisurePDF
+        V.Show()
+        V.ListBox2.SelectedIndex = 0
+        V.Close()
+        Assert.Equal({"Visura per immobile"}, V.ListBox3.Items.Cast(Of String).ToArray)
+        Assert.Contains("Comune di ROMA", V.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Sub P7mImportaEArchiviaIlFoglioDXF()
+        Dim Cartella = NuovaCasa()
+        ' C:\P7M of the p7m tools is a folder of the working folder, under the spellings the code uses.
+        Environment.CurrentDirectory = Cartella
+        Directory.CreateDirectory("C:/P7M")
+        For Each Legame In {"C: c:", "P7M C:/P7m", "P7M C:/p7m"}
+            Process.Start("ln", "-s " & Legame).WaitForExit()
+        Next
+        File.WriteAllText("F12.DXF", String.Join(vbCrLf, {"999", "XXXXXXXXXXXH501", "0", "SECTION", "2", "PROV RM", "9", "00012000", "0", "ENDSEC"}) & vbCrLf)
+        Process.Start("openssl", "req -x509 -newkey ec -pkeyopt ec_paramgen_curve:prime256v1 -nodes -keyout k.pem -out c.pem -subj /CN=prova -days 1").WaitForExit()
+        Process.Start("openssl", "cms -sign -binary -nodetach -in F12.DXF -signer c.pem -inkey k.pem -outform DER -out F12.DXF.p7m").WaitForExit()
+        Dim F As New NorleTec.Form5
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Gestore(F, "Button18_Click", EventArgs.Empty), File:={Cartella & "/F12.DXF.p7m"})
+        Assert.True(File.Exists(Cartella & "\ARCHIVI\P7M\F12.DXF.p7m"))
+        Assert.Equal(File.ReadAllText("F12.DXF"), File.ReadAllText(Cartella & "\ARCHIVI\DXF\RM_H501_00012000.DXF"))
+        Assert.Contains(Dialoghi, Function(D) D.Contains("RM_H501_00012000.DXF"))
+    End Sub
 End Class
