@@ -260,7 +260,8 @@ Public Class NorleTec014
         Dim V As New NorleTec.VisurePDF
         V.Show()
         V.ListBox2.SelectedIndex = 0
-        V.Close()
+        V.ToolStripButton3.PerformClick()
+        Assert.True(V.IsDisposed)
         Assert.Equal({"Visura per immobile"}, V.ListBox3.Items.Cast(Of String).ToArray)
         Assert.Contains("Comune di ROMA", V.TextBox1.Text)
     End Sub
