@@ -44,6 +44,41 @@ Public Class NorleTec014
         Assert.Equal("ROSSI MARIO|GEOMETRA|RM|-|-|" & vbCrLf, File.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT"))
     End Sub
 
+    ' Pregeo keeps its settings in pregeo.ini of the Windows folder, here the test's folder.
+    Private Function CasaConPregeo() As String
+        Dim Cartella = NuovaCasa()
+        Environment.CurrentDirectory = Cartella
+        Pregeo.PercorsoWindows = Cartella
+        PregeoINI = "[DATI REDATTORE]" & vbCrLf & "sigla prov.=RM" & vbCrLf & "nome=MARIO" & vbCrLf & "cognome=ROSSI" & vbCrLf & "qualifica=GEOMETRA" & vbCrLf & "provincia=ROMA" & vbCrLf & "codc=RSSMRA70A01H501U" & vbCrLf & "numero=1234" & vbCrLf
+        File.WriteAllText(Cartella & "/pregeo.ini", PregeoINI)
+        Return Cartella
+    End Function
+
+    <Fact>
+    Sub TecniciCaricaIlTecnicoDaPregeoINI()
+        CasaConPregeo()
+        Dim T As New NorleTec.Tecnici
+        T.Show()
+        ChiudendoDialoghi(Sub() T.ToolStripButton5.PerformClick())
+        T.Close()
+        Assert.Equal({"ROSSI MARIO|GEOMETRA|ROMA|RSSMRA70A01H501U|1234|RM|||"}, T.ListBox2.Items.Cast(Of String).ToArray)
+    End Sub
+
+    <Fact>
+    Sub TecniciImpostaIlTecnicoInPregeoINI()
+        Dim Cartella = CasaConPregeo()
+        Directory.CreateDirectory("c:/pregeo/exe")
+        File.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", "VERDI ANNA LUISA|INGEGNERE|MILANO|VRDNNA80A41F205X|55|MI|" & vbCrLf)
+        Dim T As New NorleTec.Tecnici
+        T.Show()
+        T.ListBox2.SelectedIndex = 0
+        T.ToolStripButton7.PerformClick()
+        T.Close()
+        Assert.Equal(1, ContinuaSiNo)
+        Dim Ini = File.ReadAllText(Cartella & "/pregeo.ini")
+        Assert.Contains("nome=ANNA LUISA" & vbCrLf & "cognome=VERDI" & vbCrLf & "qualifica=INGEGNERE" & vbCrLf & "provincia=MILANO", Ini)
+    End Sub
+
     <Fact>
     Sub ParticelleMostraSenzaDoppioniERiscriveLaRigaModificata()
         NuovaCasa()
@@ -89,6 +124,20 @@ Public Class NorleTec014
         Dim Dialoghi = ChiudendoDialoghi(Sub() D.CopiaPerPregeoToolStripMenuItem.PerformClick())
         D.Close()
         Assert.Equal("ROSSI MARIO  ROMA CF RSSMRA70A01H501U Proprieta' per 1/1", Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Sub DitteModificaDirettaRiscriveLArchivioSenzaDoppioni()
+        Dim Cartella = NuovaCasa()
+        Directory.CreateDirectory(Cartella & "\ARCHIVI\DITTE")
+        File.WriteAllText(Cartella & "\ARCHIVI\DITTE\DITTE-H501-0012.txt", "6|DITTA|345|ROSSI|CF|P|" & vbCrLf & "6|DITTA|345|ROSSI|CF|P|" & vbCrLf & "6|DITTA|346|VERDI|CF|P|" & vbCrLf)
+        Dim D As New NorleTec.Ditte
+        D.Show()
+        D.ListBox1.SelectedIndex = 0
+        D.ToolStripButton5.PerformClick()
+        D.Close()
+        Assert.Equal("6|DITTA|345|ROSSI|CF|P|" & vbCrLf & "6|DITTA|346|VERDI|CF|P|" & vbCrLf, File.ReadAllText(Cartella & "\ARCHIVI\DITTE\DITTE-H501-0012.txt"))
+        Assert.Equal(2, D.ListBox2.Items.Count)
     End Sub
 
     <Fact>
