@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class Form9
     Inherits System.Windows.Forms.Form
 
-    Private Sub CopiaEstrattoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CopiaEstrattoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaEstrattoToolStripMenuItem.Click
         If ListBox1.SelectedIndex < 0 Then MsgBox("Seleziona un Estratto!") : Exit Sub
         Dim EstrattoX As String
         Dim semp As Object
@@ -20,7 +20,7 @@ Partial Public Class Form9
         Exit Sub
     End Sub
 
-    Private Sub IncollaEstrattiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub IncollaEstrattiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncollaEstrattiToolStripMenuItem.Click
 
         ' Releases the shown image before files in this folder are overwritten.
         If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
@@ -33,7 +33,7 @@ Partial Public Class Form9
 
     End Sub
 
-    Private Sub ArchiviaTuttoSuASEDMToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ArchiviaTuttoSuASEDMToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ArchiviaTuttoSuASEDMToolStripMenuItem.Click
 
         Dim I As Integer
         Dim stemp As String
@@ -114,7 +114,7 @@ Partial Public Class Form9
     End Sub
 
 
-    Private Sub RinominaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RinominaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RinominaToolStripMenuItem.Click
 
         If ListBox1.SelectedIndex < 0 Then MsgBox("Seleziona un Estratto!") : Exit Sub
 
@@ -151,7 +151,7 @@ Partial Public Class Form9
         AggiornaListon()
     End Sub
 
-    Private Sub RifareCopiaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RifareCopiaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RifareCopiaToolStripMenuItem.Click
 
         If Dir(CartellaJalraTroRISORSE & "\COPIA\*.*") <> "" Then
             ' The wildcard removes files only; subfolders of COPIA stay.
@@ -163,7 +163,7 @@ Partial Public Class Form9
 
     End Sub
 
-    Private Sub ZipCartellaCopiaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ZipCartellaCopiaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZipCartellaCopiaToolStripMenuItem.Click
         If Dir(CartellaJalraTroRISORSE & "\COPIA\*.*") = "" Then MsgBox("Non vi sono Estratti copiati!") : Exit Sub
         Dim savefiledialog1 As New SaveFileDialog
         Dim sZFilePath As String
@@ -194,14 +194,14 @@ Partial Public Class Form9
         MsgBox("Fatto!")
     End Sub
 
-    Private Sub ToolStripButton5_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton5_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
 
         ScattaUnaFoto()
 
     End Sub
 
 
-    Private Sub ELIMINAESTRATTOToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ELIMINAESTRATTOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ELIMINAESTRATTOToolStripMenuItem.Click
 
         Dim sPathIn As String
         Dim selitem As Integer
@@ -235,7 +235,7 @@ Partial Public Class Form9
 
     End Sub
 
-    Private Sub ToolStripButton8_Click_3(sender As Object, e As EventArgs)   '(IMPORTA ESTRATTO)
+    Private Sub ToolStripButton8_Click_3(sender As Object, e As EventArgs) Handles ToolStripButton8.Click   '(IMPORTA ESTRATTO)
 
         Dim ofAppl As OpenFileDialog = New OpenFileDialog()
         Dim sPathscActor As String
@@ -287,7 +287,7 @@ Partial Public Class Form9
 
         End If
 
-        AggiornaLista()
+        AggiornaListon()
 
         For I As Integer = 0 To ListBox1.Items.Count - 1
 
@@ -303,7 +303,7 @@ Partial Public Class Form9
         Next
     End Sub
 
-    Private Sub ToolStripButton1_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
 
         VerificaEstratto.ShowDialog()
 
@@ -325,13 +325,13 @@ Partial Public Class Form9
 
     End Sub
 
-    Private Sub ToolStripButton9_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         ModuloDaAttivare = "ASEDM.EXE"
         AttivaModulo()
         End
     End Sub
 
-    Private Sub ToolStripButton11_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton11_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
         TornaAGeomappa()
         End
 
