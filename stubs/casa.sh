@@ -13,4 +13,5 @@ for n in archivi Archivi; do lega "$j" ARCHIVI "$n"; done
 for n in lavori Lavori; do lega "$j" LAVORI "$n"; done
 for n in ZipUnzip zipunzip; do lega "$j" ZIPUNZIP "$n"; done
 lega "$j/RISORSE" CFG cfg
+lega "$j/ARCHIVI" DITTE ditte
 exit 0

@@ -37,9 +37,9 @@ Partial Public Class Form9
         ' Only the last dot-separated part is replaced, so names containing other dots keep them.
         StrFields(UBound(StrFields)) = "PNG"
         Dim filename As String
-        filename = UCase(Label1.Text) & "\" & Join(StrFields, ".")
+        filename = Label1.Text & "\" & Join(StrFields, ".")
         Dim MyImage As System.Drawing.Image
-        MyImage = System.Drawing.Image.FromFile(filename)
+        MyImage = System.Drawing.Image.FromStream(New MemoryStream(File.ReadAllBytes(filename)))
         ' The image goes on the clipboard before the external tool starts, and the form waits
         ' until that tool exits.
         Clipboard.SetImage(MyImage)

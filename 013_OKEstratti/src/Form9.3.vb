@@ -71,7 +71,7 @@ Partial Public Class Form9
             ' Dir returns "" when nothing matches, so an extract is skipped unless both its EMP
             ' and PNG exist.
             If Dir(Label1.Text & "\" & stemp & ".EMP") <> "" And Dir(Label1.Text & "\" & stemp & ".PNG") <> "" Then
-                sStringa5 = My.Computer.FileSystem.ReadAllText(Label1.Text & "\" & stemp & ".emp")
+                sStringa5 = My.Computer.FileSystem.ReadAllText(Label1.Text & "\" & stemp & ".EMP")
                 sVettATTR = Split(sStringa5, vbCrLf)
                 ' Archives only files whose first line has "|PUB|", has no "0|AUTOALLESTITO|", and
                 ' that have at least seven lines.
@@ -246,14 +246,15 @@ Partial Public Class Form9
         ofAppl.RestoreDirectory = False
 
         If ofAppl.ShowDialog() = DialogResult.OK Then
-            ' Upper-casing lets the extension match below whatever case the user typed.
-            sPathscActor = UCase(ofAppl.FileName)
+            ' The extension is upper-cased below, so it matches whatever case the user typed; the path keeps its
+            ' own case, which a case-sensitive file system needs.
+            sPathscActor = ofAppl.FileName
             sNomeP1 = UCase(ofAppl.SafeFileName)
 
             sPathscIN = Label1.Text & "\" & sNomeP1
 
             vETT = Split(sPathscActor, ".")
-            Select Case vETT(UBound(vETT))
+            Select Case UCase(vETT(UBound(vETT)))
                 Case Is = "EMP"
                     If UCase(sPathscActor) = UCase(sPathscIN) Then MsgBox("Impossibile copiare su se stessi!") : Exit Sub
                     FileCopy(sPathscActor, sPathscIN)
