@@ -48,6 +48,7 @@ Partial Public Class Form9
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()
         ListBox2.Visible = False
+        Label13.Text = "Provincia : "
         If IO.Directory.Exists(Label1.Text) Then
             For Each FilePNG In IO.Directory.GetFiles(Label1.Text)
                 If UCase(IO.Path.GetExtension(FilePNG)) = ".PNG" Then ListBox1.Items.Add(IO.Path.GetFileName(FilePNG))
