@@ -259,4 +259,35 @@ Public Class Estratti013
         Next
         Assert.Equal("JalraTroVisualizza.exe " & F.Label1.Text & "\" & Secondo & ".PNG", File.ReadAllLines(Registro).Last())
     End Sub
+
+    <Fact>
+    Sub ClicSullaCartellaNeScegliEAggiornaLElenco()
+        Dim F = Form9Su(Estratti())
+        File.Copy(Path.Combine(F.Label1.Text, Primo & ".PNG"), Path.Combine(F.Label1.Text, "TERZO.PNG"))
+        ChiudendoDialoghi(Sub() Clic(F.Label1))
+        Assert.Equal(3, F.ListBox1.Items.Count)
+    End Sub
+
+    <Fact>
+    Sub PregeoEstrattiApreLaCartellaDiPregeo()
+        Dim F = Form9Su(Estratti(), 1)
+        DrivePregeoProg = "c:"
+        F.PregeoEstrattiToolStripMenuItem.PerformClick()
+        Assert.Equal("C:\PREGEO\ESTRATTI", F.Label1.Text)
+        Assert.Empty(F.ListBox1.Items)
+    End Sub
+
+    <Fact>
+    Sub AttivaPregeoAvviaOKBackGeo()
+        Dim F = Form9Su(Estratti(), 1)
+        Dim Registro = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "StandIn.log")
+        Dim Prima = If(File.Exists(Registro), File.ReadAllLines(Registro).Length, 0)
+        PregeoSiNo = 1
+        F.AttivaPregeoToolStripMenuItem.PerformClick()
+        For Attesa = 1 To 50
+            If File.Exists(Registro) AndAlso File.ReadAllLines(Registro).Length > Prima Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Assert.StartsWith("OK_BackGeo.exe", File.ReadAllLines(Registro).Last())
+    End Sub
 End Class
