@@ -17,4 +17,5 @@ lega "$j/RISORSE" CFG cfg
 mkdir -p "$j/ARCHIVI/PARTICELLE" "$j/ARCHIVI/VISURE" "$j/ARCHIVI/XML" "$j/ARCHIVI/DXF" "$j/ARCHIVI/LibrettiPDF"
 for n in Particelle particelle; do lega "$j/ARCHIVI" PARTICELLE "$n"; done
 lega "$j/ARCHIVI" VISURE Visure; lega "$j/ARCHIVI" XML xml; lega "$j/ARCHIVI" DXF dxf; lega "$j/ARCHIVI" LibrettiPDF librettipdf
+mkdir -p "$j/ARCHIVI/DITTE"; lega "$j/ARCHIVI" DITTE ditte
 exit 0
