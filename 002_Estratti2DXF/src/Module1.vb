@@ -303,7 +303,7 @@ Module Module1
         ColoreLayer = "3"
         BloccatoSiNo = "0"
         AggiungiLayer()
-        NomeParticella = "VP"
+        NomeDelLayer = "VT"
         ColoreLayer = "6"
         BloccatoSiNo = "0"
         AggiungiLayer()

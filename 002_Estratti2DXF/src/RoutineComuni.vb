@@ -137,7 +137,7 @@ Module RoutineComuni
     Public Sub MostraVersione()
         Dim MSG As String
         Dim TestoArtefatto As String
-        Dim fileName As String = Application.StartupPath + "\" + Application.ProductName
+        Dim fileName As String = Application.ExecutablePath
         Dim fTime As DateTime = IO.File.GetCreationTime(fileName)
         Dim myFileVersionInfo As FileVersionInfo = _
                                 FileVersionInfo.GetVersionInfo(Path.Combine(New String() {
