@@ -8,8 +8,6 @@ Imports System.Text
 ''' of Wegis.ListaLayer, ListaEntita and ListaCase between the StartupPath templates.
 ''' </summary>
 Module ComandiEstratti
-    ''' <summary>Folder of the templates JalraTroMappa1/2/3.DXF and Mosaicatura2/3.DXF.</summary>
-    Public CartellaModelliDXF As String = Application.StartupPath
     ''' <summary>The DXF written by the last command.</summary>
     Public UltimoDXF As String = ""
 
@@ -98,18 +96,18 @@ Module ComandiEstratti
             End Using
         End If
         Dim Testo As New StringBuilder
-        Testo.Append(File.ReadAllText(CartellaModelliDXF & "\JalraTroMappa1.DXF"))
+        Testo.Append(File.ReadAllText(Application.StartupPath & "\JalraTroMappa1.DXF"))
         For Each Riga In Wegis.ListaLayer.Items
             Testo.Append(Riga & vbCrLf)
         Next
-        Testo.Append(File.ReadAllText(CartellaModelliDXF & If(Mosaico, "\Mosaicatura2.DXF", "\JalraTroMappa2.DXF")))
+        Testo.Append(File.ReadAllText(Application.StartupPath & If(Mosaico, "\Mosaicatura2.DXF", "\JalraTroMappa2.DXF")))
         For Each Riga In Wegis.ListaEntita.Items
             Testo.Append(Riga & vbCrLf)
         Next
         For Each Riga In Wegis.ListaCase.Items
             Testo.Append(Riga & vbCrLf)
         Next
-        Testo.Append(File.ReadAllText(CartellaModelliDXF & If(Mosaico, "\mosaicatura3.DXF", "\JalraTroMappa3.DXF")))
+        Testo.Append(File.ReadAllText(Application.StartupPath & If(Mosaico, "\mosaicatura3.DXF", "\JalraTroMappa3.DXF")))
         My.Computer.FileSystem.WriteAllText(NomeDXF, Testo.ToString, False, Encoding.ASCII)
         UltimoDXF = NomeDXF
         If ApreDXFSINO = 1 Then ApriDXF(NomeDXF)
