@@ -122,7 +122,7 @@ Module ComandiEstratti
     End Sub
 
     ''' <summary>Draws extract rows: 8| points (field 1 name, 2 north, 3 east), 7| parcels (points
-    ''' from field 2 to the code, then code|name|name|area|; "7|0|" rows go on) as polylines with
+    ''' from field 2 to the code, then code|name|name|area| or, in L rows, the code alone; "7|0|" rows go on) as polylines with
     ''' their names, and the dashed L rows.</summary>
     Public Sub DisegnaEstratto(Punti As String, PuntiL As String, Righe7 As String, RigheL As String)
         Dim Coordinate As New Dictionary(Of String, Double())
@@ -164,8 +164,8 @@ Module ComandiEstratti
                 Dim Coda = Mid(Testa, InStrRev(Testa, "#") + 1)
                 Unite(Unite.Count - 1) = Mid(Testa, 1, InStrRev(Testa, "#")) & Join(Campi.Skip(2).Take(UBound(Campi) - 3).ToArray, "|") & "|" & Coda
             Else
-                ' Points, then "#" and the tail code|name|name|area|.
-                Dim Quanti = Math.Max(UBound(Campi) - 6, 0)
+                ' Points, then "#" and the tail: code|name|name|area| for a parcel, the code alone for an L row.
+                Dim Quanti = UBound(Campi) - If(UBound(Campi) >= 6 AndAlso Not IsNumeric(Campi(UBound(Campi) - 4)), 6, 3)
                 Unite.Add(Join(Campi.Skip(2).Take(Quanti).ToArray, "|") & "|#" & Join(Campi.Skip(2 + Quanti).ToArray, "|"))
             End If
         Next
@@ -434,7 +434,7 @@ Module ComandiEstratti
     ''' <summary>INCOLLADAPDF: the image copied from a PDF is taken from the clipboard
     ''' (Trasparenzia) into JalraTro\temp\INCOLLADAPDF.PNG, then as VAXPNGDXF.</summary>
     Public Sub IncollaDaPDFaDXF()
-        If Not Clipboard.ContainsImage() Then
+        If Clipboard.GetImage() Is Nothing Then
             MsgBox("Negli Appunti non c'è nessuna immagine!")
             Exit Sub
         End If

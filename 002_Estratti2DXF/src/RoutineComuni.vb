@@ -255,10 +255,10 @@ Module RoutineComuni
     End Sub
 
     Public Sub RifareZipUnzip()
-        ' Windows paths are case-insensitive, so these spellings name the same folder. The result
-        ' is always an empty ZipUnzip folder.
-        If Directory.Exists(CartellaJalraTro + "\ZIPUNZIP") Then Directory.Delete(CartellaJalraTro + "\zipunzip", True)
-        Directory.CreateDirectory(CartellaJalraTro + "\ZipUnzip")
+        ' One spelling throughout, so that where names are case-sensitive the other spellings'
+        ' links (stubs/casa.sh) stay valid. The result is always an empty ZipUnzip folder.
+        If Directory.Exists(CartellaJalraTro + "\ZIPUNZIP") Then Directory.Delete(CartellaJalraTro + "\ZIPUNZIP", True)
+        Directory.CreateDirectory(CartellaJalraTro + "\ZIPUNZIP")
     End Sub
     Public Sub ScattaUnaFoto()
         ' The clipboard is cleared first, so after the key press it holds only the new window

@@ -1,0 +1,180 @@
+Imports System.IO.Compression
+
+' Tests of the commands of Estratti2DXF, called behind the licence check the way Wegis runs them.
+Public Class Estratti2DXF002
+    Private Lavoro As String
+
+    Sub New()
+        NuovaCasa()
+        Lavoro = Path.Combine(CartellaJalraTro, "LAVORI", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Lavoro)
+        CaricaConfigurazione()
+        ApreDXFSINO = 0 : ChiediNomeDXF = 0 : GeorefEstrattoTXTSiNo = 1 : VisualizzaContorno = 1 : MantieniTemporanei = 0
+    End Sub
+
+    Private Const EMP As String = "0|08012021|PROT|A001|00010|101|PD|" & vbCrLf &
+        "8|1|5000.000|1000.000|%|" & vbCrLf & "8|2|5000.000|1020.000|%|" & vbCrLf & "8|3|5020.000|1020.000|%|" & vbCrLf &
+        "8|4|5020.000|1000.000|%|" & vbCrLf & "8|5|5010.000|1010.000|L|" & vbCrLf & "8|PF01/0010/A001|5010.000|1015.000|" & vbCrLf &
+        "7|5|1|2|3|4|1|%|101|101|400|" & vbCrLf & "7|4|1|2|3|1|%|101+|101+|200|" & vbCrLf & "7|2|5|3|L|" & vbCrLf &
+        "6|INQUADRAMENTO|5100.000|900.000|0.5|0|0|0|" & vbCrLf
+
+    ''' <summary>The DXF as (group code, value) pairs.</summary>
+    Private Function LeggiDXF(Nome As String) As List(Of String())
+        Dim Righe = File.ReadAllLines(Nome)
+        Assert.Equal(0, Righe.Length Mod 2)
+        Return Enumerable.Range(0, Righe.Length \ 2).Select(Function(i) New String() {Trim(Righe(2 * i)), Righe(2 * i + 1)}).ToList
+    End Function
+
+    ''' <summary>How many entities of a type lie on a layer.</summary>
+    Private Function Quante(Coppie As List(Of String()), Tipo As String, Layer As String) As Integer
+        Dim Conta = 0
+        For i = 0 To Coppie.Count - 1
+            If Coppie(i)(0) = "0" And Coppie(i)(1) = Tipo Then
+                Dim j = i + 1
+                While Coppie(j)(0) <> "0" And Coppie(j)(0) <> "8" : j += 1 : End While
+                If Coppie(j)(0) = "8" And Coppie(j)(1) = Layer Then Conta += 1
+            End If
+        Next
+        Return Conta
+    End Function
+
+    <Fact>
+    Sub EstrattoEMPDiventaDXF()
+        Dim NomeEMP = Path.Combine(Lavoro, "RILIEVO.EMP")
+        File.WriteAllText(NomeEMP, EMP)
+        CreaImmagine1x1(NomeEMP)
+        EseguiComandoEstratti(NomeEMP)
+        Dim Coppie = LeggiDXF(Path.Combine(Lavoro, "RILIEVO.DXF"))
+        Assert.Equal({"9", "$ACADVER"}, Coppie(2))
+        Assert.Equal("AC1015", Coppie(3)(1))
+        Assert.Equal({"0", "EOF"}, Coppie.Last)
+        ' Every handle once; the writers' handles start at BE; the last canonical layer is there.
+        Dim Maniglie = Coppie.Where(Function(C) C(0) = "5" Or C(0) = "105").Select(Function(C) C(1)).ToList
+        Assert.Equal(Maniglie.Count, Maniglie.Distinct.Count)
+        Assert.Contains("BE", Maniglie)
+        Assert.Contains({"2", "VT"}, Coppie)
+        Assert.Equal(2, Quante(Coppie, "LWPOLYLINE", "ESTRATTO_L"))
+        Assert.Equal(1, Quante(Coppie, "LWPOLYLINE", "ESTRATTO_LT"))
+        Assert.Equal(4, Quante(Coppie, "POINT", "ESTRATTO_SP"))
+        Assert.Equal(1, Quante(Coppie, "POINT", "ESTRATTO_SF"))
+        Assert.Equal(1, Quante(Coppie, "POINT", "ESTRATTO_LS"))
+        Assert.Equal(1, Quante(Coppie, "TEXT", "ESTRATTO_IP"))
+        Assert.Equal(1, Quante(Coppie, "TEXT", "ESTRATTO_IF"))
+        Assert.Contains({"1", "PF01/0010/A001"}, Coppie)
+        ' The house goes to ListaCase, written after the other entities.
+        Assert.Equal(18 + 4 * 4, Estratti2DXF.My.MyProject.Forms.Wegis.ListaCase.Items.Count)
+        Assert.Equal({"900.000", "5100.000"}, File.ReadAllLines(Path.Combine(Lavoro, "RILIEVO.PGW")).Skip(4).ToArray)
+    End Sub
+
+    <Fact>
+    Sub CXF2WEGISFaEstrattoAutoallestitoEDXF()
+        Dim NomeCXF = Path.Combine(Lavoro, "A001_000100.CXF")
+        File.WriteAllLines(NomeCXF, {"MAPPA", "A001_000100", "SCALA ORIGINARIA", "2000",
+            "BORDO", "101", "1.0", "0", "1010", "1010", "1010", "1010", "0", "4", "1000", "1000", "1020", "1000", "1020", "1020", "1000", "1020",
+            "BORDO", "102", "1.0", "0", "1030", "1010", "1030", "1010", "1", "8", "4", "1020", "1000", "1040", "1000", "1040", "1020", "1020", "1020",
+            "1025", "1005", "1030", "1005", "1030", "1010", "1025", "1010",
+            "FIDUCIALE", "1", "PF", "1005", "1025", "1005", "1025", "EOF"})
+        SalvaLinkCXF(NomeCXF)
+        EseguiComandoEstratti("CXF2WEGIS")
+        Assert.False(File.Exists(CartellaJalraTro & "\LinkCXF.TXT"))
+        Dim Righe = File.ReadAllLines(Path.ChangeExtension(NomeCXF, "EMP"))
+        Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|", Righe(0))
+        Assert.Equal(6, Righe.Count(Function(R) R.StartsWith("8|") And R.EndsWith("|%|")))
+        Assert.Contains("8|PF01/0010/A001|1025.000|1005.000|", Righe)
+        Assert.Contains("7|4|1|2|3|4|%|101|101|400|", Righe)
+        Assert.Contains("7|4|2|5|6|3|%|102|102|400|", Righe)
+        Assert.Equal("6|INQUADRAMENTO|1020.000|1000.000|2000|0|0|0|", Righe.Last)
+        Assert.True(File.Exists(Path.ChangeExtension(NomeCXF, "PNG")))
+        Assert.Equal("A001,0001,101,102,", CXFDati.ComuneFiscale & "," & CXFDati.Foglio4 & "," & CXFDati.ParticelleEMP)
+        Dim Coppie = LeggiDXF(Path.ChangeExtension(NomeCXF, "DXF"))
+        Assert.Equal(2, Quante(Coppie, "LWPOLYLINE", "ESTRATTO_L"))
+        Assert.Contains({"1", "102"}, Coppie)
+    End Sub
+
+    <Fact>
+    Sub EstrattoZIPDiventaDXFAccantoAlloZIP()
+        Dim NomeZIP = Path.Combine(Lavoro, "ESTRATTO.ZIP")
+        Using Archivio = ZipFile.Open(NomeZIP, ZipArchiveMode.Create)
+            Using Scrivi As New StreamWriter(Archivio.CreateEntry("W123.EMP").Open())
+                Scrivi.Write(EMP)
+            End Using
+        End Using
+        EstrattoZIPaDXF(NomeZIP)
+        Assert.Equal(2, Quante(LeggiDXF(Path.Combine(Lavoro, "W123.DXF")), "LWPOLYLINE", "ESTRATTO_L"))
+        Assert.Empty(Directory.GetFiles(CartellaJalraTro & "\ZipUnzip"))
+    End Sub
+
+    <Fact>
+    Sub ModulisticaEPropostaDiventanoDXF()
+        Dim NomePDF = Path.Combine(Lavoro, "MODULO.PDF")
+        File.WriteAllText(NomePDF, "%PDF-1.4 [TAG1000]|0|15012021|PROT|A001|0001|101|ROSSI|GEOMETRA|PADOVA|<nr>9|5|10|20|1010|10.6|TF|S|" &
+            "<nr>6|ESTRATTO DI MAPPA|<nr>8|1|5000.000|1000.000|<nr>8|2|5000.000|1020.000|<nr>8|3|5020.000|1020.000|<nr>7|4|1|2|3|1|%|101|101|200|" &
+            "<nr>6|ESTRATTO DI MAPPA AGGIORNATO|<nr>8|4|5020.000|1000.000|<nr>7|4|1|3|4|1|%|102|102|200|[/TAG1000] [TAG3000]|CF|X|E123|[/TAG3000]")
+        File.WriteAllText(CartellaJalraTro & "\temp\MODULISTICADXF.TXT", NomePDF)
+        File.WriteAllText(CartellaJalraTro & "\temp\PROPOSTADXF.TXT", NomePDF)
+        EseguiComandoEstratti("MODULISTICADXF")
+        Dim Coppie = LeggiDXF(Path.Combine(Lavoro, "MODULO.DXF"))
+        Assert.Equal(1, Quante(Coppie, "LWPOLYLINE", "ESTRATTO_L"))
+        Assert.Contains({"1", "101"}, Coppie)
+        EseguiComandoEstratti("PROPOSTAMODULISTICADXF")
+        Coppie = LeggiDXF(Path.Combine(Lavoro, "MODULO_PROPOSTA.DXF"))
+        Assert.Contains({"1", "102"}, Coppie)
+        Assert.DoesNotContain({"1", "101"}, Coppie)
+    End Sub
+
+    <Fact>
+    Sub VAXPNGGeoreferenziaLaMappa()
+        Dim NomePNG = Path.Combine(Lavoro, "VAX.PNG")
+        Using Immagine As New Bitmap(200, 100)
+            Immagine.Save(NomePNG, Imaging.ImageFormat.Png)
+        End Using
+        DecoMappa.ParolaEst = "1000" : DecoMappa.ParolaNord = "5000" : DecoMappa.ScalaMappa = 0.5
+        Dim Dialoghi = ChiudendoDialoghi(Sub() VAXPNGaDXF(NomePNG))
+        Assert.Equal(3, Dialoghi.Count)
+        Assert.Equal({"0.5", "0.00000000000", "0.00000000000", "0.5", "1000.000", "5000.000"}, File.ReadAllLines(Path.ChangeExtension(NomePNG, "PGW")))
+        Dim Coppie = LeggiDXF(Path.ChangeExtension(NomePNG, "DXF"))
+        Assert.Equal(4, Quante(Coppie, "LINE", "CONTORNO"))
+        Assert.Contains({"11", "1100.0000000000000"}, Coppie)
+        Assert.Contains({"21", "4950.0000000000000"}, Coppie)
+    End Sub
+
+    <Fact>
+    Sub IncollaDaPDFSenzaImmagineNegliAppunti()
+        ' Mono's clipboard hands back no image (README), so only the refusal can be run here.
+        Clipboard.SetText("testo")
+        Dim Dialoghi = ChiudendoDialoghi(Sub() EseguiComandoEstratti("INCOLLADAPDF"))
+        Assert.Contains(Dialoghi, Function(D) D.Contains("nessuna immagine"))
+        Assert.False(File.Exists(CartellaJalraTro & "\temp\INCOLLADAPDF.DXF"))
+    End Sub
+
+    <Fact>
+    Sub PreferenzeScriveESTRATTI2DXF()
+        Dim NomeTXT = Application.StartupPath & "\ESTRATTI2DXF.TXT"
+        Dim Prima = If(File.Exists(NomeTXT), File.ReadAllText(NomeTXT), Nothing)
+        Try
+            File.Delete(NomeTXT)
+            Using Finestra As New Preferenze
+                Finestra.Show()
+                Finestra.CheckChiediNomeDXF.Checked = True
+                Finestra.CheckApreDXF.Checked = False
+                Finestra.NumeroPixel.Value = 7
+                Finestra.BottoneOK.PerformClick()
+            End Using
+            Assert.StartsWith("0|1|0|0|0|0|0|1|0|1|0|7|", File.ReadAllText(NomeTXT))
+            CaricaConfigurazione()
+            Assert.Equal(1, ChiediNomeDXF)
+        Finally
+            If Prima Is Nothing Then File.Delete(NomeTXT) Else File.WriteAllText(NomeTXT, Prima)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub PercorsoDXFLettoDalLink()
+        Dim NomeDXF = Path.Combine(Lavoro, "MAPPA.DXF")
+        File.WriteAllText(NomeDXF, "  0" & vbCrLf & "EOF" & vbCrLf)
+        SalvaLinkDXF(NomeDXF)
+        ChiudendoDialoghi(Sub() EseguiComandoEstratti("ALTRO.DXF"))
+        Assert.Equal(NomeDXF, UltimoDXF)
+        Assert.False(File.Exists(CartellaJalraTro & "\LinkDXF.TXT"))
+    End Sub
+End Class
