@@ -99,7 +99,7 @@ Public Class Estratti2DXF002
                 Scrivi.Write(EMP)
             End Using
         End Using
-        EstrattoZIPaDXF(NomeZIP)
+        ChiudendoDialoghi(Sub() EseguiComandoEstratti("ESTRATTOZIPTODXF"), File:={NomeZIP})
         Assert.Equal(2, Quante(LeggiDXF(Path.Combine(Lavoro, "W123.DXF")), "LWPOLYLINE", "ESTRATTO_L"))
         Assert.Empty(Directory.GetFiles(CartellaJalraTro & "\ZipUnzip"))
     End Sub
@@ -129,8 +129,8 @@ Public Class Estratti2DXF002
             Immagine.Save(NomePNG, Imaging.ImageFormat.Png)
         End Using
         DecoMappa.ParolaEst = "1000" : DecoMappa.ParolaNord = "5000" : DecoMappa.ScalaMappa = 0.5
-        Dim Dialoghi = ChiudendoDialoghi(Sub() VAXPNGaDXF(NomePNG))
-        Assert.Equal(3, Dialoghi.Count)
+        Dim Dialoghi = ChiudendoDialoghi(Sub() EseguiComandoEstratti("VAXPNGDXF"), File:={NomePNG})
+        Assert.Equal(4, Dialoghi.Count)
         Assert.Equal({"0.5", "0.00000000000", "0.00000000000", "0.5", "1000.000", "5000.000"}, File.ReadAllLines(Path.ChangeExtension(NomePNG, "PGW")))
         Dim Coppie = LeggiDXF(Path.ChangeExtension(NomePNG, "DXF"))
         Assert.Equal(4, Quante(Coppie, "LINE", "CONTORNO"))
