@@ -43,6 +43,8 @@ Public Class Estratti2DXF002
         Dim NomeEMP = Path.Combine(Lavoro, "RILIEVO.EMP")
         File.WriteAllText(NomeEMP, EMP)
         CreaImmagine1x1(NomeEMP)
+        File.WriteAllLines(Path.ChangeExtension(NomeEMP, "DXC"), {"P|100,5001.000,1001.000,0.000,RILIEVO_NP", "P|PF01/0010/A001,5010.000,1015.000,0.000,RILIEVO_PF",
+            "L|100,5001.000,1001.000,0.000|PF01/0010/A001,5010.000,1015.000,0.000,RILIEVO_MI"})
         EseguiComandoEstratti(NomeEMP)
         Dim Coppie = LeggiDXF(Path.Combine(Lavoro, "RILIEVO.DXF"))
         Assert.Equal({"9", "$ACADVER"}, Coppie(2))
@@ -61,6 +63,9 @@ Public Class Estratti2DXF002
         Assert.Equal(1, Quante(Coppie, "TEXT", "ESTRATTO_IP"))
         Assert.Equal(1, Quante(Coppie, "TEXT", "ESTRATTO_IF"))
         Assert.Contains({"1", "PF01/0010/A001"}, Coppie)
+        Assert.Equal(1, Quante(Coppie, "POINT", "RILIEVO_SP"))
+        Assert.Equal(1, Quante(Coppie, "POINT", "RILIEVO_SF"))
+        Assert.Equal(1, Quante(Coppie, "LINE", "RILIEVO_MI"))
         ' The house goes to ListaCase, written after the other entities.
         Assert.Equal(18 + 4 * 4, Estratti2DXF.My.MyProject.Forms.Wegis.ListaCase.Items.Count)
         Assert.Equal({"900.000", "5100.000"}, File.ReadAllLines(Path.Combine(Lavoro, "RILIEVO.PGW")).Skip(4).ToArray)

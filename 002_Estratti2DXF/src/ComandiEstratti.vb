@@ -214,7 +214,8 @@ Module ComandiEstratti
 #End Region
 
 #Region "Estratti EMP, ZIP, modulistica"
-    ''' <summary>ESTRATTOEMPTODXF and a .EMP path: the extract beside its PNG becomes NAME.DXF.</summary>
+    ''' <summary>ESTRATTOEMPTODXF and a .EMP path: the extract beside its PNG (and the survey of NAME.DXC, if
+    ''' there) becomes NAME.DXF.</summary>
     Public Sub EstrattoEMPaDXF(NomeEMP As String, Optional NomeDXF As String = "")
         If NomeDXF = "" Then NomeDXF = Path.ChangeExtension(NomeEMP, "DXF")
         If ComuniSplit Is Nothing Then CaricaComuni()
@@ -227,9 +228,38 @@ Module ComandiEstratti
             EsplodiEstratto()
             AzzeraDXF()
             DisegnaEstratto(.PuntiEstratto & .EstrattoPF8, .PuntiLEstratto, .Righe7Estratto, .RigheLEstratto)
+            If File.Exists(Path.ChangeExtension(NomeEMP, "DXC")) Then DisegnaRilievo(Path.ChangeExtension(NomeEMP, "DXC"))
             If GeorefEstrattoTXTSiNo = 1 And .EstrattoINQUADRAMENTO <> "" And File.Exists(.EstrattoNomePNG) Then EMPtoPGW(.EstrattoNomePNG, .EstrattoINQUADRAMENTO)
         End With
         ScriviDXF(NomeDXF)
+    End Sub
+
+    ''' <summary>The survey that OK_OmniaGeo writes beside RILIEVO.EMP (RILIEVO.DXC): "P|name,north,east,...,LAYER"
+    ''' points and "L|row|row,LAYER" lines on the RILIEVO_ layers.</summary>
+    Public Sub DisegnaRilievo(NomeDXC As String)
+        For Each Riga In File.ReadAllLines(NomeDXC)
+            Dim Pezzi = Split(Riga, "|")
+            If Pezzi(0) = "P" And UBound(Pezzi) = 1 Then
+                Dim Campi = Split(Pezzi(1), ",")
+                If UBound(Campi) < 3 Then Continue For
+                NomeDelLayer = Campi(UBound(Campi))
+                AggiungiLayer()
+                NomeDelLayer = Campi(UBound(Campi))
+                PartX = Val(Campi(2)) : PartY = Val(Campi(1))
+                AggiungiSimboliPunti()
+                NomeParticella = Campi(0)
+                AggiungiNumeriPunti()
+            ElseIf Pezzi(0) = "L" And UBound(Pezzi) = 2 Then
+                Dim Primo = Split(Pezzi(1), ","), Secondo = Split(Pezzi(2), ",")
+                If UBound(Primo) < 2 Or UBound(Secondo) < 3 Then Continue For
+                NomeDelLayer = Secondo(UBound(Secondo))
+                AggiungiLayer()
+                NomeDelLayer = Secondo(UBound(Secondo))
+                PartX = Val(Primo(2)) : PartY = Val(Primo(1)) : Partx2 = Val(Secondo(2)) : Party2 = Val(Secondo(1))
+                AggiungiLinee()
+            End If
+        Next
+        NomeParticella = "|"
     End Sub
 
     ''' <summary>ESTRATTOZIPTODXF: the ZIP is unpacked into JalraTro\ZipUnzip; each EMP in it
