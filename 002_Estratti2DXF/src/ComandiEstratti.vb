@@ -22,6 +22,10 @@ Module ComandiEstratti
                 If NomeFile = "" Then NomeFile = ScegliFileEstratti("Foglio CXF o P7M|*.CXF;*.cxf;*.P7M;*.p7m")
                 If NomeFile = "" Then Exit Sub
                 EliminaLinkCXF()
+                If Not File.Exists(NomeFile) Then
+                    MsgBox("Il file " & NomeFile & " non è stato trovato!")
+                    Exit Sub
+                End If
                 If UCase(Path.GetExtension(NomeFile)) = ".P7M" Then
                     P7MaDXF()
                 Else
