@@ -18,6 +18,36 @@ Public Class Estratti2DXF002
         "7|5|1|2|3|4|1|%|101|101|400|" & vbCrLf & "7|4|1|2|3|1|%|101+|101+|200|" & vbCrLf & "7|2|5|3|L|" & vbCrLf &
         "6|INQUADRAMENTO|5100.000|900.000|0.5|0|0|0|" & vbCrLf
 
+    Private Shared ReadOnly FoglioCXF As String() = {"MAPPA", "A001_000100", "SCALA ORIGINARIA", "2000",
+        "BORDO", "101", "1.0", "0", "1010", "1010", "1010", "1010", "0", "4", "1000", "1000", "1020", "1000", "1020", "1020", "1000", "1020",
+        "BORDO", "102", "1.0", "0", "1030", "1010", "1030", "1010", "1", "8", "4", "1020", "1000", "1040", "1000", "1040", "1020", "1020", "1020",
+        "1025", "1005", "1030", "1005", "1030", "1010", "1025", "1010",
+        "FIDUCIALE", "1", "PF", "1005", "1025", "1005", "1025", "EOF"}
+
+    ''' <summary>A PDF of some 72 x 36 point pages, each with one line drawn.</summary>
+    Private Function FilePDF(Pagine As Integer) As String
+        Dim Figli = String.Join(" ", Enumerable.Range(0, Pagine).Select(Function(i) (3 + i) & " 0 R"))
+        Dim Testo = "%PDF-1.1" & vbLf & "1 0 obj<</Type/Catalog/Pages 2 0 R>>endobj" & vbLf & "2 0 obj<</Type/Pages/Kids[" & Figli & "]/Count " & Pagine & ">>endobj" & vbLf
+        For i = 0 To Pagine - 1
+            Testo &= (3 + i) & " 0 obj<</Type/Page/Parent 2 0 R/MediaBox[0 0 72 36]/Contents " & (3 + Pagine) & " 0 R>>endobj" & vbLf
+        Next
+        Return Testo & (3 + Pagine) & " 0 obj<</Length 16>>stream" & vbLf & "0 0 m 72 36 l S" & vbLf & "endstream endobj" & vbLf & "trailer<</Root 1 0 R>>" & vbLf & "%%EOF" & vbLf
+    End Function
+
+    ''' <summary>Runs Azione with Lavoro as working folder, where the code's c:\docs and C:\P7M go
+    ''' (prepared as the run prepares the drive folders of the outside programs).</summary>
+    Private Sub InLavoro(Azione As Action)
+        Directory.CreateDirectory(Path.Combine(Lavoro, "c:", "docs"))
+        Directory.CreateDirectory(Path.Combine(Lavoro, "C:", "P7M"))
+        Dim Prima = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Lavoro
+        Try
+            Azione()
+        Finally
+            Environment.CurrentDirectory = Prima
+        End Try
+    End Sub
+
     ''' <summary>The DXF as (group code, value) pairs.</summary>
     Private Function LeggiDXF(Nome As String) As List(Of String())
         Dim Righe = File.ReadAllLines(Nome)
@@ -74,11 +104,7 @@ Public Class Estratti2DXF002
     <Fact>
     Sub CXF2WEGISFaEstrattoAutoallestitoEDXF()
         Dim NomeCXF = Path.Combine(Lavoro, "A001_000100.CXF")
-        File.WriteAllLines(NomeCXF, {"MAPPA", "A001_000100", "SCALA ORIGINARIA", "2000",
-            "BORDO", "101", "1.0", "0", "1010", "1010", "1010", "1010", "0", "4", "1000", "1000", "1020", "1000", "1020", "1020", "1000", "1020",
-            "BORDO", "102", "1.0", "0", "1030", "1010", "1030", "1010", "1", "8", "4", "1020", "1000", "1040", "1000", "1040", "1020", "1020", "1020",
-            "1025", "1005", "1030", "1005", "1030", "1010", "1025", "1010",
-            "FIDUCIALE", "1", "PF", "1005", "1025", "1005", "1025", "EOF"})
+        File.WriteAllLines(NomeCXF, FoglioCXF)
         SalvaLinkCXF(NomeCXF)
         EseguiComandoEstratti("CXF2WEGIS")
         Assert.False(File.Exists(CartellaJalraTro & "\LinkCXF.TXT"))
@@ -141,6 +167,51 @@ Public Class Estratti2DXF002
         Assert.Equal(4, Quante(Coppie, "LINE", "CONTORNO"))
         Assert.Contains({"11", "1100.0000000000000"}, Coppie)
         Assert.Contains({"21", "4950.0000000000000"}, Coppie)
+    End Sub
+
+    <Fact>
+    Sub VAXPDFPassaPerOK_pdftopng()
+        Dim NomePDF = Path.Combine(Lavoro, "Vax.pdf")
+        File.WriteAllText(NomePDF, FilePDF(1))
+        DecoMappa.ParolaEst = "1000" : DecoMappa.ParolaNord = "5000" : DecoMappa.ScalaMappa = 0.1
+        ChiudendoDialoghi(Sub() EseguiComandoEstratti("VAXPDFDXF"), File:={NomePDF})
+        Using Immagine As New Bitmap(Path.Combine(Lavoro, "Vax.PNG"))
+            Assert.Equal(300, Immagine.Width)
+        End Using
+        Assert.Contains({"11", "1030.0000000000000"}, LeggiDXF(Path.Combine(Lavoro, "Vax.DXF")))
+    End Sub
+
+    <Fact>
+    Sub VAXPDF2UnaMappaAPagina()
+        Dim NomePDF = Path.Combine(Lavoro, "Vax2.pdf")
+        File.WriteAllText(NomePDF, FilePDF(2))
+        DecoMappa.ParolaEst = "1000" : DecoMappa.ParolaNord = "5000" : DecoMappa.ScalaMappa = 0.1
+        Dim Dialoghi = InLavoro2(Sub() EseguiComandoEstratti("VAXPDF2DXF"), NomePDF)
+        Assert.Contains(Dialoghi, Function(D) D.Contains("OK_pdftopng-2.PNG"))
+        Assert.Equal(2, DecoMappa.MosaicatoSiNo)
+        For Each Pagina In {"Vax2_1", "Vax2_2"}
+            Assert.Equal(4, Quante(LeggiDXF(Path.Combine(Lavoro, Pagina & ".DXF")), "LINE", "CONTORNO"))
+        Next
+        Assert.Empty(Directory.GetFiles(Path.Combine(Lavoro, "c:", "docs")))
+    End Sub
+
+    Private Function InLavoro2(Azione As Action, Nome As String) As List(Of String)
+        Dim Dialoghi As List(Of String) = Nothing
+        InLavoro(Sub() Dialoghi = ChiudendoDialoghi(Azione, File:={Nome}))
+        Return Dialoghi
+    End Function
+
+    <Fact>
+    Sub P7MEstraeArchiviaEConverteIFogli()
+        File.WriteAllLines(Path.Combine(Lavoro, "A001_000100.CXF"), FoglioCXF)
+        For Each Comando In {"req -x509 -newkey rsa:2048 -nodes -keyout k.pem -out c.pem -subj /CN=prova -days 1",
+                             "cms -sign -binary -nodetach -in A001_000100.CXF -signer c.pem -inkey k.pem -outform DER -out A001_000100.CXF.p7m"}
+            Process.Start(New ProcessStartInfo("openssl", Comando) With {.WorkingDirectory = Lavoro, .UseShellExecute = False}).WaitForExit()
+        Next
+        File.Delete(Path.Combine(Lavoro, "A001_000100.CXF"))
+        InLavoro2(Sub() EseguiComandoEstratti("P7MTODXF"), Path.Combine(Lavoro, "A001_000100.CXF.p7m"))
+        Assert.Equal(FoglioCXF, File.ReadAllLines(CartellaJalraTro & "\ARCHIVI\CXF\A001_000100.CXF"))
+        Assert.Equal(2, Quante(LeggiDXF(CartellaJalraTro & "\ARCHIVI\DXF\A001_000100.DXF"), "LWPOLYLINE", "ESTRATTO_L"))
     End Sub
 
     <Fact>

@@ -27,7 +27,7 @@ Module ComandiEstratti
                     Exit Sub
                 End If
                 If UCase(Path.GetExtension(NomeFile)) = ".P7M" Then
-                    P7MaDXF()
+                    P7MaDXF({NomeFile})
                 Else
                     CXFaDXF(NomeFile)
                 End If
@@ -55,7 +55,9 @@ Module ComandiEstratti
             Case "INCOLLADAPDF"
                 IncollaDaPDFaDXF()
             Case "P7MTODXF"
-                P7MaDXF()
+                Using Scelta As New OpenFileDialog With {.Filter = "File firmati P7M|*.P7M;*.p7m", .Multiselect = True}
+                    If Scelta.ShowDialog() = DialogResult.OK Then P7MaDXF(Scelta.FileNames)
+                End Using
             Case Else
                 Select Case UCase(Path.GetExtension(Parola))
                     Case ".DXF"
@@ -403,11 +405,34 @@ Module ComandiEstratti
         Return Otto.ToString & Fiduciali.ToString & Sette.ToString
     End Function
 
-    ''' <summary>P7MTODXF (and a .P7M passed to CXF2WEGIS): P7mTOTUS extracts the signed sheets into
-    ''' ARCHIVI\CXF; each CXF there without its DXF in ARCHIVI\DXF is converted.</summary>
-    Public Sub P7MaDXF()
+    ''' <summary>P7MTODXF (and a .P7M passed to CXF2WEGIS): the signed files are copied into C:\P7M, where
+    ''' P7mTOTUS writes their content; the CXF and DXF found there are filed into ARCHIVI\CXF and ARCHIVI\DXF,
+    ''' and each CXF there without its DXF is converted into ARCHIVI\DXF.</summary>
+    ''' <summary>The names that Dir finds for Modello, sorted.</summary>
+    Private Function FileInCartella(Modello As String) As List(Of String)
+        Dim Nomi As New List(Of String)
+        Dim Nome = Dir(Modello)
+        While Nome <> ""
+            Nomi.Add(Nome)
+            Nome = Dir()
+        End While
+        Nomi.Sort()
+        Return Nomi
+    End Function
+
+    Public Sub P7MaDXF(NomiP7M As IEnumerable(Of String))
+        Directory.CreateDirectory("C:\P7M")
+        For Each NomeP7M In NomiP7M
+            File.Copy(NomeP7M, "C:\P7M\" & Path.GetFileName(NomeP7M), True)
+        Next
         EstraiTuttoDaP7M()
         If ContinuaSiNo <> 1 Then Exit Sub
+        For Each Estratto In FileInCartella("C:\P7M\*.*")
+            Select Case UCase(Path.GetExtension(Estratto))
+                Case ".CXF", ".DXF"
+                    File.Copy("C:\P7M\" & Estratto, CartellaJalraTro & "\ARCHIVI\" & Mid(UCase(Path.GetExtension(Estratto)), 2) & "\" & Estratto, True)
+            End Select
+        Next
         For Each NomeCXF In Directory.GetFiles(CartellaJalraTro & "\ARCHIVI\CXF").Where(Function(F) UCase(Path.GetExtension(F)) = ".CXF")
             Dim NomeDXF = CartellaJalraTro & "\ARCHIVI\DXF\" & Path.GetFileNameWithoutExtension(NomeCXF) & ".DXF"
             If Not File.Exists(NomeDXF) Then CXFaDXF(NomeCXF, NomeDXF)
@@ -445,21 +470,20 @@ Module ComandiEstratti
     ''' <summary>VAXPDFDXF: OK_pdftopng makes NAME.PNG beside the PDF, then as VAXPNGDXF.</summary>
     Public Sub VAXPDFaDXF(NomePDF As String)
         EStraiPNGDAPDF(NomePDF)
-        Dim NomePNG = UCase(Path.ChangeExtension(NomePDF, "PNG"))
+        Dim NomePNG = Path.ChangeExtension(NomePDF, "PNG")
         If File.Exists(NomePNG) Then VAXPNGaDXF(NomePNG)
     End Sub
 
     ''' <summary>VAXPDF2DXF: PDFtoIMG turns every page of the PDF into a PNG in c:\docs; each is
     ''' copied beside the PDF as NAME_n.PNG and georeferenced, a mosaic when more than one.</summary>
     Public Sub VAXPDF2aDXF(NomePDF As String)
-        Directory.CreateDirectory("c:\docs")
         PDFtoDXF(NomePDF)
         NumeroFileInCartella("c:\docs")
         Dim n As Integer = 0
-        For Each NomePNG In Directory.GetFiles("c:\docs", "*.PNG").OrderBy(Function(F) F)
+        For Each NomePNG In FileInCartella("c:\docs\*.PNG")
             n += 1
             Dim NomeNuovo = Path.Combine(Path.GetDirectoryName(NomePDF), Path.GetFileNameWithoutExtension(NomePDF) & "_" & n & ".PNG")
-            File.Copy(NomePNG, NomeNuovo, True)
+            File.Copy("c:\docs\" & NomePNG, NomeNuovo, True)
             VAXPNGaDXF(NomeNuovo, DecoMappa.MosaicatoSiNo > 1)
         Next
         If MantieniTemporanei <> 1 Then VuotaDocs()

@@ -148,7 +148,10 @@ Partial Module Pregeo
                                             System.Text.Encoding.ASCII)
         ' A 1x1 image is written next to the EMP file with the same base name.
         Dim TempImage As New Bitmap(1, 1)
-        TempImage.Save(Path.ChangeExtension(NomeCompletoEstrattoVuoto, "PNG"))
+        ' Written through a FileStream, which takes the backslash paths the way the file routines do.
+        Using Uscita As New FileStream(Path.ChangeExtension(NomeCompletoEstrattoVuoto, "PNG"), FileMode.Create)
+            TempImage.Save(Uscita, Imaging.ImageFormat.Png)
+        End Using
         TempImage.Dispose()
     End Sub
 

@@ -190,9 +190,9 @@ Module RoutineComuni
         NomeDelFile = NomeIntero1(UBound(NomeIntero1))
     End Sub
     Public Sub EStraiPNGDAPDF(ByRef NOmeFilePDF As String)
-        ' The whole path is uppercased, so the PNG written next to the PDF gets an uppercase name.
-        ' Only the last extension is replaced: "C:\X\MAPPA.PDF" becomes "C:\X\MAPPA.PNG".
-        Dim NOmeFilePDF0 = UCase(NOmeFilePDF)
+        ' The path keeps its case (names are case-sensitive outside Windows). Only the last
+        ' extension is replaced: "C:\X\Mappa.pdf" becomes "C:\X\Mappa.PNG".
+        Dim NOmeFilePDF0 = NOmeFilePDF
         Dim ECCEPNG As String = ""
         Dim ALTROPNG = NOmeFilePDF0
         Dim NOmeFilePDEF = NOmeFilePDF0
@@ -238,7 +238,7 @@ Module RoutineComuni
     ''' indexed image at FileLocale.
     ''' </summary>
     Public Sub MakeTrasparent()
-        Dim ImageOriginale As Bitmap = New Bitmap(FileRemoto)
+        Dim ImageOriginale As Bitmap = ImageFromFile(FileRemoto)
         Dim rect As New Rectangle(0, 0, ImageOriginale.Width, ImageOriginale.Height)
         ' The old output is removed first, so a failed save cannot leave a stale file for the
         ' caller's existence check.
@@ -250,7 +250,10 @@ Module RoutineComuni
         ' The source bitmap keeps its file open until disposed. Releasing it here frees FileRemoto
         ' for the next conversion.
         ImageOriginale.Dispose()
-        clonedBitmap.Save(FileLocale)
+        ' Written through a FileStream, which takes the backslash paths the way the file routines do.
+        Using Uscita As New FileStream(FileLocale, FileMode.Create)
+            clonedBitmap.Save(Uscita, Imaging.ImageFormat.Png)
+        End Using
         clonedBitmap.Dispose()
     End Sub
 
