@@ -33,6 +33,7 @@ Public Class Wegis
         Me.Cursor = Cursors.WaitCursor
         TestoEsito.Text = Parola & " ..."
         Application.DoEvents()
+        LibrettoSplit.EstrattoReport = ""
         EseguiComandoEstratti(Parola)
         Me.Cursor = Cursors.Default
         TestoEsito.Text = Parola & vbCrLf & If(UltimoDXF <> "", "DXF: " & UltimoDXF & vbCrLf & vbCrLf & LibrettoSplit.EstrattoReport, "")
