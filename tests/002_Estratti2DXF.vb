@@ -245,6 +245,12 @@ Public Class Estratti2DXF002
     End Sub
 
     <Fact>
+    Sub MostraVersioneLeggeIlProprioFile()
+        Dim Dialoghi = ChiudendoDialoghi(Sub() MostraVersione())
+        Assert.Contains(FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileVersion, Assert.Single(Dialoghi))
+    End Sub
+
+    <Fact>
     Sub PercorsoDXFLettoDalLink()
         Dim NomeDXF = Path.Combine(Lavoro, "MAPPA.DXF")
         File.WriteAllText(NomeDXF, "  0" & vbCrLf & "EOF" & vbCrLf)
