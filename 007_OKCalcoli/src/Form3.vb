@@ -73,7 +73,7 @@ Public Class Form3
 
 
             X1 = 0 : Y1 = Z1 + HS
-            X2 = DD1 : Y2 = Z3 + HP2
+            X2 = DD1 : Y2 = Z5 + HP2
             CARPO()
             Dinclinata2 = D : Verticale2 = AZ / Math.PI * 200
             ' Same row for the new point, whose azimuth is the base azimuth plus the triangle
@@ -217,7 +217,7 @@ Public Class Form3
         ' The whole list, not just the clicked line, overwrites lib.dat, the same temp file the
         ' other three lists use.
         My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\Lib.DAT")
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
     End Sub
 
     Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
@@ -230,7 +230,7 @@ Public Class Form3
             X1 = X1 & ListBox2.Items(X) & vbCrLf
         Next
         My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\Lib.DAT")
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
 
     End Sub
 
@@ -245,7 +245,7 @@ Public Class Form3
             X1 = X1 & ListBox3.Items(X) & vbCrLf
         Next
         My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\Lib.DAT")
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
 
     End Sub
 
@@ -253,11 +253,10 @@ Public Class Form3
         Dim Dati As String
 
         ' Dir returns an empty string when the file is absent, so a default set is written first
-        ' and the read below always finds a file. Windows paths ignore case, so .txt and .TXT are
-        ' the same file.
+        ' and the read below always finds a file.
         If Dir(JalraTro.CartellaJalraTro & "\risorse\Bilatera.txt") = "" Then
             Dati = "100|0.000|0.000|0.000|1.500|chiodo|101|10.000|10.000|10.000|2.000|chiodo|20|20|102|sf|2.000|-8.229|18.229|-8.229"
-            My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\risorse\Bilatera.TXT", Dati, False, System.Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\risorse\Bilatera.txt", Dati, False, System.Text.Encoding.ASCII)
         End If
         Dati = My.Computer.FileSystem.ReadAllText(JalraTro.CartellaJalraTro & "\risorse\Bilatera.txt")
         ' The file must hold at least 20 fields in the order Form3_Closing writes them; fewer
@@ -293,7 +292,7 @@ Public Class Form3
         Dim Dati As String = TextBox1.Text & "|" & TextBox2.Text & "|" & TextBox3.Text & "|" & TextBox4.Text & "|" & TextBox5.Text & "|" & TextBox6.Text & "|" & TextBox7.Text & "|" & TextBox8.Text & "|" & TextBox9.Text & "|" & TextBox10.Text & "|" & TextBox11.Text & "|" & TextBox12.Text & "|" & TextBox13.Text & "|" & TextBox14.Text & "|" & TextBox15.Text & "|" & TextBox16.Text & "|" & TextBox17.Text & "|" & TextBox18.Text & "|" & TextBox19.Text & "|" & TextBox20.Text
         ' ASCII encoding turns any character outside it into "?", so accented descriptions do not
         ' survive.
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\risorse\Bilatera.TXT", Dati, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\risorse\Bilatera.txt", Dati, False, System.Text.Encoding.ASCII)
 
     End Sub
 
@@ -400,7 +399,7 @@ Public Class Form3
             X1 = X1 & ListBox4.Items(X) & vbCrLf
         Next
         My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\Lib.DAT")
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
 
     End Sub
 
@@ -542,7 +541,7 @@ Public Class Form3
 
         My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\provviso.txt", NewLib1, False, System.Text.Encoding.ASCII)
         Dim Pippo As System.Diagnostics.Process
-        Pippo = System.Diagnostics.Process.Start(Application.StartupPath & "\OK_GEOLIBRETTI.EXE", JalraTro.CartellaJalraTro & "\PROVVISO.TXT")
+        Pippo = System.Diagnostics.Process.Start(Application.StartupPath & "\OK_GEOLIBRETTI.EXE", JalraTro.CartellaJalraTro & "\provviso.txt")
 
     End Sub
 

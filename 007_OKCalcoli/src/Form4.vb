@@ -225,9 +225,8 @@ NextRiga:
             testo = testo & ListBox2.Items(i) & vbNewLine
         Next i
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        ' Windows paths ignore case, so ".TXT" opens the file just written as ".txt". Notepad is
-        ' not waited for, so edits made there do not come back to the list.
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.TXT")
+        ' Notepad is not waited for, so edits made there do not come back to the list.
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         EditDatabase()
@@ -241,7 +240,7 @@ NextRiga:
         ' Only this editor waits for Notepad to close and then reloads ListBox1 from the edited
         ' file. Reloaded lines are not trimmed.
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.TXT")
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
         p.WaitForExit()
         ListBox1.Items.Clear()
         testo = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\tracciamento.txt")
@@ -260,7 +259,7 @@ NextRiga:
         Next i
         ' Only the point list is saved here, and Load reads it back as tracciamento.txt. Station
         ' and orientation are not written to Origine_tracciamento.txt.
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\Tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
         Me.Dispose()
     End Sub
 
@@ -315,7 +314,7 @@ NextRiga:
             testo = testo & ListBox4.Items(i) & vbNewLine
         Next i
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.TXT")
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
 
     Private Sub CSVTXTPENQDToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CSVTXTPENQDToolStripMenuItem.Click
@@ -370,7 +369,7 @@ NextRiga:
             testo = testo & ListBox5.Items(i) & vbNewLine
         Next i
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.TXT")
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
 
     Private Sub Label19_Click(sender As Object, e As EventArgs) Handles Label19.Click
@@ -381,10 +380,9 @@ NextRiga:
         For i = 0 To ListBox2.Items.Count - 1
             testo = testo & ListBox2.Items(i) & vbNewLine
         Next i
-        ' provviso.txt and PROVVISO.TXT are the same file. The companion program is started
-        ' without waiting, and each export overwrites this file.
+        ' The companion program is started without waiting, and each export overwrites this file.
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\provviso.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\PROVVISO.TXT")
+        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\provviso.txt")
     End Sub
 
     Private Sub Label20_Click(sender As Object, e As EventArgs) Handles Label20.Click
@@ -395,7 +393,7 @@ NextRiga:
             testo = testo & ListBox4.Items(i) & vbNewLine
         Next i
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\provviso.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\PROVVISO.TXT")
+        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\provviso.txt")
     End Sub
 
     Private Sub Label21_Click(sender As Object, e As EventArgs) Handles Label21.Click
@@ -406,7 +404,7 @@ NextRiga:
             testo = testo & ListBox5.Items(i) & vbNewLine
         Next i
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\provviso.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\PROVVISO.TXT")
+        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\provviso.txt")
     End Sub
 
     Private Sub LibrettoGPSDATToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LibrettoGPSDATToolStripMenuItem.Click
@@ -477,7 +475,7 @@ NextRiga:
             testo = testo & ListBox6.Items(i) & vbNewLine
         Next i
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\provviso.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\PROVVISO.TXT")
+        Dim p As Process = Process.Start(Application.StartupPath & "\JalraTroLibretti.exe", CartellaJalraTro & "\provviso.txt")
     End Sub
 
     Private Sub ListBox6_Click(sender As Object, e As EventArgs) Handles ListBox6.Click
@@ -487,7 +485,7 @@ NextRiga:
             testo = testo & ListBox6.Items(i) & vbNewLine
         Next i
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.TXT")
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged

@@ -41,7 +41,7 @@ Public Class Form5
         ' start East and North.
         Dim Parametri As String = "1.4500|230.0000|0.0236|0.5210|23.0000|10|5.2386|0.5239|1.4264||||1|"
 
-        If Dir(CartellaJalraTro & "\risorse\Puntiinarco.txt") = "" Then
+        If Dir(CartellaJalraTro & "\risorse\puntiinarco.txt") = "" Then
             My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\puntiinarco.txt", Parametri, False, System.Text.Encoding.ASCII)
         End If
         Parametri = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\risorse\puntiinarco.txt")
