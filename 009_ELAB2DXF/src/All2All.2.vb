@@ -6,7 +6,7 @@ Imports System.IO
 Partial Public Class All2All
     Inherits System.Windows.Forms.Form
 
-    Private Sub All2All_Closing(sender As Object, e As CancelEventArgs)
+    Private Sub All2All_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         Dim i As Integer
         Dim S As String
 

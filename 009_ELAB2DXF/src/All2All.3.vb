@@ -241,18 +241,18 @@ Partial Public Class All2All
     End Sub
 
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
         MACRO.ShowDialog()
     End Sub
 
-    Private Sub CopiaPerVallatraToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CopiaPerVallatraToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaPerDioptraToolStripMenuItem.Click
         ESportaxVallatra()
     End Sub
 
 
     ''' <summary>
     ''' Cleans the list, fills the grid and then writes the points and the field book to the export
-    ''' folders before handing off to PerVallatra. A grid with RowCount = 1 is treated as empty, and
+    ''' folders before handing off to PerDioptra. A grid with RowCount = 1 is treated as empty, and
     ''' in that case nothing is written or deleted.
     ''' </summary>
     Sub ESportaxVallatra()
@@ -298,7 +298,7 @@ Partial Public Class All2All
 
             ' With ASCII encoding, any character outside ASCII (an accented place name, for
             ' example) is written as "?".
-            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\ESPORTA_PUNTI_ELABORATI.TXT", TestoStampato, False, Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\ESPORTA_PUNTI_ELABORATI.TXT", TestoStampato, False, System.Text.Encoding.ASCII)
 
             ' SALVA IL LIBRETTO DEL RILIEVO IN "ESPORTA_LIBRETTO.TXT". LO RIMANDANO ANCHE A VALLATRA
             ' ******************************************************************************************
@@ -309,10 +309,10 @@ Partial Public Class All2All
 
             Next
 
-            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT", TestoStampato, False, Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT", TestoStampato, False, System.Text.Encoding.ASCII)
             ' The same field book text also goes next to FileRemoto, under Documents\dp2000\temp,
             ' with the extension changed to DAT.
-            My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "DAT"), TestoStampato, False, Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "DAT"), TestoStampato, False, System.Text.Encoding.ASCII)
 
             ' ORA COPIA in CartellaJalraTro il File Estratto o EMP
             ' ****************************************************************
@@ -358,7 +358,7 @@ Partial Public Class All2All
             End If
 
             ' Runs only after all export files have been written.
-            PerVallatra()
+            PerDioptra()
 
         End If
 
@@ -368,7 +368,7 @@ Partial Public Class All2All
 
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
 
         EspDXF()
 
@@ -391,7 +391,7 @@ Partial Public Class All2All
     ''' <summary>
     ''' The snapshot is saved before the fields are trimmed, so the trim can be undone.
     ''' </summary>
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
         SalvaUndoRedo()
         EliminaSpaziEstremiCampi()
     End Sub
@@ -399,7 +399,7 @@ Partial Public Class All2All
     ''' <summary>
     ''' Loads an XYZ point file and, if present, the DAT field book with the same name.
     ''' </summary>
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
 
         ' Apre il file Xyz di Pregeo senza elaborazioni
         ' --------------------------------------------------------
@@ -473,7 +473,7 @@ Partial Public Class All2All
 
     End Sub
 
-    Private Sub IncollaLibrettoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub IncollaLibrettoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncollaLibrettoToolStripMenuItem.Click
         Dim t As Object
 
         ' Without text on the clipboard, both ListBox2 and Libretto are left unchanged.
@@ -489,7 +489,7 @@ Partial Public Class All2All
 
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
         Dim t As Object
 
         DecodificaElaborazionePregeo()
@@ -528,7 +528,7 @@ Partial Public Class All2All
     ''' Cleans the list, replaces 9999 heights, fills the grid, writes TEMP.CSV with its companions
     ''' and then opens it in the CAD program.
     ''' </summary>
-    Private Sub ToolStripButton6_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton6_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
 
         Dim i As Integer
 
@@ -569,7 +569,7 @@ Partial Public Class All2All
             ' FileRemoto now points at TEMP.CSV, and every later use of FileRemoto sees this path.
             FileRemoto = CartellaJalraTro & "\TEMP\TEMP.CSV"
 
-            My.Computer.FileSystem.WriteAllText(FileRemoto, TestoStampato2, False, Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(FileRemoto, TestoStampato2, False, System.Text.Encoding.ASCII)
 
             ' SALVA IL LIBRETTO DEL RILIEVO IN "ESPORTA_LIBRETTO.TXT"
             ' ******************************************************************************************
@@ -583,7 +583,7 @@ Partial Public Class All2All
             ' The DAT file is written only when the field book gives some text. An empty ListBox2
             ' writes nothing.
             If TestoStampato <> "" Then
-                My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "DAT"), TestoStampato, False, Text.Encoding.ASCII)
+                My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "DAT"), TestoStampato, False, System.Text.Encoding.ASCII)
             End If
 
             ' ORA COPIA in CartellaJalraTro il File Estratto o EMP
@@ -608,7 +608,7 @@ Partial Public Class All2All
 
             ' The configuration file is written at the CartellaJalraTro root before the CAD program
             ' is started.
-            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\CONFIGURAcsv.TXT", TestoStampato, False, Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\CONFIGURAcsv.TXT", TestoStampato, False, System.Text.Encoding.ASCII)
 
 
             ' Apre il file *.CSV in RenlaTia

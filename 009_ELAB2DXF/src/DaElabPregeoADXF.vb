@@ -393,9 +393,9 @@ Module DaElabPregeoADXF
     End Sub
 
     Public Sub PerDioptra()
-        ' This sub does not reset ComandoDaPassare, so it remains "PERDIOPTRA" after the call.
         ComandoDaPassare = "PERDIOPTRA"
         DaElaborazionePregeoADXF()
+        ComandoDaPassare = ""
 
     End Sub
 

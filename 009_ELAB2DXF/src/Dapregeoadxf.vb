@@ -149,7 +149,7 @@ Public Class Dapregeoadxf
         If Dir(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT") <> "" Then EleBuf = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT")
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\cfg\Libretto_All2All.TXT", EleBuf, False, System.Text.Encoding.ASCII)
         If Dir(CartellaJalraTro & "\temp\ASSOCIA_ESTRATTO.TXT") <> "" Then EleBuf = "C:\Pregeo\EStratti\" & My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\ASSOCIA_ESTRATTO.TXT")
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\cfg\ESTRATTO_All2All.TXT", EleBuf, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\cfg\Estratto_All2All.TXT", EleBuf, False, System.Text.Encoding.ASCII)
         Rem crea file pregeo attivato e predispoto il 09/01/2025
         EleBuf = ""
         ' Lavoro_All2All.TXT is always written empty.

@@ -92,7 +92,7 @@ Public Class MACRO
         Next
         ' Writes one step per line in ASCII, replacing any file with the same name. TextBox1
         ' forces upper case, so the file name is always upper case.
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\macro\" & TextBox1.Text & ".MCR", s, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\MACRO\" & TextBox1.Text & ".MCR", s, False, System.Text.Encoding.ASCII)
         ListBox3.Items.Add(TextBox1.Text)
 
 
@@ -193,7 +193,7 @@ Public Class MACRO
                 All2All.SpostaCampoADX()
 
             Case 15
-                All2All.SpostaCampoDXaSX()
+                All2All.SpostaCampoASX()
 
             Case 16
                 All2All.Nord_Est()
@@ -217,7 +217,7 @@ Public Class MACRO
                 All2All.PipeInVirgola()
 
             Case 24
-                All2All.PipeInVirgola()
+                All2All.PuntoInVirgola()
 
             Case 25
                 All2All.TabInPunto()
