@@ -278,7 +278,7 @@ Partial Public Class All2All
             ' Esporta la tabella in formato CSV con "virgola" come separatore
             ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
-            For i = 0 To DataGridView1.RowCount - 1
+            For i = 0 To DataGridView1.RowCount - 2
                 ' Writes the first five grid columns in grid order, joined by commas, with one
                 ' CRLF per row.
                 TestoStampato = TestoStampato & DataGridView1.Rows(i).Cells(0).Value & "," & DataGridView1.Rows(i).Cells(1).Value & "," & DataGridView1.Rows(i).Cells(2).Value & "," & DataGridView1.Rows(i).Cells(3).Value & "," & DataGridView1.Rows(i).Cells(4).Value & vbCrLf
@@ -309,7 +309,7 @@ Partial Public Class All2All
 
             Next
 
-            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT", TestoStampato, False, System.Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\ESPORTA_LIBRETTO.TXT", TestoStampato, False, System.Text.Encoding.ASCII)
             ' The same field book text also goes next to FileRemoto, under Documents\dp2000\temp,
             ' with the extension changed to DAT.
             My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "DAT"), TestoStampato, False, System.Text.Encoding.ASCII)
@@ -592,9 +592,9 @@ Partial Public Class All2All
             Dim NomeFile As String
 
             NomeFile = ToolStripLabel1.Text
-            ' This is an exact, case-sensitive match without removing line breaks. There is no
-            ' existence check, so the file named by the label and its PNG must both exist.
-            If NomeFile <> "Estratto" Then
+            ' Copied only when the label names an extract whose EMP and PNG both exist ("Estratto"
+            ' and the default "Out DXF" name none).
+            If File.Exists(NomeFile) And File.Exists(Path.ChangeExtension(NomeFile, "PNG")) Then
 
                 ' Se presente in Cartella di elaborazione copia il file associato
                 FileCopy(NomeFile, Path.ChangeExtension(FileRemoto, "EMP"))

@@ -81,7 +81,10 @@ Partial Public Class All2All
     ''' <summary>Reads back what All2All_Closing (or Dapregeoadxf before opening it) wrote in risorse\cfg.</summary>
     Private Sub All2All_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Cartella As String = CartellaJalraTro & "\risorse\cfg\"
+        ' Mono's grid cannot size AllCells columns while they are being added: sized after.
+        DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         DataGridView1.ColumnCount = 5
+        DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         If Dir(Cartella & "All2All.TXT") <> "" Then
             ListBox1.Items.Clear()
             ListBox1.Items.AddRange(Split(My.Computer.FileSystem.ReadAllText(Cartella & "All2All.TXT"), vbCrLf))

@@ -7,7 +7,8 @@ Public Class MACRO
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        Me.Dispose()
+        ' Close ends ShowDialog; under Mono a Dispose there leaves All2All disabled.
+        Me.Close()
 
     End Sub
 

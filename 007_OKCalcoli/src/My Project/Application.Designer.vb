@@ -16,8 +16,6 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             TempoScadutoOld()
-            ' The forms write into JalraTro\temp; CreaCartellaJalraTro makes TEMP, another name on Linux.
-            IO.Directory.CreateDirectory(CartellaJalraTro & "\temp")
             If UCase(Trim(Command())) = "TRACCIAMENTO" Then
                 Me.MainForm = Global.OK_Calcoli.Form4
             Else

@@ -18,8 +18,10 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             TempoScadutoNew()
-            ' Every undo snapshot (SalvaUndoRedo) is written into JalraTro\UNDOREDO.
+            ' Every undo snapshot (SalvaUndoRedo) is written into JalraTro\UNDOREDO, All2All's state
+            ' into risorse\cfg (on Linux not the RISORSE\CFG that CreaCartellaJalraTro makes).
             IO.Directory.CreateDirectory(CartellaJalraTro & "\UNDOREDO")
+            IO.Directory.CreateDirectory(CartellaJalraTro & "\risorse\cfg")
             CaricaConfigurazione()
             Select Case UCase(Trim(Command()))
                 Case "DAELABPREGEOADXF"
