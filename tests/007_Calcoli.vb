@@ -13,7 +13,7 @@ Public Class Calcoli007
 
     <Fact>
     Sub BilateraCalcolaNuovoPuntoERigheLibretto()
-        NuovaCasa() : CreaCartellaJalraTro()
+        NuovaCasa()
         Dim F = Bilatera("6", "8")
         F.ToolStripButton6.PerformClick()
         ' Triangolo 6-8-10: angolo in stazione 2·atan(0.5) = 59.0334 gon; E = 6·0.8, N = 6·0.6.
@@ -27,7 +27,7 @@ Public Class Calcoli007
 
     <Fact>
     Sub BilateraRifiutaDistanzeCheNonChiudonoIlTriangolo()
-        NuovaCasa() : CreaCartellaJalraTro()
+        NuovaCasa()
         Dim F = Bilatera("3", "4")
         Dim Dialoghi = ChiudendoDialoghi(Sub() F.CalcolaBilatera())
         Assert.Contains(Dialoghi, Function(D) D.Contains("Alcune Soluzioni non sono possibili!"))
@@ -36,7 +36,7 @@ Public Class Calcoli007
 
     <Fact>
     Sub TracciamentoCaricaCalcolaESalvaIPunti()
-        Dim Casa = NuovaCasa() : CreaCartellaJalraTro()
+        NuovaCasa()
         Dim Risorse = CartellaJalraTro & "\risorse\"
         File.WriteAllText(Risorse & "tracciamento.txt", "S1,0,0,100,staz,1.5" & vbCrLf & "P1,0,10,100.5,spigolo,1.5" & vbCrLf)
         File.WriteAllText(Risorse & "Origine_tracciamento.txt", "S1,0,0,100,staz,1.5" & vbCrLf & "O1,10,0,100,ori,2" & vbCrLf)
@@ -54,7 +54,7 @@ Public Class Calcoli007
 
     <Fact>
     Sub PuntiInArcoDalNumeroDiPunti()
-        NuovaCasa() : CreaCartellaJalraTro()
+        NuovaCasa()
         Dim F As New OK_Calcoli.Form5
         F.Show()
         ' Raggio 10, arco di 100 gon, 4 punti: passo 25 gon, corda 2·10·sin(12.5 gon), centro N 100 E 200, inizio a nord.

@@ -5,9 +5,8 @@ Imports System.IO
 Public Class Elab2DXF009
     ''' <summary>A new home with the folders the start makes and the points in risorse\cfg; returns that folder.</summary>
     Private Function Prepara(Punti As String) As String
-        NuovaCasa() : CreaCartellaJalraTro()
+        NuovaCasa()
         Directory.CreateDirectory(CartellaJalraTro & "\UNDOREDO")
-        Directory.CreateDirectory(CartellaJalraTro & "\risorse\cfg")
         File.WriteAllText(CartellaJalraTro & "\risorse\cfg\All2All.TXT", Punti)
         Return CartellaJalraTro & "\risorse\cfg\"
     End Function
@@ -54,6 +53,17 @@ Public Class Elab2DXF009
         Assert.Equal({"1,100,200,a", "2.5,110,210,b"}, Righe(F))
         F.RedoToolStripMenuItem.PerformClick()
         Assert.Equal({"1,100,200|a", "2.5,110,210|b"}, Righe(F))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Sub CopiaEIncollaLaLista()
+        Dim F = Editor("1,2,3" & vbCrLf & "4,5,6" & vbCrLf)
+        F.CopiaToolStripMenuItem.PerformClick()
+        F.ListBox1.Items.Add("7,8,9")
+        F.IncollaToolStripMenuItem.PerformClick()
+        F.EliminaRigheVuote()
+        Assert.Equal({"1,2,3", "4,5,6"}, Righe(F))
         F.Close()
     End Sub
 

@@ -226,9 +226,9 @@ Partial Module Pregeo
         ' Risorse.TXT, and Notepad is started without waiting for it to close.
         If Risorse <> "" Then
             Risorse = "Questi file non sono stati trovati." & vbCrLf & "Verificare l'installazione o scaricare gli aggiornamenti dal sito www.fornitore-software.example!" & vbCrLf & Risorse
-            My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro + "\TEMP\Risorse.TXT", Risorse, False, System.Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro + "\Temp\Risorse.TXT", Risorse, False, System.Text.Encoding.ASCII)
             Dim procp As New System.Diagnostics.Process()
-            Process.Start("notepad.exe", JalraTro.CartellaJalraTro + "\TEMP\Risorse.TXT")
+            Process.Start("notepad.exe", JalraTro.CartellaJalraTro + "\Temp\Risorse.TXT")
         End If
 
     End Sub

@@ -216,8 +216,8 @@ Public Class Form3
         Next
         ' The whole list, not just the clicked line, overwrites lib.dat, the same temp file the
         ' other three lists use.
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\TEMP\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\TEMP\lib.dat")
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
     End Sub
 
     Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
@@ -229,8 +229,8 @@ Public Class Form3
         For X = 0 To ListBox2.Items.Count - 1
             X1 = X1 & ListBox2.Items(X) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\TEMP\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\TEMP\lib.dat")
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
 
     End Sub
 
@@ -244,8 +244,8 @@ Public Class Form3
         For X = 0 To ListBox3.Items.Count - 1
             X1 = X1 & ListBox3.Items(X) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\TEMP\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\TEMP\lib.dat")
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
 
     End Sub
 
@@ -312,9 +312,9 @@ Public Class Form3
         NewGe4 = NewGe4 & "8|" & TextBox7.Text & "|" & TextBox8.Text & "|" & TextBox9.Text & "|" & vbCrLf
         NewGe4 = NewGe4 & "8|" & TextBox15.Text & "|" & TextBox20.Text & "|" & TextBox19.Text & "|" & vbCrLf
         NewGe4 = NewGe4 & "6|INQUADRAMENTO|" & TextBox2.Text & "|" & TextBox3.Text & "|1|0|0|0|" & vbCrLf
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\TEMP\calcoli.emp", NewGe4, False, System.Text.Encoding.ASCII)
-        If Dir(JalraTro.CartellaJalraTro & "\TEMP\calcoli.png") <> "" Then Kill(JalraTro.CartellaJalraTro & "\TEMP\calcoli.png")
-        System.Diagnostics.Process.Start(Application.StartupPath & "\JalraTroVisualizza.exe", JalraTro.CartellaJalraTro & "\TEMP\calcoli.emp")
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\calcoli.emp", NewGe4, False, System.Text.Encoding.ASCII)
+        If Dir(JalraTro.CartellaJalraTro & "\temp\calcoli.png") <> "" Then Kill(JalraTro.CartellaJalraTro & "\temp\calcoli.png")
+        System.Diagnostics.Process.Start(Application.StartupPath & "\JalraTroVisualizza.exe", JalraTro.CartellaJalraTro & "\temp\calcoli.emp")
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
@@ -323,10 +323,10 @@ Public Class Form3
         NewGe4 = NewGe4 & "8|" & TextBox7.Text & "|" & TextBox8.Text & "|" & TextBox9.Text & "|" & vbCrLf
         NewGe4 = NewGe4 & "8|" & TextBox15.Text & "|" & TextBox20.Text & "|" & TextBox19.Text & "|" & vbCrLf
         NewGe4 = NewGe4 & "6|INQUADRAMENTO|" & TextBox2.Text & "|" & TextBox3.Text & "|1|0|0|0|" & vbCrLf
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\TEMP\calcoli.emp", NewGe4, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\calcoli.emp", NewGe4, False, System.Text.Encoding.ASCII)
         ' Process.Start with a file path opens it with whatever program the shell associates with
         ' .emp.
-        System.Diagnostics.Process.Start(JalraTro.CartellaJalraTro & "\TEMP\calcoli.emp")
+        System.Diagnostics.Process.Start(JalraTro.CartellaJalraTro & "\temp\calcoli.emp")
 
     End Sub
 
@@ -398,8 +398,8 @@ Public Class Form3
         For X = 0 To ListBox4.Items.Count - 1
             X1 = X1 & ListBox4.Items(X) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\TEMP\lib.dat", X1, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\TEMP\lib.dat")
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\lib.dat", X1, False, System.Text.Encoding.ASCII)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", JalraTro.CartellaJalraTro & "\temp\lib.dat")
 
     End Sub
 

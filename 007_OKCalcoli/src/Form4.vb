@@ -224,9 +224,9 @@ NextRiga:
         For i = 0 To ListBox2.Items.Count - 1
             testo = testo & ListBox2.Items(i) & vbNewLine
         Next i
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
         ' Notepad is not waited for, so edits made there do not come back to the list.
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\TEMP\tracciamento.txt")
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         EditDatabase()
@@ -239,11 +239,11 @@ NextRiga:
         Next i
         ' Only this editor waits for Notepad to close and then reloads ListBox1 from the edited
         ' file. Reloaded lines are not trimmed.
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\TEMP\tracciamento.txt")
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
         p.WaitForExit()
         ListBox1.Items.Clear()
-        testo = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\TEMP\tracciamento.txt")
+        testo = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\tracciamento.txt")
         Dim righe
         righe = Split(testo, vbNewLine)
         For i = 0 To UBound(righe) - 1
@@ -313,8 +313,8 @@ NextRiga:
         For i = 0 To ListBox4.Items.Count - 1
             testo = testo & ListBox4.Items(i) & vbNewLine
         Next i
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\TEMP\tracciamento.txt")
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
 
     Private Sub CSVTXTPENQDToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CSVTXTPENQDToolStripMenuItem.Click
@@ -368,8 +368,8 @@ NextRiga:
         For i = 0 To ListBox5.Items.Count - 1
             testo = testo & ListBox5.Items(i) & vbNewLine
         Next i
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\TEMP\tracciamento.txt")
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
 
     Private Sub Label19_Click(sender As Object, e As EventArgs) Handles Label19.Click
@@ -443,7 +443,7 @@ NextRiga:
         For i = 0 To ListBox3.Items.Count - 1
             testo = testo & ListBox3.Items(i) & vbNewLine
         Next i
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\GPS.DAT", testo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\GPS.DAT", testo, False, System.Text.Encoding.ASCII)
         ' The external converter is waited for. Its results are then read back from
         ' risorse\tracciamento.txt.
         Dim p As Process = Process.Start(Application.StartupPath & "\GPStoCSV.exe")
@@ -484,8 +484,8 @@ NextRiga:
         For i = 0 To ListBox6.Items.Count - 1
             testo = testo & ListBox6.Items(i) & vbNewLine
         Next i
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
-        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\TEMP\tracciamento.txt")
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\tracciamento.txt", testo, False, System.Text.Encoding.ASCII)
+        Dim p As Process = Process.Start("Notepad.EXE", CartellaJalraTro & "\temp\tracciamento.txt")
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged

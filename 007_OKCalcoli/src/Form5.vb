@@ -182,8 +182,8 @@ Public Class Form5
         ProduciEMP()
         Dim Parametri As String
         Parametri = calcoloPunti
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\silos.EMP", Parametri, False, System.Text.Encoding.ASCII)
-        Process.Start(Application.StartupPath & "\JalraTroVisualizza.exe", CartellaJalraTro & "\TEMP\silos.EMP")
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\silos.EMP", Parametri, False, System.Text.Encoding.ASCII)
+        Process.Start(Application.StartupPath & "\JalraTroVisualizza.exe", CartellaJalraTro & "\temp\silos.EMP")
     End Sub
 
     Sub ProduciEMP()

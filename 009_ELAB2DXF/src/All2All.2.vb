@@ -382,7 +382,7 @@ Partial Public Class All2All
         Dim File As String
         Dim S As String
 
-        File = CartellaJalraTro & "\TEMP\tempLibretto.TXT"
+        File = CartellaJalraTro & "\temp\tempLibretto.TXT"
 
         For i = 0 To ListBox2.Items.Count - 1
             S = S & ListBox2.Items(i) & vbCrLf

@@ -309,7 +309,7 @@ Partial Public Class All2All
 
             Next
 
-            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\ESPORTA_LIBRETTO.TXT", TestoStampato, False, System.Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT", TestoStampato, False, System.Text.Encoding.ASCII)
             ' The same field book text also goes next to FileRemoto, under Documents\dp2000\temp,
             ' with the extension changed to DAT.
             My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "DAT"), TestoStampato, False, System.Text.Encoding.ASCII)

@@ -73,7 +73,7 @@ Partial Public Class All2All
 
     Private Sub ModificaDirettaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModificaDirettaToolStripMenuItem.Click
         SalvaUndoRedo()
-        JalraTro.FileRemoto = JalraTro.CartellaJalraTro & "\TEMP\" & "tempfile.TXT"
+        JalraTro.FileRemoto = JalraTro.CartellaJalraTro & "\temp\" & "tempfile.TXT"
         Dim MioFile As String
         Dim i As Integer
         For i = 0 To ListBox1.Items.Count - 1
@@ -180,7 +180,7 @@ Partial Public Class All2All
         For i = 0 To ListBox2.Items.Count - 1
             FileDaEsportare = FileDaEsportare & ListBox2.Items.Item(i) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\TEMP\" & "ESPORTA_LIBRETTO.TXT", FileDaEsportare, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\" & "ESPORTA_LIBRETTO.TXT", FileDaEsportare, False, System.Text.Encoding.ASCII)
         My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(JalraTro.FileRemoto, "DAT"), FileDaEsportare, False, System.Text.Encoding.ASCII)
 
         'Copia il file Emp se esite

@@ -118,7 +118,7 @@ Public Class Dapregeoadxf
         FileLocale = voci(UBound(voci))
         ' Empties temp first, so the Dir checks below cannot pick up files left by an earlier
         ' export.
-        If Dir(CartellaJalraTro & "\TEMP\*.*") <> "" Then Kill(CartellaJalraTro & "\TEMP\*.*")
+        If Dir(CartellaJalraTro & "\temp\*.*") <> "" Then Kill(CartellaJalraTro & "\temp\*.*")
         If Dir(Application.StartupPath & "\iopre2.exe") = "" Then
             iRes = MsgBox("IoPre2.EXE NON trovato!")
             Exit Sub
@@ -146,9 +146,9 @@ Public Class Dapregeoadxf
             Exit Sub
         End If
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\cfg\All2All.TXT", EleBuf, False, System.Text.Encoding.ASCII)
-        If Dir(CartellaJalraTro & "\TEMP\ESPORTA_LIBRETTO.TXT") <> "" Then EleBuf = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\TEMP\ESPORTA_LIBRETTO.TXT") Else EleBuf = ""
+        If Dir(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT") <> "" Then EleBuf = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\ESPORTA_LIBRETTO.TXT") Else EleBuf = ""
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\cfg\Libretto_All2All.TXT", EleBuf, False, System.Text.Encoding.ASCII)
-        If Dir(CartellaJalraTro & "\TEMP\ASSOCIA_ESTRATTO.TXT") <> "" Then EleBuf = "C:\Pregeo\EStratti\" & My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\TEMP\ASSOCIA_ESTRATTO.TXT") Else EleBuf = "Estratto"
+        If Dir(CartellaJalraTro & "\temp\ASSOCIA_ESTRATTO.TXT") <> "" Then EleBuf = "C:\Pregeo\EStratti\" & My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\ASSOCIA_ESTRATTO.TXT") Else EleBuf = "Estratto"
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\risorse\cfg\Estratto_All2All.TXT", EleBuf, False, System.Text.Encoding.ASCII)
         Rem crea file pregeo attivato e predispoto il 09/01/2025
         EleBuf = ""

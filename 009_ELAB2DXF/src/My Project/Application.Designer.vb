@@ -18,10 +18,8 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             TempoScadutoNew()
-            ' Every undo snapshot (SalvaUndoRedo) is written into JalraTro\UNDOREDO, All2All's state
-            ' into risorse\cfg (on Linux not the RISORSE\CFG that CreaCartellaJalraTro makes).
+            ' Every undo snapshot (SalvaUndoRedo) is written into JalraTro\UNDOREDO.
             IO.Directory.CreateDirectory(CartellaJalraTro & "\UNDOREDO")
-            IO.Directory.CreateDirectory(CartellaJalraTro & "\risorse\cfg")
             CaricaConfigurazione()
             Select Case UCase(Trim(Command()))
                 Case "DAELABPREGEOADXF"
