@@ -158,7 +158,7 @@ Partial Public Class All2All
 
         'Scrive ESPORTA_PUNTI_ELABORATI.TXT e i file CSV e XYZ
         FileDaEsportare = ""
-        For i = 0 To DataGridView1.RowCount - 1
+        For i = 0 To DataGridView1.RowCount - 2
             FileDaEsportare = FileDaEsportare & DataGridView1.Rows.Item(i).Cells(0).Value & "," _
                 & DataGridView1.Rows.Item(i).Cells(1).Value & "," _
                 & DataGridView1.Rows.Item(i).Cells(2).Value & "," _
