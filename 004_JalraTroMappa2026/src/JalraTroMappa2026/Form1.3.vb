@@ -91,7 +91,7 @@ Partial Public Class Form1
         Dim Qualita As Object
         Dim Riga As Long
 
-        Qualita = Split(JalraTroMappa2026.Pregeo.Qualita, vbCrLf)
+        Qualita = Split(Pregeo.Qualita, vbCrLf)
         Dim Numero_di_Quote As String
         For Riga = 1 To UBound(Qualita) - 1
             Numero_di_Quote = CStr(Qualita(Riga))
@@ -322,7 +322,7 @@ Partial Public Class Form1
         System.Diagnostics.Process.Start("https://georeferenziati.forumcommunity.net/?t=61774990&st=270#lastpost")
     End Sub
 
-    Private Sub ToolStripButton2_DragDrop(sender As Object, e As DragEventArgs)
+    Private Sub ToolStripButton2_DragDrop(sender As Object, e As DragEventArgs) Handles ToolStripButton2.DragDrop
 
         Try
             Dim TestoF0 As String
@@ -340,7 +340,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripButton2_DragEnter(sender As Object, e As DragEventArgs)
+    Private Sub ToolStripButton2_DragEnter(sender As Object, e As DragEventArgs) Handles ToolStripButton2.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
         End If
