@@ -453,225 +453,225 @@ Partial Class Form1
         '
         'Button3
         '
-        Me.Button3.Location = New System.Drawing.Point(5, 30)
+        Me.Button3.Location = New System.Drawing.Point(5, 28)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(150, 74)
+        Me.Button3.Size = New System.Drawing.Size(150, 71)
         Me.Button3.TabIndex = 0
         Me.Button3.Text = "Pregeo Backup"
         Me.Button3.UseVisualStyleBackColor = True
         '
         'Button4
         '
-        Me.Button4.Location = New System.Drawing.Point(5, 108)
+        Me.Button4.Location = New System.Drawing.Point(5, 103)
         Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(150, 74)
+        Me.Button4.Size = New System.Drawing.Size(150, 71)
         Me.Button4.TabIndex = 1
         Me.Button4.Text = "Gestione Estratti Wegis"
         Me.Button4.UseVisualStyleBackColor = True
         '
         'Button6
         '
-        Me.Button6.Location = New System.Drawing.Point(5, 186)
+        Me.Button6.Location = New System.Drawing.Point(5, 178)
         Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(150, 74)
+        Me.Button6.Size = New System.Drawing.Size(150, 71)
         Me.Button6.TabIndex = 2
         Me.Button6.Text = "A.S.E.D.M."
         Me.Button6.UseVisualStyleBackColor = True
         '
         'Button8
         '
-        Me.Button8.Location = New System.Drawing.Point(5, 264)
+        Me.Button8.Location = New System.Drawing.Point(5, 253)
         Me.Button8.Name = "Button8"
-        Me.Button8.Size = New System.Drawing.Size(150, 74)
+        Me.Button8.Size = New System.Drawing.Size(150, 71)
         Me.Button8.TabIndex = 3
         Me.Button8.Text = "Elab2DXF"
         Me.Button8.UseVisualStyleBackColor = True
         '
         'Button10
         '
-        Me.Button10.Location = New System.Drawing.Point(5, 342)
+        Me.Button10.Location = New System.Drawing.Point(5, 328)
         Me.Button10.Name = "Button10"
-        Me.Button10.Size = New System.Drawing.Size(150, 74)
+        Me.Button10.Size = New System.Drawing.Size(150, 71)
         Me.Button10.TabIndex = 4
         Me.Button10.Text = "Estratti2DXF"
         Me.Button10.UseVisualStyleBackColor = True
         '
         'Button11
         '
-        Me.Button11.Location = New System.Drawing.Point(5, 420)
+        Me.Button11.Location = New System.Drawing.Point(5, 403)
         Me.Button11.Name = "Button11"
-        Me.Button11.Size = New System.Drawing.Size(150, 74)
+        Me.Button11.Size = New System.Drawing.Size(150, 71)
         Me.Button11.TabIndex = 5
         Me.Button11.Text = "CXF2EMP + DXF"
         Me.Button11.UseVisualStyleBackColor = True
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(160, 30)
+        Me.Button1.Location = New System.Drawing.Point(160, 28)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(150, 48)
+        Me.Button1.Size = New System.Drawing.Size(150, 46)
         Me.Button1.TabIndex = 6
         Me.Button1.Text = "Trova Misurate"
         Me.Button1.UseVisualStyleBackColor = True
         '
         'Button5
         '
-        Me.Button5.Location = New System.Drawing.Point(160, 82)
+        Me.Button5.Location = New System.Drawing.Point(160, 78)
         Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(150, 48)
+        Me.Button5.Size = New System.Drawing.Size(150, 46)
         Me.Button5.TabIndex = 7
         Me.Button5.Text = "Scarico TAF + Misurate"
         Me.Button5.UseVisualStyleBackColor = True
         '
         'Button16
         '
-        Me.Button16.Location = New System.Drawing.Point(160, 134)
+        Me.Button16.Location = New System.Drawing.Point(160, 128)
         Me.Button16.Name = "Button16"
-        Me.Button16.Size = New System.Drawing.Size(150, 48)
+        Me.Button16.Size = New System.Drawing.Size(150, 46)
         Me.Button16.TabIndex = 8
         Me.Button16.Text = "GeoVisualizza"
         Me.Button16.UseVisualStyleBackColor = True
         '
         'Button17
         '
-        Me.Button17.Location = New System.Drawing.Point(160, 186)
+        Me.Button17.Location = New System.Drawing.Point(160, 178)
         Me.Button17.Name = "Button17"
-        Me.Button17.Size = New System.Drawing.Size(150, 48)
+        Me.Button17.Size = New System.Drawing.Size(150, 46)
         Me.Button17.TabIndex = 9
         Me.Button17.Text = "Gestione Immagini"
         Me.Button17.UseVisualStyleBackColor = True
         '
         'Button18
         '
-        Me.Button18.Location = New System.Drawing.Point(160, 238)
+        Me.Button18.Location = New System.Drawing.Point(160, 228)
         Me.Button18.Name = "Button18"
-        Me.Button18.Size = New System.Drawing.Size(150, 48)
+        Me.Button18.Size = New System.Drawing.Size(150, 46)
         Me.Button18.TabIndex = 10
         Me.Button18.Text = "AutoTipologie"
         Me.Button18.UseVisualStyleBackColor = True
         '
         'Button19
         '
-        Me.Button19.Location = New System.Drawing.Point(160, 290)
+        Me.Button19.Location = New System.Drawing.Point(160, 278)
         Me.Button19.Name = "Button19"
-        Me.Button19.Size = New System.Drawing.Size(150, 48)
+        Me.Button19.Size = New System.Drawing.Size(150, 46)
         Me.Button19.TabIndex = 11
         Me.Button19.Text = "OmniaGeo"
         Me.Button19.UseVisualStyleBackColor = True
         '
         'Button20
         '
-        Me.Button20.Location = New System.Drawing.Point(160, 342)
+        Me.Button20.Location = New System.Drawing.Point(160, 328)
         Me.Button20.Name = "Button20"
-        Me.Button20.Size = New System.Drawing.Size(150, 48)
+        Me.Button20.Size = New System.Drawing.Size(150, 46)
         Me.Button20.TabIndex = 12
         Me.Button20.Text = "Estratto + TAF + Misurate"
         Me.Button20.UseVisualStyleBackColor = True
         '
         'Button21
         '
-        Me.Button21.Location = New System.Drawing.Point(160, 394)
+        Me.Button21.Location = New System.Drawing.Point(160, 378)
         Me.Button21.Name = "Button21"
-        Me.Button21.Size = New System.Drawing.Size(150, 48)
+        Me.Button21.Size = New System.Drawing.Size(150, 46)
         Me.Button21.TabIndex = 13
         Me.Button21.Text = "Scarico Monografie"
         Me.Button21.UseVisualStyleBackColor = True
         '
         'Button22
         '
-        Me.Button22.Location = New System.Drawing.Point(160, 446)
+        Me.Button22.Location = New System.Drawing.Point(160, 428)
         Me.Button22.Name = "Button22"
-        Me.Button22.Size = New System.Drawing.Size(150, 48)
+        Me.Button22.Size = New System.Drawing.Size(150, 46)
         Me.Button22.TabIndex = 14
         Me.Button22.Text = "Archivio Documenti"
         Me.Button22.UseVisualStyleBackColor = True
         '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(315, 30)
+        Me.Button2.Location = New System.Drawing.Point(315, 28)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(150, 48)
+        Me.Button2.Size = New System.Drawing.Size(150, 46)
         Me.Button2.TabIndex = 15
         Me.Button2.Text = "Libretti delle Misure"
         Me.Button2.UseVisualStyleBackColor = True
         '
         'Button7
         '
-        Me.Button7.Location = New System.Drawing.Point(315, 82)
+        Me.Button7.Location = New System.Drawing.Point(315, 78)
         Me.Button7.Name = "Button7"
-        Me.Button7.Size = New System.Drawing.Size(150, 48)
+        Me.Button7.Size = New System.Drawing.Size(150, 46)
         Me.Button7.TabIndex = 16
         Me.Button7.Text = "Scarico Archivi Provinciali"
         Me.Button7.UseVisualStyleBackColor = True
         '
         'Button9
         '
-        Me.Button9.Location = New System.Drawing.Point(315, 134)
+        Me.Button9.Location = New System.Drawing.Point(315, 128)
         Me.Button9.Name = "Button9"
-        Me.Button9.Size = New System.Drawing.Size(150, 48)
+        Me.Button9.Size = New System.Drawing.Size(150, 46)
         Me.Button9.TabIndex = 17
         Me.Button9.Text = "C.E.S."
         Me.Button9.UseVisualStyleBackColor = True
         '
         'Button12
         '
-        Me.Button12.Location = New System.Drawing.Point(315, 186)
+        Me.Button12.Location = New System.Drawing.Point(315, 178)
         Me.Button12.Name = "Button12"
-        Me.Button12.Size = New System.Drawing.Size(150, 48)
+        Me.Button12.Size = New System.Drawing.Size(150, 46)
         Me.Button12.TabIndex = 18
         Me.Button12.Text = "Calcolo Vani Catastali da DXF"
         Me.Button12.UseVisualStyleBackColor = True
         '
         'Button13
         '
-        Me.Button13.Location = New System.Drawing.Point(315, 238)
+        Me.Button13.Location = New System.Drawing.Point(315, 228)
         Me.Button13.Name = "Button13"
-        Me.Button13.Size = New System.Drawing.Size(150, 48)
+        Me.Button13.Size = New System.Drawing.Size(150, 46)
         Me.Button13.TabIndex = 19
         Me.Button13.Text = "Planimetrie2DXF"
         Me.Button13.UseVisualStyleBackColor = True
         '
         'Button14
         '
-        Me.Button14.Location = New System.Drawing.Point(315, 290)
+        Me.Button14.Location = New System.Drawing.Point(315, 278)
         Me.Button14.Name = "Button14"
-        Me.Button14.Size = New System.Drawing.Size(150, 48)
+        Me.Button14.Size = New System.Drawing.Size(150, 46)
         Me.Button14.TabIndex = 20
         Me.Button14.Text = "OmniaDocfa"
         Me.Button14.UseVisualStyleBackColor = True
         '
         'Button15
         '
-        Me.Button15.Location = New System.Drawing.Point(315, 342)
+        Me.Button15.Location = New System.Drawing.Point(315, 328)
         Me.Button15.Name = "Button15"
-        Me.Button15.Size = New System.Drawing.Size(150, 48)
+        Me.Button15.Size = New System.Drawing.Size(150, 46)
         Me.Button15.TabIndex = 21
         Me.Button15.Text = "Docfa Backup"
         Me.Button15.UseVisualStyleBackColor = True
         '
         'Button23
         '
-        Me.Button23.Location = New System.Drawing.Point(315, 394)
+        Me.Button23.Location = New System.Drawing.Point(315, 378)
         Me.Button23.Name = "Button23"
-        Me.Button23.Size = New System.Drawing.Size(150, 48)
+        Me.Button23.Size = New System.Drawing.Size(150, 46)
         Me.Button23.TabIndex = 22
         Me.Button23.Text = "TGC - RenlaTia"
         Me.Button23.UseVisualStyleBackColor = True
         '
         'Button24
         '
-        Me.Button24.Location = New System.Drawing.Point(315, 446)
+        Me.Button24.Location = New System.Drawing.Point(315, 428)
         Me.Button24.Name = "Button24"
-        Me.Button24.Size = New System.Drawing.Size(150, 48)
+        Me.Button24.Size = New System.Drawing.Size(150, 46)
         Me.Button24.TabIndex = 23
         Me.Button24.Text = "Versione 2026"
         Me.Button24.UseVisualStyleBackColor = True
         '
         'Button25
         '
-        Me.Button25.Location = New System.Drawing.Point(5, 498)
+        Me.Button25.Location = New System.Drawing.Point(5, 478)
         Me.Button25.Name = "Button25"
-        Me.Button25.Size = New System.Drawing.Size(305, 48)
+        Me.Button25.Size = New System.Drawing.Size(305, 46)
         Me.Button25.TabIndex = 24
         Me.Button25.Text = "JalraTroMappa 2026"
         Me.Button25.UseVisualStyleBackColor = True
