@@ -13,7 +13,7 @@ fi
 dotnet build JalraTro.sln -m:1 -v:q -nologo || exit 1
 # The runner goes into bin/, so that Application.StartupPath in a test is the suite's folder.
 cp -u "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
-export MONO_IOMAP=all
+export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH"
 # A fresh home for the run: the programs write $HOME/JalraTro.
 export HOME=$(mktemp -d /tmp/jalratro-home.XXXX)
 bash stubs/casa.sh "$HOME"
