@@ -516,7 +516,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
-        Tecnico.ShowDialog()
+        Call New NorleTec.Tecnici().ShowDialog()
 
     End Sub
 

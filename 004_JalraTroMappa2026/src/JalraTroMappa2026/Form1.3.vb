@@ -249,7 +249,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
-        Tecnico.ShowDialog()
+        Call New NorleTec.Tecnici().ShowDialog()
     End Sub
 
     Private Sub ScadeIlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScadeIlToolStripMenuItem.Click

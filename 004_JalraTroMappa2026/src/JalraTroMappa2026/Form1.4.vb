@@ -227,6 +227,7 @@ Partial Public Class Form1
         Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\CMF\")
         Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\GEOJSON\")
         Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\XML\")
+        Directory.CreateDirectory(CartellaJalraTro & "\ARCHIVI\P7M\")
 
         openFileDialog1.Title = "Indica i file P7m da analizzare"
         openFileDialog1.Filter = "Estratti P7m|*.P7m"
