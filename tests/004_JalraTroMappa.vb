@@ -85,9 +85,16 @@ Public Class JalraTroMappa004
         Dim Dove = Lavoro("c:\pregeo\exe")
         Try
             File.WriteAllText("c:/pregeo/exe/pregeo.config", "[DISCHI]" & vbLf & vbLf & "DskAPPLexe=C:" & vbCrLf & "DskAPPLada=C:" & vbCr)
-            If File.Exists(Application.StartupPath & "/pregeo.exe") Then File.Copy(Application.StartupPath & "/pregeo.exe", "c:/pregeo/exe/pregeo.exe")
             Dim F As New JalraTroMappa2026.Form1()
-            Assert.Contains(ChiudendoDialoghi(Sub() F.NormalizzaPregeoCONFIGToolStripMenuItem.PerformClick()), Function(D) D.Contains("Fatto!"))
+            Dim Dialoghi = ChiudendoDialoghi(
+                Sub()
+                    Try
+                        F.NormalizzaPregeoCONFIGToolStripMenuItem.PerformClick()
+                    Catch ex As ComponentModel.Win32Exception
+                        ' Pregeo is started last, by its drive path, which mono starts nothing by.
+                    End Try
+                End Sub)
+            Assert.Contains(Dialoghi, Function(D) D.Contains("Fatto!"))
             Assert.Equal("[DISCHI]" & vbCrLf & "DskAPPLexe=C:" & vbCrLf & "DskAPPLada=C:" & vbCrLf, File.ReadAllText("c:/pregeo/exe/pregeo.config"))
         Finally
             Directory.SetCurrentDirectory(Cartella)
