@@ -17,6 +17,7 @@ export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH"
 # A fresh home for the run: the programs write $HOME/JalraTro.
 export HOME=$(mktemp -d /tmp/jalratro-home.XXXX)
 bash stubs/casa.sh "$HOME"
+rm -f bin/TestResults.xml
 timeout 1800 xvfb-run -a mono bin/xunit.console.exe bin/Tests.dll -noshadow -xml bin/TestResults.xml
 rc=$?
 python3 - <<'PY'
