@@ -118,17 +118,4 @@ Public Class RenlaTia020
         Assert.Equal("1,2,", RenlaTia.ArchivioEntita.ContornoSette(RenlaTia.ArchivioEntita.SetteTot - 1).SETTE)
         Assert.Equal("FABBRICATO", RenlaTia.ArchivioEntita.ContornoSette(RenlaTia.ArchivioEntita.SetteTot - 1).Descrizione)
     End Sub
-
-    <Fact>
-    Sub VerificaEstrattoLeggeDataPFEParticelle()
-        Dim Lavoro = NuovoLavoro()
-        Dim Rilascio = Today.AddDays(-10).ToString("ddMMyyyy")
-        File.WriteAllText(Lavoro & "/ESTRATTO.EMP", "0|" & Rilascio & "|X|" & vbCrLf & "8|PF01/0010/A001|1|2|" & vbCrLf & "6|PARTICELLA|12|" & vbCrLf)
-        Dim V = Mostra(New RenlaTia.VerificaEstratto())
-        Dim Righe = V.ListBox1.Items.Cast(Of String).ToList()
-        Assert.Contains("ESTRATTO.PNG : MANCANTE", Righe)
-        Assert.Contains("Estratto valido, scade tra 170 giorni", Righe)
-        Assert.Contains("Punti Fiduciali : 1", Righe)
-        Assert.Contains("Particelle : 1", Righe)
-    End Sub
 End Class

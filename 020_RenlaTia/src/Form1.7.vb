@@ -247,7 +247,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem65_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem65.Click
-        VerificaEstratto.ShowDialog()
+        Call New OK_Estratti.VerificaEstratto().ShowDialog()
     End Sub
 
     Private Sub ToolStripButton37_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton37.Click
