@@ -118,4 +118,33 @@ Public Class RenlaTia020
         Assert.Equal("1,2,", RenlaTia.ArchivioEntita.ContornoSette(RenlaTia.ArchivioEntita.SetteTot - 1).SETTE)
         Assert.Equal("FABBRICATO", RenlaTia.ArchivioEntita.ContornoSette(RenlaTia.ArchivioEntita.SetteTot - 1).Descrizione)
     End Sub
+    <Fact>
+    Sub EntitaPiuVicinaDiOgniTipoSelezionata()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("7", 3, 3, 0, "", "0")
+        RenlaTia.ArchivioEntita.AggiungiLinea(0, 0, 0, 10, 0, 0, "", "Red", 0, 1)
+        RenlaTia.Rigenerazione.RigeneraTutto()
+        Configura.Intorno = 4
+        PrimoPuntoX = 6 : PrimoPuntoY = 0.5
+        RenlaTia.IlPiuvicinoTutto.CalcolaDisDaTutto()
+        Assert.Equal(2, Configura.Entita)
+        Assert.Equal(1, RenlaTia.ArchivioEntita.Linea(0).Selezionato)
+        PrimoPuntoX = 3.5 : PrimoPuntoY = 2.5
+        RenlaTia.IlPiuvicinoTutto.CalcolaDisDaTutto()
+        Assert.Equal(1, Configura.Entita)
+        Assert.Equal(1, RenlaTia.ArchivioEntita.Punto(0).Selezionato)
+    End Sub
+
+    <Fact>
+    Sub MappeInDXFFannoUnaPolilineaPerLWPOLYLINEDeiLayerCatastali()
+        NuovoLavoro()
+        Dim Dxf = Path.Combine(Path.GetDirectoryName(CartellaJalraTro), "MAPPA.DXF")
+        File.WriteAllText(Dxf, String.Join(vbCrLf, {"0", "SECTION", "2", "HEADER", "9", "$ACADVER", "1", "AC1015", "0", "ENDSEC",
+            "0", "SECTION", "2", "ENTITIES", "0", "LWPOLYLINE", "8", "RC", "10", "1010", "20", "2010", "10", "1040", "20", "2010", "10", "1040", "20", "2030",
+            "0", "LWPOLYLINE", "8", "ALTRO", "10", "0", "20", "0", "10", "5", "20", "5", "0", "ENDSEC", "0", "EOF", ""}))
+        FileRemoto = Dxf
+        RenlaTia.My.MyProject.Forms.DXFIN.PolilineedaDaDX()
+        Assert.Equal(1, RenlaTia.ArchivioEntita.PolilineaTot)
+        Assert.Equal("1010.00=2010.00,1040.00=2010.00,1040.00=2030.00,", RenlaTia.ArchivioEntita.Polilinea(0).SETTE)
+    End Sub
 End Class
