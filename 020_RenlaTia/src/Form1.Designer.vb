@@ -453,7 +453,6 @@ Partial Class Form1
         '
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.Label1)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.PictureBox1)
-        Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.MenuStrip1)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.ListBox1)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.ListBox2)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.PictureBox5)
@@ -2797,6 +2796,7 @@ Partial Class Form1
         Me.Controls.Add(Me.ToolStrip3)
         Me.Controls.Add(Me.ToolStrip2)
         Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.MenuFree)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
