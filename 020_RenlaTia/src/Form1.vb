@@ -73,8 +73,9 @@ Partial Public Class Form1
                             CaricaEstrattoOriginale()
                         Case ".DAT"
                             ApriEstrattoDat()
-                            ' ApriEstrattoDat empties Commando; the booklet is the same file.
-                            Module1.Commando = A
+                            ' ApriEstrattoDat empties Commando; the booklet is the same file, which
+                            ' CaricaDaLibrettoDat reads from FileRemoto when Commando is preset.
+                            FileRemoto = A : Module1.Commando = A
                             CaricaDaLibrettoDat()
                         Case ".PDF"
                             ApriModulistica()
