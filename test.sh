@@ -16,7 +16,7 @@ cp -u "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
 export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH"
 # A fresh home for the run: the programs write $HOME/JalraTro.
 export HOME=$(mktemp -d /tmp/jalratro-home.XXXX)
-bash stubs/casa.sh "$HOME"
+(cd bin && bash ../stubs/casa.sh "$HOME")
 timeout 1800 xvfb-run -a mono bin/xunit.console.exe bin/Tests.dll -noshadow -xml bin/TestResults.xml
 rc=$?
 python3 - <<'PY'

@@ -1,16 +1,25 @@
 #!/usr/bin/env bash
-# Stands in for Windows' case-insensitive file names in the suite's own folder: makes
-# <home>/JalraTro (default $HOME) with its upper-case subfolders and a link under each other
-# spelling that the code uses (TEMP, temp, Temp; RISORSE, risorse; ...). Run before a program
-# starts; it changes nothing that is already there.
+# Stands in for Windows' case-insensitive file names: makes <home>/JalraTro (default $HOME)
+# with its upper-case subfolders and a link under each other spelling that the code uses
+# (TEMP, temp, Temp; RISORSE, risorse; ...), and in the working folder the drive folders of
+# the outside programs (c:\pregeo, c:\fiducial, ...; under mono "c:" is a folder of the
+# working folder) in the same way. Run it in the folder the program starts from; it changes
+# nothing that is already there.
 home="${1:-$HOME}"
 j="$home/JalraTro"
-mkdir -p "$j/TEMP" "$j/RISORSE/CFG" "$j/ARCHIVI" "$j/LAVORI" "$j/ZIPUNZIP"
 lega() { [ -e "$1/$3" ] || [ -L "$1/$3" ] || ln -s "$2" "$1/$3"; }
+mkdir -p "$j/TEMP" "$j/RISORSE/CFG" "$j/ARCHIVI" "$j/LAVORI" "$j/ZIPUNZIP"
 for n in temp Temp; do lega "$j" TEMP "$n"; done
 for n in risorse Risorse; do lega "$j" RISORSE "$n"; done
 for n in archivi Archivi; do lega "$j" ARCHIVI "$n"; done
 for n in lavori Lavori; do lega "$j" LAVORI "$n"; done
 for n in ZipUnzip zipunzip; do lega "$j" ZIPUNZIP "$n"; done
 lega "$j/RISORSE" CFG cfg
+lega "$home" JalraTro JALRATRO
+mkdir -p c:/pregeo/ESTRATTI c:/pregeo/ARCH c:/pregeo/DATI c:/pregeo/EXE c:/pregeo/TMP c:/FIDUCIAL/DATI c:/FIDUCIAL/MONOGRAFIE c:/docs c:/P7M
+lega . c: C:
+lega c: pregeo PREGEO
+lega c: FIDUCIAL fiducial
+for n in ESTRATTI ARCH DATI EXE TMP; do lega c:/pregeo "$n" "${n,,}"; done
+for n in DATI MONOGRAFIE; do lega c:/FIDUCIAL "$n" "${n,,}"; done
 exit 0

@@ -16,15 +16,22 @@ Module Dialoghi
 
     ''' <summary>Runs Azione; each modal form that opens meanwhile is closed and its text and
     ''' message are returned, one dialog an item. A file dialog (mono's own form) gets the next
-    ''' name of File, if any, typed in and confirmed.</summary>
-    Function ChiudendoDialoghi(Azione As Action, Optional Risposta As DialogResult = DialogResult.OK, Optional File As String() = Nothing) As List(Of String)
+    ''' name of File, if any, typed in and confirmed. A form whose class name is a key of Risposte
+    ''' is handed to that answer instead (which acts on it as a user would, and closes it).</summary>
+    Function ChiudendoDialoghi(Azione As Action, Optional Risposta As DialogResult = DialogResult.OK, Optional File As String() = Nothing,
+                               Optional Risposte As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
         Dim Scelte As New Queue(Of String)(If(File, {}))
+        Dim Risposti As New HashSet(Of Form)
         Dim Visti As New List(Of String)
         Dim Orologio As New Timer With {.Interval = 200}
         AddHandler Orologio.Tick,
             Sub()
                 For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If F.Modal AndAlso F.GetType().Name = "DialogForm" AndAlso Scelte.Count > 0 Then
+                    If F.Modal AndAlso Risposte IsNot Nothing AndAlso Risposte.ContainsKey(F.GetType().Name) Then
+                        If Not Risposti.Add(F) Then Continue For
+                        Visti.Add(F.GetType().Name)
+                        Risposte(F.GetType().Name)(F)
+                    ElseIf F.Modal AndAlso F.GetType().Name = "DialogForm" AndAlso Scelte.Count > 0 Then
                         Dim Nome = Controlli(F).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
                         Visti.Add(F.Text & "|" & Scelte.Peek())
                         Nome.Text = Scelte.Dequeue()

@@ -912,7 +912,7 @@ Public Class Form1
                 Else
 
                     EsplodiEstratto()
-                    Tecnico.ShowDialog()
+                    Call New NorleTec.Tecnici().ShowDialog()
 
                     ' Tecnico stops the run only with -1; Mappali below stops it with any value
                     ' under 1.
@@ -1522,7 +1522,7 @@ Public Class Form1
                 Else
 
                     EsplodiEstratto()
-                    Tecnico.ShowDialog()
+                    Call New NorleTec.Tecnici().ShowDialog()
 
                     If ContinuaSiNo = -1 Then Exit Sub
 
@@ -1669,7 +1669,7 @@ Public Class Form1
 
     Private Sub Button15_Click_1(sender As Object, e As EventArgs) Handles Button15.Click
         ' Attiva configurazione
-        Tecnico.ShowDialog()
+        Call New NorleTec.Tecnici().ShowDialog()
         With LibrettoSplit
             SalvaProvinciaCompetenza()
         End With

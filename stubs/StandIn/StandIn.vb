@@ -4,7 +4,7 @@
 ' Consisto, Planimetrie2DXF, OK_DocfaBackup, OK_BackGeo, OK_BackGeoConfigura, PellaRix, IOPre, SOKKIASET5X,
 ' OK_GEOLIBRETTI, OUTDXF, GPStoCSV, and Windows' notepad, mspaint, write, WINWORD, EXCEL, explorer and the web browser
 ' (xdg-open, which mono hands an address or a document to). The build copies it into bin/ under each of those names;
-' stubs/path/ puts the bare names on PATH.
+' stubs/path/ puts the bare names on PATH. As IOPRE2 ELENCO_LIBRETTI it also writes the empty list of an empty Pregeo archive.
 ' It shows the name it was started by and its arguments (for a text file, its text), adds them to $HOME/StandIn.log,
 ' and ends when closed, after STANDIN_SECONDI seconds when that is set, or at once when there is no display.
 Module StandIn
@@ -12,6 +12,11 @@ Module StandIn
         Dim Nome = IO.Path.GetFileName(Reflection.Assembly.GetEntryAssembly().Location)
         Dim Riga = Nome & " " & String.Join(" ", Argomenti)
         IO.File.AppendAllText(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "StandIn.log"), Riga & vbLf)
+        ' As Pregeo's IOPRE2 with an empty archive: the list of booklets that its callers read, in the
+        ' folder named in %TEMP%\CARTELLADOCUMENTI.TXT, has no rows.
+        If UCase(Nome) = "IOPRE2.EXE" AndAlso Argomenti.Length > 0 AndAlso Argomenti(0) = "ELENCO_LIBRETTI" AndAlso IO.File.Exists(Environ("temp") & "\CARTELLADOCUMENTI.TXT") Then
+            My.Computer.FileSystem.WriteAllText(IO.File.ReadAllText(Environ("temp") & "\CARTELLADOCUMENTI.TXT") & "\TEMP\ELENCO_LIBRETTI.TXT", "", False)
+        End If
         If Environment.GetEnvironmentVariable("DISPLAY") = "" Then Exit Sub
 
         Dim Testo = "Stand-in di " & Nome & vbCrLf & "Argomenti: " & String.Join(" ", Argomenti) & vbCrLf

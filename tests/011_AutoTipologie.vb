@@ -1,0 +1,75 @@
+
+Public Class AutoTipologie011
+    Private Const Estratto As String = "0|15032024|PUB|H501|12|345|RM|0|" & vbCrLf &
+        "8|1|4640000.00|2300000.00|%|" & vbCrLf & "8|2|4640020.00|2300000.00|%|" & vbCrLf &
+        "8|3|4640020.00|2300020.00|%|" & vbCrLf & "8|4|4640000.00|2300020.00|%|" & vbCrLf &
+        "7|5|1|2|3|4|1|%|" & vbCrLf &
+        "6|PARTICELLA|345|01|SEMINATIVO|400|400|1|1||" & vbCrLf &
+        "6|INQUADRAMENTO|4640010|2300010|2000|0|0|0|" & vbCrLf
+
+    Private Shared Sub Chiama(Oggetto As Object, Metodo As String)
+        Oggetto.GetType().GetMethod(Metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Oggetto, {Oggetto, EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Cartella() As String
+        CartellaEstratti = NuovaCasa() & "/ESTRATTI/"
+        Directory.CreateDirectory(CartellaEstratti)
+        Return CartellaEstratti
+    End Function
+
+    <Fact>
+    Sub ConfermaSenzaEstrattoCreaEstrattoAutoallestito()
+        Dim Estratti = Cartella()
+        CaricaComuni()
+        Dim F As New AggiungiParticella
+        F.TextBox1.Text = "h501" : F.TextBox2.Text = "12" : F.TextBox3.Text = "345"
+        ChiudendoDialoghi(Sub() Chiama(F, "Button1_Click"))
+        LibrettoSplit.Estratto = File.ReadAllText(Estratti & "H501_12_345.EMP")
+        EsplodiEstratto()
+        Assert.True(File.Exists(Estratti & "H501_12_345.PNG"))
+        Assert.Equal("AUTOALLESTITO|H501|12|RM|ROMA", String.Join("|", LibrettoSplit.EstrattoData, LibrettoSplit.EstrattoComune, LibrettoSplit.EstrattoFoglio, LibrettoSplit.EstrattoProvincia, LibrettoSplit.EstrattoComuneEsteso))
+        Assert.StartsWith("6|PARTICELLA|345|", LibrettoSplit.EstrattoPARTICELLA)
+    End Sub
+
+    <Fact>
+    Sub PiuImmaginiNelDXFLaSceltaVaInNomePNGdaDXF()
+        Dim F As New Form7
+        F.ListBox1.Items.AddRange({"A.PNG", "B.PNG"})
+        F.ListBox1.SelectedIndex = 1
+        ChiudendoDialoghi(Sub() Chiama(F, "Button1_Click"))
+        Assert.Equal("B.PNG", NomePNGdaDXF)
+    End Sub
+
+    <Fact>
+    Sub ConfermaTopograficaScriveIlLibretto()
+        CreaCartellaJalraTro()
+        CartellaEstratti = CartellaJalraTro & "/ESTRATTI/"
+        Directory.CreateDirectory(CartellaEstratti)
+        Dim Emp = Path.Combine(Path.GetTempPath(), "H501_12.EMP")
+        File.WriteAllText(Emp, Estratto)
+        CreaImmagine1x1(Emp)
+        File.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", "ROSSI MARIO|GEOMETRA|ROMA|RSSMRA70A01H501X|1234|RM|" & vbCrLf)
+        ConfiguraIOPRE()
+        Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {
+            {"Tecnici", Sub(T)
+                            CType(T.Controls.Find("ListBox2", True)(0), ListBox).SelectedIndex = 0
+                            Chiama(T, "ToolStripButton7_Click")
+                            T.Close()
+                        End Sub},
+            {"Mappali", Sub(M)
+                            CType(M.Controls.Find("ListBox1", True)(0), ListBox).SetSelected(0, True)
+                            Chiama(M, "ListBox1_Click")
+                            Chiama(M, "ToolStripButton1_Click")
+                        End Sub},
+            {"Form8", Sub(P)
+                          P.Controls.Find("TextBox1", True)(0).Text = "321"
+                          Chiama(P, "ToolStripButton1_Click")
+                      End Sub}}
+        Dim Visti = ChiudendoDialoghi(Sub() Chiama(OK_AutoTipologie6.My.MyProject.Forms.Form1, "Button6_Click"), File:={Emp}, Risposte:=Risposte)
+        Dim Libretto = File.ReadAllText(Path.ChangeExtension(Emp, "DAT"))
+        Assert.Equal(Libretto, File.ReadAllText(CartellaJalraTro & "\provviso.txt"))
+        Assert.Contains("ROSSI", Libretto)
+        Assert.Contains("345", Libretto)
+        Assert.Equal("x", String.Join(";", Visti) & vbLf & Libretto)
+    End Sub
+End Class
