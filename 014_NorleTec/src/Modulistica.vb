@@ -60,7 +60,7 @@ Public Class Modulistica
 
         'ADD ALLA LISTBOX
         VerificaLibrettoMisure()
-        Dim StringaLetta As String = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\temp\report.TXT")
+        Dim StringaLetta As String = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\TEMP\Report.TXT")
 
 
         a = Split(StringaLetta, vbCrLf)
@@ -188,7 +188,7 @@ Public Class Modulistica
                     Exit Sub
                 End If
 
-                a = Split(ss, "\")
+                a = Split(Replace(ss, "/", "\"), "\")
                 FileCopy(ss, Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & a(UBound(a)))
                 AggiornaElencoFile()
 
@@ -250,7 +250,7 @@ Public Class Modulistica
                 MsgBox("Il documento non contiene Libretto delle Misure!")
                 Exit Sub
             Else
-                rifiutg = Split(rifi, "\")
+                rifiutg = Split(Replace(rifi, "/", "\"), "\")
                 FileCopy(rifi, Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & rifiutg(UBound(rifiutg)))
             End If
 
@@ -360,6 +360,7 @@ Public Class Modulistica
     End Sub
 
     Private Sub ScriviArchivio(cartella As String, nome As String, testo As String)
+        Directory.CreateDirectory(cartella)
         Dim baseCompleta As String = Path.GetFullPath(cartella).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
         Dim percorso As String = Path.GetFullPath(Path.Combine(cartella, nome))
         If Not percorso.StartsWith(baseCompleta, StringComparison.OrdinalIgnoreCase) Then Exit Sub
@@ -520,7 +521,7 @@ Public Class Modulistica
     End Sub
 
     Private Sub ListBox6_Click(sender As Object, e As EventArgs) Handles ListBox6.Click
-        System.Diagnostics.Process.Start(CartellaJalraTro & "\temp\REPORT.TXT")
+        System.Diagnostics.Process.Start(CartellaJalraTro & "\TEMP\Report.TXT")
 
     End Sub
 End Class
