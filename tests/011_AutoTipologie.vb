@@ -33,23 +33,29 @@ Public Class AutoTipologie011
 
     <Fact>
     Sub PiuImmaginiNelDXFLaSceltaVaInNomePNGdaDXF()
-        Dim F As New Form7
+        Dim F As New OK_AutoTipologie6.Form7
         F.ListBox1.Items.AddRange({"A.PNG", "B.PNG"})
         F.ListBox1.SelectedIndex = 1
         ChiudendoDialoghi(Sub() Chiama(F, "Button1_Click"))
         Assert.Equal("B.PNG", NomePNGdaDXF)
     End Sub
 
-    <Fact>
-    Sub ConfermaTopograficaScriveIlLibretto()
+    Private Shared Function EstrattoEPregeo() As String
         CreaCartellaJalraTro()
+        CaricaComuni()
         CartellaEstratti = CartellaJalraTro & "/ESTRATTI/"
         Directory.CreateDirectory(CartellaEstratti)
-        Dim Emp = Path.Combine(Path.GetTempPath(), "H501_12.EMP")
+        Dim Emp = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".EMP")
         File.WriteAllText(Emp, Estratto)
         CreaImmagine1x1(Emp)
         File.WriteAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT", "ROSSI MARIO|GEOMETRA|ROMA|RSSMRA70A01H501X|1234|RM|" & vbCrLf)
         ConfiguraIOPRE()
+        Return Emp
+    End Function
+
+    <Fact>
+    Sub ConfermaTopograficaScriveIlLibretto()
+        Dim Emp = EstrattoEPregeo()
         Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {
             {"Tecnici", Sub(T)
                             CType(T.Controls.Find("ListBox2", True)(0), ListBox).SelectedIndex = 0
@@ -59,17 +65,31 @@ Public Class AutoTipologie011
             {"Mappali", Sub(M)
                             CType(M.Controls.Find("ListBox1", True)(0), ListBox).SetSelected(0, True)
                             Chiama(M, "ListBox1_Click")
+                            CType(M.Controls.Find("ListBox3", True)(0), ListBox).SelectedIndex = 0
+                            Chiama(M, "ListBox3_Click")
                             Chiama(M, "ToolStripButton1_Click")
                         End Sub},
             {"Form8", Sub(P)
                           P.Controls.Find("TextBox1", True)(0).Text = "321"
                           Chiama(P, "ToolStripButton1_Click")
                       End Sub}}
-        Dim Visti = ChiudendoDialoghi(Sub() Chiama(OK_AutoTipologie6.My.MyProject.Forms.Form1, "Button6_Click"), File:={Emp}, Risposte:=Risposte)
+        Dim Visti = ChiudendoDialoghi(Sub() Chiama(OK_AutoTipologie6.My.MyProject.Forms.Form1, "Button6_Click"), DialogResult.Yes, {Emp}, Risposte)
+        Assert.Equal({"Tecnici", "Mappali", "Form8"}, Visti.Where(Function(V) Not V.Contains("|")))
         Dim Libretto = File.ReadAllText(Path.ChangeExtension(Emp, "DAT"))
         Assert.Equal(Libretto, File.ReadAllText(CartellaJalraTro & "\provviso.txt"))
-        Assert.Contains("ROSSI", Libretto)
-        Assert.Contains("345", Libretto)
-        Assert.Equal("x", String.Join(";", Visti) & vbLf & Libretto)
+        Assert.Contains("|321|H501|12|345|ROSSI MARIO|GEOMETRA|ROMA|", Libretto)
+        Assert.Contains("|CM|Libretto senza geometria di rilievo|", Libretto)
+        Assert.Contains("6|O|345  |000|", Libretto)
+        Assert.Contains("6|C|     |000|a |AAA  |000000400|SN|", Libretto)
+        Assert.Contains("6|<FIS>RSSMRA70A01H501X|", Libretto)
+    End Sub
+
+    <Fact>
+    Sub SenzaTecnicoNonScriveIlLibretto()
+        Dim Emp = EstrattoEPregeo()
+        Dim Visti = ChiudendoDialoghi(Sub() Chiama(OK_AutoTipologie6.My.MyProject.Forms.Form1, "Button6_Click"), DialogResult.Yes, {Emp})
+        Assert.Equal(-1, ContinuaSiNo)
+        Assert.Contains(Visti, Function(V) V.StartsWith("Tecnici") Or V.Contains("TECNICI"))
+        Assert.False(File.Exists(Path.ChangeExtension(Emp, "DAT")))
     End Sub
 End Class

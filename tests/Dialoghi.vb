@@ -30,7 +30,9 @@ Module Dialoghi
                     If F.Modal AndAlso Risposte IsNot Nothing AndAlso Risposte.ContainsKey(F.GetType().Name) Then
                         If Not Risposti.Add(F) Then Continue For
                         Visti.Add(F.GetType().Name)
-                        Risposte(F.GetType().Name)(F)
+                        Dim Modulo = F
+                        ' Posted, so that a dialog the answer opens is closed by a later tick.
+                        F.BeginInvoke(Sub() Risposte(Modulo.GetType().Name)(Modulo))
                     ElseIf F.Modal AndAlso F.GetType().Name = "DialogForm" AndAlso Scelte.Count > 0 Then
                         Dim Nome = Controlli(F).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
                         Visti.Add(F.Text & "|" & Scelte.Peek())

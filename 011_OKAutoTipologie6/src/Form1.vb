@@ -1057,7 +1057,7 @@ Public Class Form1
 
             ComponiLibretto()
 
-            .EstrattoNomeCompleto = UCase(.EstrattoNomeCompleto)
+            .EstrattoNomeCompleto = Path.Combine(Path.GetDirectoryName(.EstrattoNomeCompleto), UCase(Path.GetFileName(.EstrattoNomeCompleto)))
             Boh = Path.GetFileName(.EstrattoNomeCompleto)
             ' The SMP goes to c:\pregeo\estratti under the extract's base name, and an XMP of the
             ' same name there is removed.
@@ -1599,7 +1599,7 @@ Public Class Form1
 
             ComponiLibretto()
 
-            .EstrattoNomeCompleto = UCase(.EstrattoNomeCompleto)
+            .EstrattoNomeCompleto = Path.Combine(Path.GetDirectoryName(.EstrattoNomeCompleto), UCase(Path.GetFileName(.EstrattoNomeCompleto)))
             Boh = Path.GetFileName(.EstrattoNomeCompleto)
             Boh = "c:\pregeo\estratti\" & System.IO.Path.ChangeExtension(Boh, "SMP")
             My.Computer.FileSystem.WriteAllText(Boh, EstrattoDiMappaSMP, False, System.Text.Encoding.ASCII)
