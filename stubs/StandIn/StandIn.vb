@@ -5,7 +5,8 @@
 ' OK_GEOLIBRETTI, OUTDXF, GPStoCSV, and Windows' notepad, mspaint, write, WINWORD, EXCEL, explorer and the web browser
 ' (xdg-open, which mono hands an address or a document to). The build copies it into bin/ under each of those names;
 ' stubs/path/ puts the bare names on PATH. As IOPRE2 ELENCO_LIBRETTI it also writes the empty list of an empty Pregeo archive.
-' It shows the name it was started by and its arguments (for a text file, its text), adds them to $HOME/StandIn.log,
+' It shows the name it was started by and its arguments (for a text file, its text, also where mono dropped the
+' backslashes of an unquoted path), adds them to $HOME/StandIn.log,
 ' and ends when closed, after STANDIN_SECONDI seconds when that is set, or at once when there is no display.
 Module StandIn
     Sub Main(Argomenti As String())
@@ -21,9 +22,10 @@ Module StandIn
 
         Dim Testo = "Stand-in di " & Nome & vbCrLf & "Argomenti: " & String.Join(" ", Argomenti) & vbCrLf
         For Each Argomento In Argomenti
+            Dim Percorso = If(IO.File.Exists(Argomento), Argomento, Ritrova(If(Argomento.StartsWith("/"), "/", Environment.CurrentDirectory), Argomento))
             ' A file with no NUL byte is shown as text.
-            If IO.File.Exists(Argomento) AndAlso Not IO.File.ReadAllBytes(Argomento).Contains(CByte(0)) Then
-                Testo &= vbCrLf & "--- " & Argomento & vbCrLf & IO.File.ReadAllText(Argomento).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
+            If IO.File.Exists(Percorso) AndAlso Not IO.File.ReadAllBytes(Percorso).Contains(CByte(0)) Then
+                Testo &= vbCrLf & "--- " & Percorso & vbCrLf & IO.File.ReadAllText(Percorso).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
             End If
         Next
         Dim Finestra As New Form With {.Text = Nome, .Width = 700, .Height = 500}
@@ -36,4 +38,20 @@ Module StandIn
         End If
         Application.Run(Finestra)
     End Sub
+
+    ''' <summary>Mono splits a program's arguments as a shell does, so an unquoted Windows path
+    ''' arrives without its backslashes ("/root/JalraTroTEMPa.TXT"). The file is found again by
+    ''' matching the names in each folder, from Cartella down, against the start of the text.</summary>
+    Function Ritrova(Cartella As String, Resto As String) As String
+        Resto = Resto.TrimStart("/"c)
+        If Resto = "" Then Return Cartella
+        If Not IO.Directory.Exists(Cartella) Then Return Nothing
+        For Each Voce In IO.Directory.GetFileSystemEntries(Cartella).Select(Function(V) IO.Path.GetFileName(V)).OrderByDescending(Function(V) V.Length)
+            If Resto.StartsWith(Voce, StringComparison.OrdinalIgnoreCase) Then
+                Dim Trovato = Ritrova(IO.Path.Combine(Cartella, Voce), Resto.Substring(Voce.Length))
+                If Trovato IsNot Nothing Then Return Trovato
+            End If
+        Next
+        Return Nothing
+    End Function
 End Module
