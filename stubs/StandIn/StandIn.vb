@@ -22,7 +22,9 @@ Module StandIn
 
         Dim Testo = "Stand-in di " & Nome & vbCrLf & "Argomenti: " & String.Join(" ", Argomenti) & vbCrLf
         For Each Argomento In Argomenti
-            Dim Percorso = If(IO.File.Exists(Argomento), Argomento, Ritrova(If(Argomento.StartsWith("/"), "/", Environment.CurrentDirectory), Argomento))
+            Dim Percorso = Argomento
+            ' A Windows path is shorter than 260 characters.
+            If Not IO.File.Exists(Percorso) AndAlso Argomento.Length < 260 Then Percorso = Ritrova(If(Argomento.StartsWith("/"), "/", Environment.CurrentDirectory), Argomento)
             ' A file with no NUL byte is shown as text.
             If IO.File.Exists(Percorso) AndAlso Not IO.File.ReadAllBytes(Percorso).Contains(CByte(0)) Then
                 Testo &= vbCrLf & "--- " & Percorso & vbCrLf & IO.File.ReadAllText(Percorso).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
@@ -45,9 +47,14 @@ Module StandIn
     Function Ritrova(Cartella As String, Resto As String) As String
         Resto = Resto.TrimStart("/"c)
         If Resto = "" Then Return Cartella
-        If Not IO.Directory.Exists(Cartella) Then Return Nothing
-        For Each Voce In IO.Directory.GetFileSystemEntries(Cartella).Select(Function(V) IO.Path.GetFileName(V)).OrderByDescending(Function(V) V.Length)
-            If Resto.StartsWith(Voce, StringComparison.OrdinalIgnoreCase) Then
+        Dim Voci As String()
+        Try
+            Voci = IO.Directory.GetFileSystemEntries(Cartella)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+        For Each Voce In Voci.Select(Function(V) IO.Path.GetFileName(V)).OrderByDescending(Function(V) V.Length)
+            If Voce <> "" AndAlso Resto.StartsWith(Voce, StringComparison.OrdinalIgnoreCase) Then
                 Dim Trovato = Ritrova(IO.Path.Combine(Cartella, Voce), Resto.Substring(Voce.Length))
                 If Trovato IsNot Nothing Then Return Trovato
             End If
