@@ -1,5 +1,3 @@
-Imports System.IO.Compression
-
 ' Tests of the commands of Estratti2DXF, called behind the licence check the way Wegis runs them.
 Public Class Estratti2DXF002
     Private Lavoro As String

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ' The launcher's jobs, through its controls as Form1 joins them; the form is made but not shown, so its
 ' Load (with the licence check) does not run.
 Public Class JalraTroMappa004

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ' OK_Calcoli: Bilatera (Form3), Tracciamento (Form4), punti in arco (Form5). Numbers checked by hand.
 Public Class Calcoli007
     Private Function Bilatera(Distanza1 As String, Distanza2 As String) As OK_Calcoli.Form3

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ' ELAB2DXF: the All2All point editor (its state in risorse\cfg, list edits with undo, find and
 ' replace, macros, the DP2000 export). Each test prepares the folders the start makes.
 Public Class Elab2DXF009

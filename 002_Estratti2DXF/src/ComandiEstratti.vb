@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.IO.Compression
-Imports System.Text
-
 ''' <summary>
 ''' The commands of Estratti2DXF (the word the launcher and the other programs pass on the command
 ''' line) joined to the routines of Pregeo, RoutineComuni and Module1, and the DXF file written out

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' The members of All2All that the other pieces call and do not hold (the list edits that MACRO runs
 ''' as All2All.X(), TextFile), its Load, the start commands, and the menu events with no code joined.

@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Archive of the XML cadastral searches, JalraTro\ARCHIVI\XML\. A search is read with
 ''' LetturaXML; importing one with NomePartNML also files its parcel in ARCHIVI\PARTICELLE and

@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Archive of the DXF sheets, JalraTro\ARCHIVI\DXF\, which the p7m import fills. A selected
 ''' sheet shows its first lines, where a migrated DXF carries its "999" heading.

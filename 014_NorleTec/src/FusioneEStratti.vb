@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Archive of the merged extracts, JalraTro\ARCHIVI\FUSIONI\: an EMP extract with its PNG
 ''' image, or a DXF. An EMP opens in Estratti2DXF, which takes the extract as its argument.

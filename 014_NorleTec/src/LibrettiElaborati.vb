@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Archive of the booklets elaborated by Pregeo, the files filed under
 ''' JalraTro\ARCHIVI\LibrettiElaborati\ by year (RILIEVO.DAT, RILIEVO.CSV, RILIEVO.EMP ...).

@@ -1,5 +1,3 @@
-Imports System.Text
-
 Namespace JalraTroMappa2026
 Public Class Form7
 
