@@ -18,7 +18,7 @@ export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH" MONO_PATH="
 export HOME=$(mktemp -d /tmp/jalratro-home.XXXX)
 (cd bin && bash ../stubs/casa.sh "$HOME")
 rm -f bin/TestResults.xml
-timeout 1800 xvfb-run -a mono bin/xunit.console.exe bin/Tests.dll -noshadow -xml bin/TestResults.xml
+timeout 1800 xvfb-run -a mono bin/xunit.console.exe bin/Tests.dll -noshadow -noappdomain -xml bin/TestResults.xml
 rc=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET
