@@ -1,11 +1,7 @@
-Imports System.IO
-
 Public Class SalvaIstantanea001
     <Fact>
     Sub SalvaScriveLImmagineNelFormatoScelto()
-        NuovaCasa()
-        CreaCartellaJalraTro()
-        Dim Cartella = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "istantanea-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim Cartella = NuovaCasa()
         Dim F = OK_SalvaIstantanea.My.MyProject.Forms.Form2
         F.ToolStripLabel1.Text = Cartella
         F.PNGToolStripMenuItem.PerformClick()
@@ -21,7 +17,6 @@ Public Class SalvaIstantanea001
     <Fact>
     Sub ConfigurazioneTornaComeSalvataEFormatoVuotoDiventaBMP()
         NuovaCasa()
-        CreaCartellaJalraTro()
         Dim F = OK_SalvaIstantanea.My.MyProject.Forms.Form2
         F.ToolStripLabel3.Text = "0.5"
         F.ToolStripDropDownButton2.Text = "GIF"
