@@ -347,7 +347,7 @@ Public Class Form1
         ' Deleting removes the folder itself, so the next line recreates it. Cancelling the
         ' recycle-bin dialog raises OperationCanceledException, so recreation happens only after a
         ' completed delete.
-        My.Computer.FileSystem.DeleteDirectory(CartellaJalraTro & "\temp", FileIO.UIOption.AllDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        My.Computer.FileSystem.DeleteDirectory(CartellaJalraTro & "\TEMP", FileIO.UIOption.AllDialogs, FileIO.RecycleOption.SendToRecycleBin)
         My.Computer.FileSystem.CreateDirectory(CartellaJalraTro & "\TEMP")
         MsgBox("Fatto!")
 
@@ -385,7 +385,7 @@ Public Class Form1
     End Sub
 
     Private Sub RegisterProgram()
-        Dim dotnet As RegistryKey = Registry.ClassesRoot.OpenSubKey(".new")
+        Dim dotnet As RegistryKey = Registry.ClassesRoot.OpenSubKey(".emp")
         Dim rightAccess As Microsoft.Win32.RegistryKeyPermissionCheck = _
         RegistryKeyPermissionCheck.ReadWriteSubTree
 

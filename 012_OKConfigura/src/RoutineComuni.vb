@@ -24,7 +24,7 @@ Module RoutineComuni
                 DownLoadDiretto()
                 If Dir(FileLocale) = "" Then
                     MsgBox("Il file " + FileLocale + vbCrLf + vbCrLf + " NON è stato trovato!")
-                    FileLocale = (FileLocale = System.Windows.Forms.Application.StartupPath + "\" + Modulo)
+                    FileLocale = System.Windows.Forms.Application.StartupPath + "\" + Modulo
                 Else
                     FileCopy(FileLocale, System.Windows.Forms.Application.StartupPath + "\" + Modulo)
                 End If
