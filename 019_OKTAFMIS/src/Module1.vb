@@ -1,7 +1,6 @@
 Module Module1
 
     Public Sub GeneraMisUmana()
-        With Pregeo
             Dim RigaDis As String
             Dim Righe As Double
             Dim DD As Double
@@ -14,9 +13,9 @@ Module Module1
             Dim FileDis As IO.StreamWriter
 
             ' With no distance file name set, nothing is read and no output file is written.
-            If .NomeFileDis = "" Then Exit Sub
+            If Pregeo.NomeFileDis = "" Then Exit Sub
 
-            RigaDis = My.Computer.FileSystem.ReadAllText(.DrivePregeoProg & "\pregeo\arch\" & .NomeFileDis)
+            RigaDis = My.Computer.FileSystem.ReadAllText(Pregeo.DrivePregeoProg & "\pregeo\arch\" & Pregeo.NomeFileDis)
             Righe = Len(RigaDis)
 
             ' Records start 77 characters apart and only the first 76 of each are kept. A
@@ -36,24 +35,24 @@ Module Module1
                     ' Blanks become zeros, so "  45" becomes "045".
                     A1 = Right(A1, 3)
                     A1 = Replace(A1, " ", "0")
-                    .PFNomeDopo = "PF" & Replace(Mid(RigaDis, 16, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 12, 1), " ", "0") & "/" & Left(RigaDis, 5)
+                    Pregeo.PFNomeDopo = "PF" & Replace(Mid(RigaDis, 16, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 12, 1), " ", "0") & "/" & Left(RigaDis, 5)
                 Else
-                    .PFNomePrima = "PF" & Replace(Mid(RigaDis, 16, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 12, 1), " ", "0") & "/" & Left(RigaDis, 5)
-                    .ComponiPF()
+                    Pregeo.PFNomePrima = "PF" & Replace(Mid(RigaDis, 16, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 12, 1), " ", "0") & "/" & Left(RigaDis, 5)
+                    Pregeo.ComponiPF()
                 End If
                 ' PFNomeDopo is read whichever branch ran above.
-                PFRif = .PFNomeDopo
+                PFRif = Pregeo.PFNomeDopo
 
                 A1 = Mid(RigaDis, 25, 4)
                 If Val(A1) < 1000 Then
                     A1 = Right(A1, 3)
                     A1 = Replace(A1, " ", "0")
-                    .PFNomeDopo = "PF" & Replace(Mid(RigaDis, 34, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 30, 1), " ", "0") & "/" & Mid(RigaDis, 19, 5)
+                    Pregeo.PFNomeDopo = "PF" & Replace(Mid(RigaDis, 34, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 30, 1), " ", "0") & "/" & Mid(RigaDis, 19, 5)
                 Else
-                    .PFNomePrima = "PF" & Replace(Mid(RigaDis, 34, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 30, 1), " ", "0") & "/" & Mid(RigaDis, 19, 5)
-                    .ComponiPF()
+                    Pregeo.PFNomePrima = "PF" & Replace(Mid(RigaDis, 34, 2), " ", "0") & "/" & A1 & Replace(Mid(RigaDis, 30, 1), " ", "0") & "/" & Mid(RigaDis, 19, 5)
+                    Pregeo.ComponiPF()
                 End If
-                PFMis = .PFNomeDopo
+                PFMis = Pregeo.PFNomeDopo
                 A1 = " " & Mid(RigaDis, 51, 12) & Mid(RigaDis, 64, 12) & "  " & Mid(RigaDis, 37, 4) & " " & Mid(RigaDis, 41, 7)
                 ' The lesser name always comes first, so a pair is written the same way whichever
                 ' point was the reference.
@@ -66,14 +65,13 @@ Module Module1
             Next
 
             ' Output is overwritten, never appended.
-            RR = Mid(.NomeFileDis, 1, 2) & ".DDD"
-            FileNomeCompleto = .DrivePregeoProg & "\fiducial\dati\" & RR
+            RR = Mid(Pregeo.NomeFileDis, 1, 2) & ".DDD"
+            FileNomeCompleto = Pregeo.DrivePregeoProg & "\fiducial\dati\" & RR
             FileDis = My.Computer.FileSystem.OpenTextFileWriter(FileNomeCompleto, False, System.Text.Encoding.ASCII)
             For DD = 0 To Righe Step 1
                 FileDis.WriteLine(ElencoDis(DD))
             Next
             FileDis.Close()
-        End With
     End Sub
 
 End Module
