@@ -1,0 +1,36 @@
+Public Class BelviVia018
+    Private Sub Clic(Nome As String)
+        Dim F = BelviVia.My.MyProject.Forms.Form1
+        F.GetType().GetMethod(Nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {Nothing, EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Sub BackupDiPregeoConLaConfigurazioneSalvata()
+        Dim Cartella = NuovaCasa()
+        Dim Lavoro = Directory.CreateDirectory(Cartella & "/lavoro/c:/pregeo/arch").Parent.Parent.Parent.FullName
+        File.WriteAllText(Lavoro & "/c:/pregeo/arch/arch2.db", "archivio")
+        ' File.Exists prende "c:\pregeo\arch\arch2.db" come nome nella cartella di lavoro.
+        Process.Start("ln", "-s c:/pregeo/arch/arch2.db " & Lavoro & "/c:\\pregeo\\arch\\arch2.db").WaitForExit()
+        File.WriteAllText(Cartella & "/pregeo.INI", "[DISCHI]")
+        PercorsoWindows = Cartella
+        Dim F = BelviVia.My.MyProject.Forms.Form1
+        F.TextBox1.Text = "c:\pregeo\exe"
+        F.TextBox2.Text = Cartella & "/backup"
+        F.TextBox3.Text = "_PROVA"
+        Clic("Button1_Click")
+        Assert.Equal({"c:\pregeo\exe", Cartella & "/backup", "_PROVA"}, File.ReadAllLines(Cartella & "/OK_Pregeo.INI"))
+        Dim Prima = Environment.CurrentDirectory
+        Try
+            Environment.CurrentDirectory = Lavoro
+            Clic("Button2_Click")
+        Finally
+            Environment.CurrentDirectory = Prima
+        End Try
+        Dim Copie = Directory.GetFiles(Cartella & "/backup").Select(Function(N) Path.GetFileName(N)).OrderBy(Function(N) N).ToList()
+        Assert.Equal(2, Copie.Count)
+        Assert.EndsWith("_PROVA_ARCH2.DB", Copie(0))
+        Assert.Equal(Copie(0).Replace("ARCH2.DB", "PREGEO.INI"), Copie(1))
+        Assert.Equal("archivio", File.ReadAllText(Cartella & "/backup/" & Copie(0)))
+        Assert.Equal(Copie, F.ListBox1.Items.Cast(Of String).OrderBy(Function(N) N).ToList())
+    End Sub
+End Class
