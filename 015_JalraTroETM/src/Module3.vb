@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.IO.File
 Imports System.Text
 Imports System.Diagnostics
 
@@ -112,7 +111,7 @@ Module Module3
             For Linea1 = 1 To Q1 Step 73
                 FileEstratto = Mid(TestoEstratto, Linea1, 71)
                 TempMIS = Trim(Mid(FileEstratto, 11, 5))
-                Misura300 = Trim(Mid(FileEstratto, Linea1 + 28, 5))
+                Misura300 = Trim(Mid(FileEstratto, 29, 5))
                 ' A distance is kept only when its code in columns 11-15 appears in the list of
                 ' selected sheets.
                 If InStr(Misura150, TempMIS) > 0 And InStr(FileEstratto, Misura300) > 0 Then
