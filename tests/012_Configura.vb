@@ -55,4 +55,21 @@ Public Class Configura012
         Clic("ApriEMPConCADxxToolStripMenuItem_Click")
         Assert.Equal("altro", Registry.ClassesRoot.OpenSubKey("JalraTroMappa").GetValue(""))
     End Sub
+
+    <Fact>
+    Sub CopiaScriveLElencoPerIlBloccoNote()
+        Dim Cartella = NuovaCasa()
+        Dim F = OK_Configura.My.MyProject.Forms.Form1
+        F.ListBox1.Items.Clear()
+        F.ListBox1.Items.AddRange({"Computer Name: prova", "Cartella Windows : "})
+        Clic("ToolStripButton1_Click")
+        Assert.Equal("Computer Name: prova" & vbCrLf & "Cartella Windows : " & vbCrLf, File.ReadAllText(Cartella & "/TEMP/InfoPC.TXT"))
+    End Sub
+
+    <Fact>
+    Sub CollegamentoSulDesktop()
+        Dim Desktop = My.Computer.FileSystem.SpecialDirectories.Desktop
+        Clic("ToolStripButton13_Click")
+        Assert.Contains("TargetPath=" & Application.ExecutablePath, File.ReadAllText(Desktop & "/OK_Configura.lnk"))
+    End Sub
 End Class

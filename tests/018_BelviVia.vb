@@ -33,4 +33,12 @@ Public Class BelviVia018
         Assert.Equal("archivio", File.ReadAllText(Cartella & "/backup/" & Copie(0)))
         Assert.Equal(Copie, F.ListBox1.Items.Cast(Of String).OrderBy(Function(N) N).ToList())
     End Sub
+
+    <Fact>
+    Sub CollegamentoSulDesktop()
+        Dim Desktop = My.Computer.FileSystem.SpecialDirectories.Desktop
+        Clic("Button4_Click")
+        Dim Nome = Split(Path.GetFileName(Application.ExecutablePath), ".")(0)
+        Assert.Contains("TargetPath=" & Application.ExecutablePath, File.ReadAllText(Desktop & "/" & Nome & ".lnk"))
+    End Sub
 End Class
