@@ -6,6 +6,7 @@ Public Class Form1
         Dim AutoEsegui As String, ComandoAux As Object
 
         AutoEsegui = UCase(Command()) : JalraTro.CreaCartellaJalraTro() : TEMPOSCADUTO.TempoScadutoOld()
+        CaricaComuni()
         AutoEsegui = Replace(AutoEsegui, Chr(34), "") : Comando = UCase(AutoEsegui)
         ComandoAux = Split(Comando, ".")
 
@@ -100,8 +101,8 @@ Public Class Form1
         If result = DialogResult.Yes Then
             ' The last "\" segment is the bare file name. Copying is skipped when the source
             ' already is the target folder, compared case-insensitively.
-            TuttiPezzi = Split(NomeFilePDFDaCaricare, "\")
-            FileRemoto = NomeFilePDFDaCaricare : FileLocale = "c:\pregeo\estratti\" & TuttiPezzi(UBound(TuttiPezzi))
+            TuttiPezzi = Split(Replace(Path.ChangeExtension(NomeFilePDFDaCaricare, "EMP"), "/", "\"), "\")
+            FileRemoto = Join(TuttiPezzi, "\") : FileLocale = "c:\pregeo\estratti\" & TuttiPezzi(UBound(TuttiPezzi))
             If UCase(FileLocale) <> UCase(FileRemoto) Then
                 FileCopy(FileRemoto, FileLocale)
 

@@ -8,11 +8,11 @@ Module Module1
     Public DiscoInstallazione As String
 
 
-    Sub TempoScaduto()
+    Sub VerificaTempoScaduto()
         Dim data As Date
         data = Now
         ' Left turns the date into text using the current culture's date format.
         data = Left(data, 10)
-        Global.DXF2WEGIS.TEMPOSCADUTO.TempoScadutoOld()
+        Global.Estratti2DXF.TEMPOSCADUTO.TempoScadutoOld()
     End Sub
 End Module
