@@ -30,6 +30,13 @@ Public Class DXF2WEGIS008
                 Dialoghi = ChiudendoDialoghi(Sub() DXF2WEGIS.My.MyProject.Forms.Form1.DadxfAEMP1(), Risposta, {Cartella & "/" & Nome & ".DXF"})
             Catch Assente As ComponentModel.Win32Exception When Not File.Exists(Application.StartupPath & "/OK_Estratti.EXE")
             End Try
+            ' OK_Estratti, avviato con il nome dell'estratto, si chiude qui (per id).
+            For Each P In Process.GetProcesses()
+                Try
+                    If File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(Nome) Then P.Kill()
+                Catch
+                End Try
+            Next
             Dim Estratto = File.ReadAllLines(Cartella & "/" & Nome & ".EMP")
             Assert.Matches("^0\|\d{8}\|MI0000001/\d{4}\|A123\|00370\|100,101\|MI\|", Estratto(0))
             Assert.Equal({"8|1%|2000.000|1000.000|", "8|2%|2010.000|1000.000|", "8|3%|2000.000|1010.000|", "8|4%|2010.000|1010.000|", "8|5%|2000.000|1020.000|", "8|6%|2010.000|1020.000|",
