@@ -12,7 +12,8 @@ Public Class DXF2WEGIS008
     <InlineData(DialogResult.No)>
     <InlineData(DialogResult.Yes)>
     Sub DaDXFAEstrattoAutoallestitoEInPregeo(Risposta As DialogResult)
-        NuovaCasa()
+        PercorsoWindows = NuovaCasa()
+        File.WriteAllText(PercorsoWindows & "/pregeo.ini", "")
         CaricaComuni()
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) ' il dialogo dei file di mono vi si apre
         Dim Nome = "E" & Guid.NewGuid().ToString("N").ToUpper()

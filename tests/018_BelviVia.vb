@@ -12,6 +12,7 @@ Public Class BelviVia018
         ' File.Exists prende "c:\pregeo\arch\arch2.db" come nome nella cartella di lavoro.
         Process.Start("ln", "-s c:/pregeo/arch/arch2.db " & Lavoro & "/c:\\pregeo\\arch\\arch2.db").WaitForExit()
         File.WriteAllText(Cartella & "/pregeo.INI", "[DISCHI]")
+        File.WriteAllText(Cartella & "/pregeo.ini", "[DISCHI]") ' CaricaComuni la legge con questo nome
         PercorsoWindows = Cartella
         Dim F = BelviVia.My.MyProject.Forms.Form1
         F.TextBox1.Text = "c:\pregeo\exe"
