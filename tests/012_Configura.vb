@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Public Class Configura012
     Private Sub Clic(Nome As String)
         Dim F = OK_Configura.My.MyProject.Forms.Form1
