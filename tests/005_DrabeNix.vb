@@ -1,0 +1,73 @@
+Imports System.Drawing.Imaging
+
+Module DocfaDiProva
+    ''' <summary>Una piccola cartella di Docfa: tabelle, e in doc\ la pratica DF00123 con la planimetria
+    ''' P000001.001 (TIFF, A4 1:200), il suo file dei poligoni e l'elenco dei subalterni.</summary>
+    Function NuovaCartellaDocfa() As String
+        Dim Docfa = Path.Combine(Path.GetTempPath(), "docfa-" & Guid.NewGuid().ToString("N"))
+        Dim Doc = Path.Combine(Docfa, "doc")
+        Directory.CreateDirectory(Doc)
+        Directory.CreateDirectory(Path.Combine(Docfa, "CLASSA"))
+        Directory.CreateDirectory(Path.Combine(Docfa, "PGM"))
+        ' Windows non distingue le maiuscole: il codice scrive doc e DOC, PGM e pgm, tariffe.dat e TARIFFE.DAT.
+        Process.Start("ln", "-s doc " & Path.Combine(Docfa, "DOC")).WaitForExit()
+        Process.Start("ln", "-s PGM " & Path.Combine(Docfa, "pgm")).WaitForExit()
+        File.WriteAllText(Path.Combine(Docfa, "NCUSTO.DAT"), "")
+        File.WriteAllText(Path.Combine(Docfa, "tariffe.dat"), "0042TARIFFE")
+        Process.Start("ln", "-s tariffe.dat " & Path.Combine(Docfa, "TARIFFE.DAT")).WaitForExit()
+        File.WriteAllText(Path.Combine(Docfa, "CLASSA", "CL.DAT"), "classi")
+        File.WriteAllText(Path.Combine(Docfa, "comuni.dat"),
+            "@F" & "0042 " & "GENOVA".PadRight(54) & "GE1" & "@F" & "0099 " & "RAPALLO".PadRight(54) & "GE0")
+        File.WriteAllText(Path.Combine(Docfa, "comunt.dat"), "@B D969GENOVA             XGE")
+        File.WriteAllText(Path.Combine(Docfa, "stradari.dat"), "@1VIA ROMA@2VIA GARIBALDI")
+        File.WriteAllText(Path.Combine(Docfa, "setup.dat"), "00000001" & "ROSSI".PadRight(20) & "    " & "MARIO".PadRight(20) & "RSSMRA70A01D969X" & " 4" & "12345" & "GE")
+        File.WriteAllText(Path.Combine(Doc, "DF00123ATT.DAT"), "@TESTA@XP00000100140200")
+        File.WriteAllText(Path.Combine(Doc, "EP00123.DAT"), "subalterni")
+        File.WriteAllText(Path.Combine(Doc, "NP000001.001"), String.Join(vbCr,
+            "R1", "R2", "R3", "21" & "0000000" & "0002" & "001000001000 002000001000 002000002000" & "  ", "00 001000002000  "))
+        Using Pianta As New Bitmap(120, 80)
+            Pianta.Save(Path.Combine(Doc, "P000001.001"), ImageFormat.Tiff)
+        End Using
+        Return Docfa
+    End Function
+
+    ''' <summary>Form6 con la cartella di Docfa di prova, fatto come dopo il controllo della licenza.</summary>
+    Function Form6ConPratiche() As DrabeNix.Form6
+        NuovaCasa()
+        OK_ArchiviDocfa.CartellaDocfa = NuovaCartellaDocfa()
+        Dim Omnia As New DrabeNix.Form6
+        Omnia.DataGridView1.ColumnCount = 5   ' come Form6_Load prima di CaricaDocfa
+        Omnia.CaricaDocfa()
+        Return Omnia
+    End Function
+End Module
+
+Public Class DrabeNix005
+    <Fact>
+    Sub CaricaDocfaElencaLePratiche()
+        Dim Omnia = Form6ConPratiche()
+        Assert.Equal("DF00123", Omnia.DataGridView1.Rows(0).Cells(0).Value)
+    End Sub
+
+    <Fact>
+    Sub SelezionaGrigliaElencaLePlanimetrie()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Assert.Equal("DF00123", Omnia.NomePratica)
+        Assert.Equal({"P000001.001"}, Omnia.ListBox2.Items.Cast(Of String)())
+        Assert.Equal({"A4  200"}, Omnia.ListBox7.Items.Cast(Of String)())
+        Assert.Equal({"NP000001.001"}, Omnia.ListBox6.Items.Cast(Of String)())
+        Assert.Equal("EP00123.DAT", Omnia.Button1.Text)
+    End Sub
+
+    <Fact>
+    Sub PlanimetriaScrivePlaniEmpDaiPoligoni()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Assert.Equal(120, Omnia.PictureBox1.Image.Width)
+        Assert.Equal({"0|AUTOALLESTITO|0|0|0|0|0|0|0|PLANIMETRIA|", "8|1|20.000|20.000|", "8|2|20.000|40.000|",
+                      "8|3|40.000|40.000|", "8|4|40.000|20.000|", "7|4|1|2|3|4|NC|0|0|0|",
+                      "6|INQUADRAMENTO|59.40|0|0.02539298669|0|0|0|", ""},
+                     File.ReadAllText(CartellaJalraTro & "\temp\plani.emp").Split({vbCrLf}, StringSplitOptions.None))
+    End Sub
+End Class
