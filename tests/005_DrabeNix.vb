@@ -31,6 +31,11 @@ Module DocfaDiProva
         Return Docfa
     End Function
 
+    ''' <summary>Il gestore di un clic, come quando l'utente clicca sul controllo del modulo mostrato.</summary>
+    Sub Clicca(Modulo As Form, Gestore As String)
+        Modulo.GetType().GetMethod(Gestore, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Modulo, {Modulo, EventArgs.Empty})
+    End Sub
+
     ''' <summary>Form6 con la cartella di Docfa di prova, fatto come dopo il controllo della licenza.</summary>
     Function Form6ConPratiche() As DrabeNix.Form6
         NuovaCasa()
@@ -69,5 +74,94 @@ Public Class DrabeNix005
                       "8|3|40.000|40.000|", "8|4|40.000|20.000|", "7|4|1|2|3|4|NC|0|0|0|",
                       "6|INQUADRAMENTO|59.40|0|0.02539298669|0|0|0|", ""},
                      File.ReadAllText(CartellaJalraTro & "\temp\plani.emp").Split({vbCrLf}, StringSplitOptions.None))
+    End Sub
+
+    <Fact>
+    Sub EsportaPraticaArchiviaInPraticheDocfa()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Omnia.EsportaPratica()
+        Dim Archivio = CartellaJalraTro & "\PRATICHEDOCFA\DF00123\"
+        Assert.Equal(120, Image.FromFile(Archivio.Replace("\", "/") & "P000001.001.PNG").Width)
+        Assert.True(File.Exists(Archivio & "P000001.001.TIF") And File.Exists(Archivio & "NP000001.001.NTF"))
+        Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|1|1|0.02539298669|1:200|0|0|" & vbCrLf,
+                     File.ReadAllText(Archivio & "P000001.001.EMP"))
+        Assert.Equal(Archivio.TrimEnd("\"c), File.ReadAllText(CartellaJalraTro & "\risorse\cfg\Chiediscala.TXT"))
+    End Sub
+
+    <Fact>
+    Sub ListaCartelleElencaLeArchiviate()
+        Dim Omnia = Form6ConPratiche()
+        Directory.CreateDirectory(CartellaJalraTro & "\PRATICHEDOCFA\DF00123")
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Omnia.ToolStripMenuItem1.PerformClick())
+        Assert.Equal({"Archivio Pratiche|"}, Dialoghi)
+        Assert.Equal({"DF00123"}, DrabeNix.My.MyProject.Forms.ListaCartelle.ListBox1.Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Sub CartellaDocfaScelta()
+        Dim Omnia = Form6ConPratiche()
+        Dim Altra = NuovaCartellaDocfa()
+        File.Move(Path.Combine(Altra, "doc", "DF00123ATT.DAT"), Path.Combine(Altra, "doc", "DF00777ATT.DAT"))
+        Omnia.FolderBrowserDialog1.SelectedPath = Altra
+        ChiudendoDialoghi(Sub() Omnia.ToolStripMenuItem3.PerformClick())
+        Assert.Equal(Altra, File.ReadAllText(CartellaJalraTro & "\JalraTroPlan.TXT"))
+        Assert.Equal("DF00777", Omnia.DataGridView1.Rows(0).Cells(0).Value)
+    End Sub
+
+    <Fact>
+    Sub CopiaDiBackupDiDocfa()
+        Dim Omnia = Form6ConPratiche()
+        Directory.CreateDirectory(CartellaJalraTro & "/RISORSE/DocfaBackup")
+        Directory.Move(NuovaCartellaDocfa(), CartellaJalraTro & "/RISORSE/DocfaBackup/COPIA")
+        Omnia.ToolStripComboBox1.Items.Add("COPIA")
+        Omnia.ToolStripComboBox1.SelectedIndex = 0
+        Assert.Equal(CartellaJalraTro & "\risorse\DocfaBackup\COPIA", OK_ArchiviDocfa.CartellaDocfa)
+        Assert.Equal("DF00123", Omnia.DataGridView1.Rows(0).Cells(0).Value)
+    End Sub
+
+    <Fact>
+    Sub TabelleDiDocfaInTesto()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.ProvinceToolStripMenuItem.PerformClick()
+        Omnia.ComuniToolStripMenuItem.PerformClick()
+        Omnia.Comuni1ToolStripMenuItem.PerformClick()
+        Omnia.TecniciToolStripMenuItem.PerformClick()
+        Omnia.StradarioToolStripMenuItem.PerformClick()
+        Dim Testo = Function(Nome As String) File.ReadAllText(CartellaJalraTro & "\temp\" & Nome)
+        Assert.Equal("0042 " & "GENOVA".PadRight(54) & "GE1" & vbCrLf, Testo("Province.TXT"))
+        Assert.Equal("D969 GENOVA              GE" & vbCrLf, Testo("Comunt.TXT"))
+        Assert.Contains("RAPALLO", Testo("Comuni.TXT"))
+        Assert.Equal("ROSSI".PadRight(20) & "    MARIO".PadRight(20) & "RSSMRA70A01D969X Geometri 12345 GE" & vbCrLf, Testo("tecnici.TXT"))
+        Assert.Equal("VIA ROMA" & vbCrLf & "VIA GARIBALDI" & vbCrLf, Testo("stradari.TXT"))
+    End Sub
+
+    <Fact>
+    Sub EsportaListaPratiche()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.EsportaListaPraticheToolStripMenuItem.PerformClick()
+        Assert.StartsWith("DF00123 " & Space(30) & " " & Space(5) & " " & Format(Date.Today, "dd/MM/yyyy"),
+                          File.ReadAllText(CartellaJalraTro & "\temp\ListaPratiche.TXT"))
+    End Sub
+
+    <Fact>
+    Sub ModificaConPaintRisalvaInCCITT4()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        ChiudendoDialoghi(Sub() Omnia.ToolStripButton2.PerformClick(), DialogResult.Yes)
+        Using Pianta = Image.FromFile(Path.Combine(OK_ArchiviDocfa.CartellaDocfa, "doc", "P000001.001"))
+            Assert.Equal(4, Pianta.GetPropertyItem(&H103).Value(0))  ' Compression 4 = CCITT T.6
+            Assert.Equal(200, Pianta.HorizontalResolution)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub ElencoSubalterniAlCES()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Directory.CreateDirectory(CartellaJalraTro & "/CES")
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Clicca(Omnia, "Button1_Click"))
+        Assert.Empty(Dialoghi)
+        Assert.Equal("subalterni", File.ReadAllText(CartellaJalraTro & "\CES\EP00123.DAT"))
     End Sub
 End Class

@@ -614,10 +614,10 @@ Public Class Form6
                 SaveEncoderParameters.Param(0) = Quality
 
                 ' The Using releases the PNG before the TIF is copied over the original plan.
-                Using ImageTiff As System.Drawing.Image = System.Drawing.Image.FromFile(FileRemoto)
+                Using ImageTiff As System.Drawing.Image = System.Drawing.Image.FromFile(IO.Path.GetFullPath(FileRemoto))
                     Dim btmpTiff As Bitmap = New System.Drawing.Bitmap(ImageTiff)
                     btmpTiff.SetResolution(200, 200)
-                    btmpTiff.Save(outputFile, TiffCodecInfo, SaveEncoderParameters)
+                    btmpTiff.Save(IO.Path.GetFullPath(outputFile), TiffCodecInfo, SaveEncoderParameters)
                     btmpTiff.Dispose()
                 End Using
                 NomeFile = Nothing
@@ -710,8 +710,8 @@ Public Class Form6
                 FileCopy(CartellaDocfa & "\DOC\" & NumFi$, CartellaSalvataggio & "\" & NumFi$ + ".TIF")
                 FileCopy(CartellaDocfa & "\DOC\" & NumFi$, CartellaSalvataggio & "\" & NumFi$)
 
-                Using inputTiffImage As System.Drawing.Bitmap = DirectCast(System.Drawing.Image.FromFile(CartellaSalvataggio & "\" & NumFi$ + ".TIF"), System.Drawing.Bitmap)
-                    inputTiffImage.Save(CartellaSalvataggio & "\" & NumFi$ + ".PNG")
+                Using inputTiffImage As System.Drawing.Bitmap = DirectCast(System.Drawing.Image.FromFile(IO.Path.GetFullPath(CartellaSalvataggio & "\" & NumFi$ + ".TIF")), System.Drawing.Bitmap)
+                    inputTiffImage.Save(IO.Path.GetFullPath(CartellaSalvataggio & "\" & NumFi$ + ".PNG"))
                     ' From the third character on, trimmed, "A4  200" gives "200".
                     Dim ScalaP$ = Trim(Mid(ListBox7.Items(NumFIE), 3))
 
