@@ -302,7 +302,6 @@ Public Class Form1
 
         MsgBox("Ultimo aggiornamento: " & C(0))
 
-        B = A(2)
 
         C = Split(B, ".")
 
