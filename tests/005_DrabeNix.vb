@@ -164,4 +164,38 @@ Public Class DrabeNix005
         Assert.Empty(Dialoghi)
         Assert.Equal("subalterni", File.ReadAllText(CartellaJalraTro & "\CES\EP00123.DAT"))
     End Sub
+
+    <Fact>
+    Sub DoppioClicOffreDiArchiviareLaPratica()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Clicca(Omnia, "DataGridView1_DoubleClick"), DialogResult.Yes)
+        Assert.Equal({"Archiviazione pratiche Docfa|Pratica non archiviata." & vbCrLf & "Vuoi archiviarla?"}, Dialoghi)
+        Assert.True(File.Exists(CartellaJalraTro & "\PRATICHEDOCFA\DF00123\P000001.001.TIF"))
+        Assert.Empty(ChiudendoDialoghi(Sub() Clicca(Omnia, "DataGridView1_DoubleClick")))
+    End Sub
+
+    <Fact>
+    Sub CopiaImmagineNegliAppunti()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Omnia.CopiaImmagineToolStripMenuItem.PerformClick()
+        Assert.Equal(120, Clipboard.GetImage().Width)
+    End Sub
+
+    <Fact>
+    Sub FileDeiPoligoniInTesto()
+        Dim Omnia = Form6ConPratiche()
+        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Omnia.ListBox6.SelectedIndex = 0
+    End Sub
+
+    <Fact>
+    Sub RecuperaNomeDocfaDalPdf()
+        Dim Omnia = Form6ConPratiche()
+        Dim Pdf = Path.Combine(OK_ArchiviDocfa.CartellaDocfa, "stampa.pdf")
+        File.WriteAllText(Pdf, "%PDF-1.4 /T (x) /NM (GE0123456) /F 4")
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Omnia.RecuperaNomeDocfaToolStripMenuItem.PerformClick(), File:={Pdf})
+        Assert.Equal("DrabeNix|GE0123456.PDF", Dialoghi.Last())
+    End Sub
 End Class

@@ -381,7 +381,7 @@ Public Class Form6
 
     Private Sub CopiaImmagineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaImmagineToolStripMenuItem.Click
         Clipboard.SetImage(PictureBox1.Image)
-        Process.Start(Application.StartupPath + "\OK_SalvaIstantanea.exe ")
+        Process.Start(Application.StartupPath + "\OK_SalvaIstantanea.exe")
 
     End Sub
 
