@@ -25,7 +25,9 @@ Module DocfaDiProva
         File.WriteAllText(Path.Combine(Doc, "EP00123.DAT"), "subalterni")
         File.WriteAllText(Path.Combine(Doc, "NP000001.001"), String.Join(vbCr,
             "R1", "R2", "R3", "21" & "0000000" & "0002" & "001000001000 002000001000 002000002000" & "  ", "00 001000002000  "))
-        Using Pianta As New Bitmap(120, 80)
+        Using Pianta As New Bitmap(120, 80), Penna = Graphics.FromImage(Pianta)
+            Penna.Clear(Color.White)
+            Penna.DrawRectangle(Pens.Black, 20, 20, 40, 20)
             Pianta.Save(Path.Combine(Doc, "P000001.001"), ImageFormat.Tiff)
         End Using
         Return Docfa
