@@ -147,14 +147,13 @@ Public Class DrabeNix005
     End Sub
 
     <Fact>
-    Sub ModificaConPaintRisalvaInCCITT4()
+    Sub ModificaConPaintRisalvaLaPlanimetria()
         Dim Omnia = Form6ConPratiche()
         Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        ChiudendoDialoghi(Sub() Omnia.ToolStripButton2.PerformClick(), DialogResult.Yes)
-        Using Pianta = Image.FromFile(Path.Combine(OK_ArchiviDocfa.CartellaDocfa, "doc", "P000001.001"))
-            Assert.Equal(4, Pianta.GetPropertyItem(&H103).Value(0))  ' Compression 4 = CCITT T.6
-            Assert.Equal(200, Pianta.HorizontalResolution)
-        End Using
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Omnia.ToolStripButton2.PerformClick(), DialogResult.Yes)
+        Assert.Equal({"Ricarica Immagine modificata con Paint|Ricaricare l'Immagine Modificata?"}, Dialoghi)
+        Dim Doc = Path.Combine(OK_ArchiviDocfa.CartellaDocfa, "doc")
+        Assert.Equal(File.ReadAllBytes(Path.Combine(Doc, "P000001.TIF")), File.ReadAllBytes(Path.Combine(Doc, "P000001.001")))
     End Sub
 
     <Fact>
