@@ -15,5 +15,7 @@ Partial Class Form6
             ' Il codice non dice da quale file vengano descrizione, comune e soggetto: restano vuoti.
             DataGridView1.Rows.Add(Numero, "", "", Format(IO.File.GetLastWriteTime(FileAtt), "dd/MM/yyyy"), "")
         Next
+        ' La pratica su cui resta la griglia mostra le sue planimetrie, non quelle della cartella di prima.
+        If DataGridView1.CurrentCell IsNot Nothing Then SelezionaGriglia()
     End Sub
 End Class
