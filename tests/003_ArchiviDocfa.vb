@@ -26,6 +26,7 @@ Public Class ArchiviDocfa003
         Archivi.ImpostaProvincia()
         Assert.Equal("classi", File.ReadAllText(OK_ArchiviDocfa.CartellaDocfa & "\CLASSA\CL.DAT"))
         Assert.True(Archivi.IsDisposed)
+        Assert.True(Avviato("docfa40.exe"))
     End Sub
 
     <Fact>

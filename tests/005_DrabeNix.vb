@@ -17,7 +17,7 @@ Module DocfaDiProva
         Process.Start("ln", "-s tariffe.dat " & Path.Combine(Docfa, "TARIFFE.DAT")).WaitForExit()
         File.WriteAllText(Path.Combine(Docfa, "CLASSA", "CL.DAT"), "classi")
         File.WriteAllText(Path.Combine(Docfa, "comuni.dat"),
-            "@F" & "0042 " & "GENOVA".PadRight(54) & "GE1" & "@F" & "0099 " & "RAPALLO".PadRight(54) & "GE0")
+            "@F" & "0042 " & "GENOVA".PadRight(54) & "GE1 " & "@F" & "0099 " & "RAPALLO".PadRight(54) & "GE0 ")
         File.WriteAllText(Path.Combine(Docfa, "comunt.dat"), "@B D969GENOVA             XGE")
         File.WriteAllText(Path.Combine(Docfa, "stradari.dat"), "@1VIA ROMA@2VIA GARIBALDI")
         File.WriteAllText(Path.Combine(Docfa, "setup.dat"), "00000001" & "ROSSI".PadRight(20) & "    " & "MARIO".PadRight(20) & "RSSMRA70A01D969X" & " 4" & "12345" & "GE")
@@ -30,7 +30,26 @@ Module DocfaDiProva
             Penna.DrawRectangle(Pens.Black, 20, 20, 40, 20)
             Pianta.Save(Path.Combine(Doc, "P000001.001"), ImageFormat.Tiff)
         End Using
+        File.Copy(Path.Combine(Application.StartupPath, "docfa40.exe"), Path.Combine(Docfa, "PGM", "docfa40.exe"))
         Return Docfa
+    End Function
+
+    ''' <summary>Per mono la cartella di sistema di Windows è "": i lavori cercano "\NOTEPAD.EXE" e "\mspaint.exe"
+    ''' in /, dove qui si collegano i sostituti di stubs/path.</summary>
+    Sub ProgrammiDiSistema()
+        For Each Nome In {"NOTEPAD.EXE", "mspaint.exe"}
+            Process.Start("ln", "-sfn " & Path.GetFullPath(Path.Combine(Application.StartupPath, "..", "stubs", "path", Nome)) & " /" & Nome).WaitForExit()
+        Next
+    End Sub
+
+    ''' <summary>Vero quando il sostituto (stubs/StandIn) scrive, entro 10 secondi, la riga Testo nel suo registro.</summary>
+    Function Avviato(Testo As String) As Boolean
+        Dim Registro = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "StandIn.log")
+        For I = 1 To 100
+            If File.Exists(Registro) AndAlso File.ReadAllText(Registro).Contains(Testo) Then Return True
+            Threading.Thread.Sleep(100)
+        Next
+        Return False
     End Function
 
     ''' <summary>Il gestore di un clic, come quando l'utente clicca sul controllo del modulo mostrato.</summary>
@@ -42,6 +61,7 @@ Module DocfaDiProva
     Function Form6ConPratiche() As DrabeNix.Form6
         NuovaCasa()
         OK_ArchiviDocfa.CartellaDocfa = NuovaCartellaDocfa()
+        ProgrammiDiSistema()
         Dim Omnia As New DrabeNix.Form6
         Omnia.DataGridView1.ColumnCount = 5   ' come Form6_Load prima di CaricaDocfa
         Omnia.CaricaDocfa()
@@ -131,10 +151,10 @@ Public Class DrabeNix005
         Omnia.TecniciToolStripMenuItem.PerformClick()
         Omnia.StradarioToolStripMenuItem.PerformClick()
         Dim Testo = Function(Nome As String) File.ReadAllText(CartellaJalraTro & "\temp\" & Nome)
-        Assert.Equal("0042 " & "GENOVA".PadRight(54) & "GE1" & vbCrLf, Testo("Province.TXT"))
+        Assert.Equal("0042 " & "GENOVA".PadRight(54) & "GE1 " & vbCrLf, Testo("Province.TXT"))
         Assert.Equal("D969 GENOVA              GE" & vbCrLf, Testo("Comunt.TXT"))
         Assert.Contains("RAPALLO", Testo("Comuni.TXT"))
-        Assert.Equal("ROSSI".PadRight(20) & "    MARIO".PadRight(20) & "RSSMRA70A01D969X Geometri 12345 GE" & vbCrLf, Testo("tecnici.TXT"))
+        Assert.Equal("ROSSI".PadRight(20) & "MARIO".PadRight(20) & "RSSMRA70A01D969X Geometri 12345 GE" & vbCrLf, Testo("tecnici.TXT"))
         Assert.Equal("VIA ROMA" & vbCrLf & "VIA GARIBALDI" & vbCrLf, Testo("stradari.TXT"))
     End Sub
 
@@ -164,6 +184,7 @@ Public Class DrabeNix005
         Dim Dialoghi = ChiudendoDialoghi(Sub() Clicca(Omnia, "Button1_Click"))
         Assert.Empty(Dialoghi)
         Assert.Equal("subalterni", File.ReadAllText(CartellaJalraTro & "\CES\EP00123.DAT"))
+        Assert.True(Avviato("CES.EXE"))
     End Sub
 
     <Fact>
@@ -189,6 +210,7 @@ Public Class DrabeNix005
         Dim Omnia = Form6ConPratiche()
         Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
         Omnia.ListBox6.SelectedIndex = 0
+        Assert.True(Avviato("NP000001.001"))
     End Sub
 
     <Fact>

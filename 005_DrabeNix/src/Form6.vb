@@ -754,7 +754,7 @@ Public Class Form6
                 Exit Sub
             End If
         Else
-            Process.Start(CartellaSalvataggio)
+            Process.Start("explorer.exe", CartellaSalvataggio)
         End If
     End Sub
 

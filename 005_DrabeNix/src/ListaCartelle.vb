@@ -11,6 +11,6 @@ Public Class ListaCartelle
     ' Apre la cartella della pratica scelta, come il doppio clic sulla griglia di Form6.
     Private Sub ListBox1_DoubleClick(sender As Object, e As EventArgs) Handles ListBox1.DoubleClick
         If ListBox1.SelectedIndex < 0 Then Exit Sub
-        Process.Start(CartellaJalraTro & "\PRATICHEDOCFA\" & ListBox1.Items(ListBox1.SelectedIndex))
+        Process.Start("explorer.exe", CartellaJalraTro & "\PRATICHEDOCFA\" & ListBox1.Items(ListBox1.SelectedIndex))
     End Sub
 End Class
