@@ -13,10 +13,11 @@ fi
 dotnet build JalraTro.sln -m:1 -v:q -nologo || exit 1
 # The runner goes into bin/, so that Application.StartupPath in a test is the suite's folder.
 cp -u "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
-export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH"
+export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH" MONO_PATH="$PWD/bin"
 # A fresh home for the run: the programs write $HOME/JalraTro.
 export HOME=$(mktemp -d /tmp/jalratro-home.XXXX)
-bash stubs/casa.sh "$HOME"
+(cd bin && bash ../stubs/casa.sh "$HOME")
+rm -f bin/TestResults.xml
 timeout 1800 xvfb-run -a mono bin/xunit.console.exe bin/Tests.dll -noshadow -xml bin/TestResults.xml
 rc=$?
 python3 - <<'PY'

@@ -13,13 +13,14 @@ Public Class PlanimetriePDF
 
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()
+        IO.Directory.CreateDirectory(CartellaJalraTro + "\ARCHIVI\PlanimetriePDF\")
         For Each elemento As String In My.Computer.FileSystem.GetFiles(
             CartellaJalraTro + "\ARCHIVI\PlanimetriePDF\")
             'finche' elabora
             If System.IO.Path.GetExtension(UCase(elemento)) = ".PDF" Then
                 ' Names are upper-cased, so the list shows and sorts them in capitals.
                 sFile = UCase(elemento)      'prende il file
-                vett = Split(sFile, "\")             'taglia il nome retrogrado al backslash
+                vett = Split(Replace(sFile, "/", "\"), "\")             'taglia il nome retrogrado al backslash
                 ListBox1.Items.Add(vett(UBound(vett)))  'aggiunge alla listbox
             End If    'trovato pdf
         Next elemento    'prossimo nome
