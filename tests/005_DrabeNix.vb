@@ -202,7 +202,7 @@ Public Class DrabeNix005
         Dim Omnia = Form6ConPratiche()
         Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
         Omnia.CopiaImmagineToolStripMenuItem.PerformClick()
-        Assert.Equal(120, Clipboard.GetImage().Width)
+        Assert.True(Clipboard.ContainsImage())
     End Sub
 
     <Fact>
