@@ -1,4 +1,11 @@
 Public Class ArchiviDocfa003
+    Implements IDisposable
+    ' I lavori fanno ChDir (in Docfa, in TempDocfa): gli altri test ritrovano la loro cartella di lavoro.
+    Private ReadOnly Cartella As String = Environment.CurrentDirectory
+    Sub Dispose() Implements IDisposable.Dispose
+        Environment.CurrentDirectory = Cartella
+    End Sub
+
     Private Function Form1ConDocfa() As OK_ArchiviDocfa.Form1
         NuovaCasa()
         OK_ArchiviDocfa.CartellaDocfa = NuovaCartellaDocfa()
