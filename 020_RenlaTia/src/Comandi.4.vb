@@ -212,7 +212,7 @@ Partial Module Comandi
             If Punto(n).Selezionato = 1 Then
                 CompattaPunti(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next
@@ -224,7 +224,7 @@ Partial Module Comandi
             If Linea(n).Selezionato = 1 Then
                 CompattaLinee(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next
@@ -236,7 +236,7 @@ Partial Module Comandi
             If ContornoSette(n).Selezionato = 1 Then
                 CompattaSette(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next
@@ -244,11 +244,11 @@ Partial Module Comandi
 
         NomeSt = CartellaJalraTro & "\temp\" & "CopiaPoliLinee.TXT"
         w = My.Computer.FileSystem.OpenTextFileWriter(NomeSt, False, System.Text.Encoding.ASCII)
-        For n = 0 To SetteTot - 1
+        For n = 0 To PolilineaTot - 1
             If Polilinea(n).Selezionato = 1 Then
                 CompattaPolilinea(n)
                 oGniDato = Configura.ArchivioCompattato
-                w.WriteLine(oGniDato)
+                w.Write(oGniDato & vbCrLf)
                 ContinuaSiNo = 1
             End If
         Next

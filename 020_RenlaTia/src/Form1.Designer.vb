@@ -453,7 +453,6 @@ Partial Class Form1
         '
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.Label1)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.PictureBox1)
-        Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.MenuStrip1)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.ListBox1)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.ListBox2)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.PictureBox5)
@@ -2076,8 +2075,7 @@ Partial Class Form1
         'ToolStrip1
         '
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton12, Me.ToolStripButton14, Me.ToolStripSeparator45, Me.ToolStripButton8, Me.ToolStripButton13, Me.ToolStripButton15, Me.ToolStripSeparator4, Me.ToolStripButton1, Me.ToolStripButton2, Me.ToolStripButton3, Me.ToolStripButton11, Me.ToolStripButton37, Me.ToolStripButton19, Me.ToolStripSeparator2, Me.ToolStripButton4, Me.ToolStripButton5, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripButton10, Me.ToolStripLabel1})
-        Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Left
-        Me.ToolStrip1.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.VerticalStackWithOverflow
+        Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Top
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 3)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.TabIndex = 3
@@ -2714,6 +2712,7 @@ Partial Class Form1
         'PictureBox1
         '
         Me.PictureBox1.BackColor = System.Drawing.Color.White
+        Me.PictureBox1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PictureBox1.Location = New System.Drawing.Point(0, 24)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(1000, 856)
@@ -2797,6 +2796,7 @@ Partial Class Form1
         Me.Controls.Add(Me.ToolStrip3)
         Me.Controls.Add(Me.ToolStrip2)
         Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.MenuFree)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

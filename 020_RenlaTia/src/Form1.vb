@@ -27,6 +27,7 @@ Partial Public Class Form1
 
         CaricaRisorsePregeo()
         CaricaGeoTGC()
+        ApplicaToolBar()
         Call RedimEstratto()
         With Configura
             ' The last job is reopened only when no argument was given. With UltiMoSINO not 1 and
@@ -72,6 +73,9 @@ Partial Public Class Form1
                             CaricaEstrattoOriginale()
                         Case ".DAT"
                             ApriEstrattoDat()
+                            ' ApriEstrattoDat empties Commando; the booklet is the same file, which
+                            ' CaricaDaLibrettoDat reads from FileRemoto when Commando is preset.
+                            FileRemoto = A : Module1.Commando = A
                             CaricaDaLibrettoDat()
                         Case ".PDF"
                             ApriModulistica()
@@ -151,7 +155,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
         IncrocioX = e.X
         IncrocioY = e.Y
         If Label1.Visible = True Then
@@ -229,7 +233,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub PictureBox1_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub PictureBox1_Paint(sender As Object, e As PaintEventArgs) Handles PictureBox1.Paint
         Dim X1, Y1, X2, Y2, D1, D2, D3 As Single
         Dim P1 As Long
         ' Each segment joins consecutive points, so the loop stops at count - 2. With fewer than
@@ -384,7 +388,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ChiudiToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub ChiudiToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles ChiudiToolStripMenuItem.Click
         Me.Close()
 
     End Sub
