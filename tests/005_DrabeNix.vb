@@ -195,6 +195,7 @@ Public Class DrabeNix005
         Assert.Equal({"Archiviazione pratiche Docfa|Pratica non archiviata." & vbCrLf & "Vuoi archiviarla?"}, Dialoghi)
         Assert.True(File.Exists(CartellaJalraTro & "\PRATICHEDOCFA\DF00123\P000001.001.TIF"))
         Assert.Empty(ChiudendoDialoghi(Sub() Clicca(Omnia, "DataGridView1_DoubleClick")))
+        Assert.True(Avviato("PRATICHEDOCFA"))
     End Sub
 
     <Fact>
