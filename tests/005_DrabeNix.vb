@@ -202,7 +202,14 @@ Public Class DrabeNix005
     Sub CopiaImmagineNegliAppunti()
         Dim Omnia = Form6ConPratiche()
         Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Omnia.CopiaImmagineToolStripMenuItem.PerformClick()
+        ' OK_SalvaIstantanea, che il lavoro avvia, fa le sue cartelle nella casa di questo test, non in quella degli altri.
+        Dim Casa = Environment.GetEnvironmentVariable("HOME")
+        Environment.SetEnvironmentVariable("HOME", Path.GetDirectoryName(CartellaJalraTro))
+        Try
+            Omnia.CopiaImmagineToolStripMenuItem.PerformClick()
+        Finally
+            Environment.SetEnvironmentVariable("HOME", Casa)
+        End Try
         Assert.True(Clipboard.ContainsImage())
     End Sub
 
