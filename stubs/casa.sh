@@ -8,12 +8,13 @@
 home="${1:-$HOME}"
 j="$home/JalraTro"
 lega() { [ -e "$1/$3" ] || [ -L "$1/$3" ] || ln -s "$2" "$1/$3"; }
-mkdir -p "$j/TEMP" "$j/RISORSE/CFG" "$j/ARCHIVI" "$j/LAVORI" "$j/ZIPUNZIP"
+mkdir -p "$j/TEMP" "$j/RISORSE/CFG" "$j/ARCHIVI" "$j/LAVORI" "$j/ZIPUNZIP" "$j/TempDocfa"
 for n in temp Temp; do lega "$j" TEMP "$n"; done
 for n in risorse Risorse; do lega "$j" RISORSE "$n"; done
 for n in archivi Archivi; do lega "$j" ARCHIVI "$n"; done
 for n in lavori Lavori; do lega "$j" LAVORI "$n"; done
 for n in ZipUnzip zipunzip; do lega "$j" ZIPUNZIP "$n"; done
+for n in Tempdocfa tempdocfa; do lega "$j" TempDocfa "$n"; done
 lega "$j/RISORSE" CFG cfg
 # Archives of 014 NorleTec (and 002's visure) that the code spells in several cases.
 mkdir -p "$j/ARCHIVI/PARTICELLE" "$j/ARCHIVI/VISURE" "$j/ARCHIVI/XML" "$j/ARCHIVI/DXF" "$j/ARCHIVI/LibrettiPDF"
