@@ -4,7 +4,8 @@
 # (TEMP, temp, Temp; RISORSE, risorse; ...), and in the working folder the drive folders of
 # the outside programs (c:\pregeo, c:\fiducial, ...; under mono "c:" is a folder of the
 # working folder) in the same way. Run it in the folder the program starts from; it changes
-# nothing that is already there.
+# nothing that is already there. It also links the stand-ins of Windows' system programs
+# into the system folder.
 home="${1:-$HOME}"
 j="$home/JalraTro"
 lega() { [ -e "$1/$3" ] || [ -L "$1/$3" ] || ln -s "$2" "$1/$3"; }
@@ -28,4 +29,7 @@ lega c: pregeo PREGEO
 lega c: FIDUCIAL fiducial
 for n in ESTRATTI ARCH DATI EXE TMP; do lega c:/pregeo "$n" "${n,,}"; done
 for n in DATI MONOGRAFIE; do lega c:/FIDUCIAL "$n" "${n,,}"; done
+# Windows' system folder, where some jobs look for NOTEPAD.EXE and mspaint.exe, is "" under mono: "/".
+stubs=$(cd "$(dirname "$0")" && pwd)
+for n in NOTEPAD.EXE mspaint.exe; do ln -sfn "$stubs/path/$n" "/$n"; done
 exit 0

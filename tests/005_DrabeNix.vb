@@ -1,5 +1,3 @@
-Imports System.Drawing.Imaging
-
 Module DocfaDiProva
     ''' <summary>Una piccola cartella di Docfa: tabelle, e in doc\ la pratica DF00123 con la planimetria
     ''' P000001.001 (TIFF, A4 1:200), il suo file dei poligoni e l'elenco dei subalterni.</summary>
@@ -34,14 +32,6 @@ Module DocfaDiProva
         Return Docfa
     End Function
 
-    ''' <summary>Per mono la cartella di sistema di Windows è "": i lavori cercano "\NOTEPAD.EXE" e "\mspaint.exe"
-    ''' in /, dove qui si collegano i sostituti di stubs/path.</summary>
-    Sub ProgrammiDiSistema()
-        For Each Nome In {"NOTEPAD.EXE", "mspaint.exe"}
-            Process.Start("ln", "-sfn " & Path.GetFullPath(Path.Combine(Application.StartupPath, "..", "stubs", "path", Nome)) & " /" & Nome).WaitForExit()
-        Next
-    End Sub
-
     ''' <summary>Vero quando il sostituto (stubs/StandIn) scrive, entro 10 secondi, la riga Testo nel suo registro.</summary>
     Function Avviato(Testo As String) As Boolean
         Dim Registro = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "StandIn.log")
@@ -61,7 +51,6 @@ Module DocfaDiProva
     Function Form6ConPratiche() As DrabeNix.Form6
         NuovaCasa()
         OK_ArchiviDocfa.CartellaDocfa = NuovaCartellaDocfa()
-        ProgrammiDiSistema()
         Dim Omnia As New DrabeNix.Form6
         Omnia.DataGridView1.ColumnCount = 5   ' come Form6_Load prima di CaricaDocfa
         Omnia.CaricaDocfa()
