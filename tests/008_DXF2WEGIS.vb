@@ -7,7 +7,6 @@ Public Class DXF2WEGIS008
         Return Testo
     End Function
 
-    ' Il programma porta il nome del DXF in maiuscolo: la cartella del test ha un percorso tutto maiuscolo.
     <Theory>
     <InlineData(DialogResult.No)>
     <InlineData(DialogResult.Yes)>
@@ -16,8 +15,8 @@ Public Class DXF2WEGIS008
         File.WriteAllText(PercorsoWindows & "/pregeo.ini", "")
         CaricaComuni()
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) ' il dialogo dei file di mono vi si apre
-        Dim Nome = "E" & Guid.NewGuid().ToString("N").ToUpper()
-        Dim Cartella = "/JALRATRO008-" & Nome
+        Dim Nome = "e" & Guid.NewGuid().ToString("N")
+        Dim Cartella = Path.Combine(Path.GetTempPath(), "jalratro008-" & Nome)
         Dim Prima = Environment.CurrentDirectory
         Try
             Directory.CreateDirectory(Cartella & "/c:/pregeo/estratti")

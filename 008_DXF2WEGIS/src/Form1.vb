@@ -33,7 +33,7 @@ Public Class Form1
             Exit Sub
         End If
 
-        ' The name was upper-cased on selection, which lets ".DXF" match here.
+        ' The extension was upper-cased on selection, which lets ".DXF" match here.
         NomeTXT = Replace(TextBox1.Text, ".DXF", ".EMP")
         Contenuto = ""
         For AA = 0 To ListBox1.Items.Count - 1
@@ -64,9 +64,9 @@ Public Class Form1
         ApriFile.RestoreDirectory = False
         If Not (ApriFile.ShowDialog() = DialogResult.OK) Then Exit Sub
 
-        ' The name is upper-cased so the case-sensitive Replace calls on ".DXF", ".EMP" and ".PNG"
+        ' The extension is upper-cased so the case-sensitive Replace calls on ".DXF", ".EMP" and ".PNG"
         ' match.
-        Comando = ApriFile.FileName : NomeFilePDFDaCaricare = UCase(Comando)
+        Comando = ApriFile.FileName : NomeFilePDFDaCaricare = Path.ChangeExtension(Comando, UCase(Path.GetExtension(Comando)))
         TextBox1.Text = NomeFilePDFDaCaricare
 
         ' An EMP and a PNG with the same base name must already exist next to the DXF, or the

@@ -72,7 +72,6 @@ Module DaElabPregeoADXF
                 myProcesso.WaitForExit()
                 If Dir(JalraTro.CartellaJalraTro + "\TEMP\ESTRATTOASSOCIATO.txt") <> "" Then
                     EstrattoLetto = My.Computer.FileSystem.ReadAllText(JalraTro.CartellaJalraTro + "\TEMP\ESTRATTOASSOCIATO.txt")
-                    EstrattoLetto = UCase(EstrattoLetto)
                     EstrattoAssociato = EstrattoLetto
                 End If
             End If

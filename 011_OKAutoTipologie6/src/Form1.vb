@@ -1632,11 +1632,11 @@ Public Class Form1
             Dim dxfFileName As String
             ' Only the first dropped file is used, and upper-casing makes the ".DXF" test
             ' case-insensitive. Other extensions are ignored without a message.
-            dxfFileName = UCase(Replace(Boh, Chr(34), ""))
+            dxfFileName = Replace(Boh, Chr(34), "")
 
             ' Controlla se il file è un DXF
 
-            If Path.GetExtension(dxfFileName) = ".DXF" Then
+            If UCase(Path.GetExtension(dxfFileName)) = ".DXF" Then
                 SalvaLinkDXF(dxfFileName)
                 System.Diagnostics.Process.Start(Application.StartupPath & "\ESTRATTI2DXF.EXE", dxfFileName)
             End If

@@ -33,7 +33,7 @@ Public Class AttiApprovazione
             Dim S1 As String
             ' Only the first of several dropped files is handled.
             Dim DroppedFile As String = CType(e.Data.GetData(System.Windows.Forms.DataFormats.FileDrop), System.Array).GetValue(0).ToString
-            S = UCase(Replace(DroppedFile, """", ""))
+            S = Replace(DroppedFile, """", "") : S = Path.ChangeExtension(S, UCase(Path.GetExtension(S)))
             ss = Split(S, ".")
             ' The extension is forced to PDF, so dropping C:\A\X.TXT reads C:\A\X.PDF.
             ss(UBound(ss)) = "PDF"
@@ -51,10 +51,10 @@ Public Class AttiApprovazione
                 ss = Split(Replace(S, "/", "\"), "\")
                 ' Dir returns an empty string for a missing file, so the TXT and the PDF are each
                 ' copied only if present; FileCopy overwrites a same-named file in the archive.
-                If Dir(S) <> "" Then FileCopy(S, CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" + ss(UBound(ss)))
+                If Dir(S) <> "" Then FileCopy(S, CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" + UCase(ss(UBound(ss))))
                 S = Replace(S, ".TXT", ".PDF")
                 ss = Split(Replace(S, "/", "\"), "\")
-                If Dir(S) <> "" Then FileCopy(S, CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" + ss(UBound(ss)))
+                If Dir(S) <> "" Then FileCopy(S, CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" + UCase(ss(UBound(ss))))
                 ' Selecting the matching PDF name raises SelectedIndexChanged, which loads its
                 ' TXT; names are compared upper-cased because the list keeps their original case.
                 S = ss(UBound(ss))

@@ -135,7 +135,7 @@ Public Class LibrettiPDF
             Dim s = Split(MoF, ".")
 
             If s(UBound(s)) = "PDF" Then
-                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(MoF)
+                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(Replace(m, Chr(34), ""))
                 EsplodiPDFPubblicoPregeo()
                 If PDF_TempLibretto = "" Then MsgBox("Il documento non contiene Libretto delle Misure!") : Exit Sub
                 ' Documents that carry an update proposal are refused here.
@@ -144,7 +144,7 @@ Public Class LibrettiPDF
                 s = Split(Replace(MoF, "/", "\"), "\")
                 ' Dropped and single-file imports keep their original name, and a copy with the
                 ' same name replaces the archived file.
-                FileCopy(MoF, CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & s(UBound(s)))
+                FileCopy(Replace(m, Chr(34), ""), CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & s(UBound(s)))
                 AggiornaListaLibretti()
                 MoF = s(UBound(s))
                 ' Selecting the copied file raises SelectedIndexChanged, which displays it and its

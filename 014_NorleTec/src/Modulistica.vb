@@ -175,7 +175,7 @@ Public Class Modulistica
 
             If a(UBound(a)) = "PDF" Then
 
-                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(ss)
+                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(Replace(drv, """", ""))
                 EsplodiPDFPubblicoPregeo()
 
                 If PDF_TempLibretto = "" Then
@@ -189,7 +189,7 @@ Public Class Modulistica
                 End If
 
                 a = Split(Replace(ss, "/", "\"), "\")
-                FileCopy(ss, Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & a(UBound(a)))
+                FileCopy(Replace(drv, """", ""), Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & a(UBound(a)))
                 AggiornaElencoFile()
 
                 'POSIZIONA PUNTATORE LIBRETTI SU FILE COPIATO
@@ -242,7 +242,7 @@ Public Class Modulistica
 
         If saveFileDialog1.ShowDialog() = DialogResult.OK Then
             Me.Refresh()
-            rifi = UCase(saveFileDialog1.FileName)
+            rifi = saveFileDialog1.FileName
             PDF_Modulistica = My.Computer.FileSystem.ReadAllText(rifi)
             EsplodiPDFPubblicoPregeo()
 
@@ -251,7 +251,7 @@ Public Class Modulistica
                 Exit Sub
             Else
                 rifiutg = Split(Replace(rifi, "/", "\"), "\")
-                FileCopy(rifi, Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & rifiutg(UBound(rifiutg)))
+                FileCopy(rifi, Pregeo.DrivePregeoProg & "\fiducial\modulistica\" & UCase(rifiutg(UBound(rifiutg))))
             End If
 
         End If

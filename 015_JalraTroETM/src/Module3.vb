@@ -247,9 +247,8 @@ Module Module3
                     FileCopy(FileRemoto, FileLocale)
                     'Copia il file PNG
                     FileRemoto = JalraTro.CartellaJalraTro & "\temp\OK_ETM.PNG"
-                    ' The path is uppercased because Replace is case-sensitive, so ".emp" would
-                    ' otherwise not match.
-                    FileLocale = Replace(UCase(NomeEMP), ".EMP", ".PNG")
+                    ' The PNG takes the EMP's name and folder, whatever the case of its extension.
+                    FileLocale = Path.ChangeExtension(NomeEMP, "PNG")
                     FileCopy(FileRemoto, FileLocale)
                     'Apre visualizzatore
                     Dim VisualizzaTutto As Process = Process.Start(Application.StartupPath & "\JalraTroVisualizza.exe", FileLocale)

@@ -327,8 +327,8 @@ Partial Public Class Form1
         Try
             Dim TestoF0 As String
             TestoF0 = DirectCast(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
-            Dim TestoF As String = UCase(Replace(TestoF0, """", ""))
-            If System.IO.Path.GetExtension(TestoF) = ".P7M" Or System.IO.Path.GetExtension(TestoF) = ".CXF" Then
+            Dim TestoF As String = Replace(TestoF0, """", "")
+            If UCase(System.IO.Path.GetExtension(TestoF)) = ".P7M" Or UCase(System.IO.Path.GetExtension(TestoF)) = ".CXF" Then
 
                 SalvaLinkCXF(TestoF) 'salva cxf da aprire nel file cxf2wegis.cfg
                 System.Diagnostics.Process.Start(Application.StartupPath + "\ESTRATTI2DXF.EXE", "CXF2WEGIS")
