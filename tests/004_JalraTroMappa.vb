@@ -19,7 +19,7 @@ Public Class JalraTroMappa004
     Sub UnPulsanteAvviaIlSuoProgrammaEChiudeIlLauncher()
         NuovaCasa()
         Dim F As New JalraTroMappa2026.Form1()
-        ChiudendoDialoghi(Sub() Clic(F.Button2))
+        Assert.Empty(ChiudendoDialoghi(Sub() Clic(F.Button2)))
         Assert.Equal("JALRATROLIBRETTI", ModuloDaAttivare)
         Assert.True(F.IsDisposed)
     End Sub
