@@ -32,4 +32,6 @@ for n in DATI MONOGRAFIE; do lega c:/FIDUCIAL "$n" "${n,,}"; done
 # Windows' system folder, where some jobs look for NOTEPAD.EXE and mspaint.exe, is "" under mono: "/".
 stubs=$(cd "$(dirname "$0")" && pwd)
 for n in NOTEPAD.EXE mspaint.exe; do ln -sfn "$stubs/path/$n" "/$n"; done
+# Program Files (x86) is "" under mono too: the launcher's DP2000 is looked for in /dp2020.
+mkdir -p /dp2020 && ln -sfn "$stubs/../bin/DP2000.exe" /dp2020/DP2000.exe
 exit 0
