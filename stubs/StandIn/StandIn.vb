@@ -2,7 +2,7 @@
 ' Pregeo (pregeo.exe, IOPRE2.exe, ELAB.EXE, ark_comter.exe), Docfa (docfa40.exe, aggiornadocfa.exe, DP2000.exe,
 ' DocfaPDF.exe), the suite's programs JalraTroLibretti, JalraTroVisualizza, OK_Geovisualizza, ASEDM, CES, Consistenza,
 ' Consisto, Planimetrie2DXF, OK_DocfaBackup, OK_BackGeo, OK_BackGeoConfigura, PellaRix, IOPre, SOKKIASET5X,
-' OK_GEOLIBRETTI, OUTDXF, GPStoCSV, and Windows' notepad, mspaint, write, WINWORD, EXCEL, explorer and the web browser
+' OK_GEOLIBRETTI, OUTDXF, GPStoCSV, and Windows' notepad, mspaint, write, WINWORD, EXCEL, explorer, icacls, RunDll32, regsvr32 and the web browser
 ' (xdg-open, which mono hands an address or a document to). The build copies it into bin/ under each of those names;
 ' stubs/path/ puts the bare names on PATH. As IOPRE2 ELENCO_LIBRETTI it also writes the empty list of an empty Pregeo archive.
 ' It shows the name it was started by and its arguments (for a text file, its text, also where mono dropped the
