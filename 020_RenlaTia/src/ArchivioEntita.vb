@@ -792,11 +792,8 @@ Module ArchivioEntita
         If Dir(JalraTro.CartellaJalraTro & "\RenlaTia\Riapri.TXT") <> "" Then
             TTT = My.Computer.FileSystem.ReadAllText(JalraTro.CartellaJalraTro & "\RenlaTia\Riapri.TXT")
         End If
-        ' Both the list and the global NomeLavoro are upper-cased. The removal below then matches
-        ' an earlier entry regardless of case. From here on NomeLavoro holds the upper-case path.
-        TTT = UCase(TTT)
-        NomeLavoro = UCase(NomeLavoro)
-        TTT = Replace(TTT, NomeLavoro & vbCrLf, "", 1, -1, CompareMethod.Binary)
+        ' The removal below matches an earlier entry regardless of case.
+        TTT = Replace(TTT, NomeLavoro & vbCrLf, "", 1, -1, CompareMethod.Text)
         ' The current job is removed and then prepended, so the list has no duplicates and the
         ' most recent job comes first. Every entry written this way ends with vbCrLf, which the
         ' removal relies on.

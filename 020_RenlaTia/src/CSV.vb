@@ -27,8 +27,7 @@ Public Class CSV
         GroupBox1.Enabled = True
         RadioButton1.Checked = True
 
-        NomeDelFile = UCase(NomeDelFile)
-        ' The title holds the upper-cased path, and saving and reloading use Me.Text as the file
+        ' The title holds the path, and saving and reloading use Me.Text as the file
         ' name, so the title must not be changed.
         Me.Text = NomeDelFile
         Dati = Split(NomeDelFile, ".")

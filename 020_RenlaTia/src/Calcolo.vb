@@ -1335,7 +1335,7 @@ Module Calcolo
             Temp.FilterIndex = 1
             Temp.RestoreDirectory = False
             If Temp.ShowDialog = Windows.Forms.DialogResult.OK Then
-                FileRemoto = UCase(Temp.FileName)
+                FileRemoto = Temp.FileName
             Else
                 Exit Sub
             End If
@@ -1376,7 +1376,7 @@ Module Calcolo
         Of1.FilterIndex = 1
         Of1.RestoreDirectory = False
         If Of1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            FileRemoto = UCase(Of1.FileName)
+            FileRemoto = Of1.FileName
         Else
             Exit Sub
         End If

@@ -1242,9 +1242,9 @@ Passa:
         OpenFileDialog1.RestoreDirectory = False
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            ' The path is stored uppercased, and the DXFIN dialog does the import. Cancelling
+            ' The path is stored, and the DXFIN dialog does the import. Cancelling
             ' leaves FileRemoto unchanged.
-            FileRemoto = UCase(OpenFileDialog1.FileName)
+            FileRemoto = OpenFileDialog1.FileName
         Else
             Exit Sub
         End If

@@ -96,7 +96,7 @@ Partial Module Comandi
             .FileName = Path.GetFileName(NomeLavoro)
             .CreatePrompt = True
             If (.ShowDialog() = DialogResult.OK) Then
-                NomeLavoro = UCase(.FileName)
+                NomeLavoro = .FileName
                 ContinuaSiNo = 1
             End If
 
@@ -392,7 +392,7 @@ FineCiclo:
         If FiledPesco.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' On cancel NomeDelFile keeps its earlier value, so the check below stops only when
             ' none was set before.
-            NomeDelFile = UCase(FiledPesco.FileName)
+            NomeDelFile = FiledPesco.FileName
         End If
         If NomeDelFile = "" Then Exit Sub
         Form1.Label1.Text = "Attendere, Prego ..."

@@ -153,11 +153,10 @@ Partial Public Class Form1
         dlg1.FilterIndex = 1
         dlg1.RestoreDirectory = False
         If dlg1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Upper-cased so that the case-sensitive Replace below finds ".PNG".
-            Commando = UCase(dlg1.FileName)
+            Commando = dlg1.FileName
 
             Clipboard.GetImage().Save(Commando)
-            Commando = Replace(Commando, ".PNG", ".EMP")
+            Commando = Replace(Commando, ".PNG", ".EMP", , , CompareMethod.Text)
             ' A minimal two-record .EMP is written beside the image; each record is pipe-separated
             ' and ends with a pipe and CRLF.
             TESTO = "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf
@@ -180,9 +179,8 @@ Partial Public Class Form1
 
         Dim FILEPDF As String  'Apertura file
         If dlg1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Upper-casing lets the case-sensitive Replace calls below find ".PDF" and ".PNG"
-            ' whatever case the user typed.
-            FILEPDF = UCase(dlg1.FileName)
+            ' The Replace below finds ".PDF" whatever case the user typed.
+            FILEPDF = dlg1.FileName
         Else
 
             Exit Sub
@@ -209,8 +207,7 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        FILEPDF = UCase(FILEPDF) 'nome completo estratto PDF
-        FILEPDF = Replace(FILEPDF, ".PDF", ".PNG") 'nome completo estratto
+        FILEPDF = Replace(FILEPDF, ".PDF", ".PNG", , , CompareMethod.Text) 'nome completo estratto
         ' The PNG and the .EMP take the PDF's name and folder, replacing any earlier ones.
         System.IO.File.Copy(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_pdftopng1.PNG", FILEPDF, True)
         FILEPDF = Replace(FILEPDF, ".PNG", ".EMP")
@@ -244,7 +241,7 @@ Partial Public Class Form1
         dlg1.Filter = "RenlaTia (*.TGC)|*.TGC"
 
         If dlg1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
-        NomeLavoro = UCase(dlg1.FileName)
+        NomeLavoro = dlg1.FileName
 
         Call CaricaDisegno()
 
@@ -455,7 +452,7 @@ Partial Public Class Form1
             dlg2.Title = "Indica il File da Caricare"
             dlg2.Filter = "PellaRix file (*.TXT)|*.TXT"
             If dlg2.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
-            ImportFileCoordinate = UCase(dlg2.FileName)
+            ImportFileCoordinate = dlg2.FileName
         End If
 
 

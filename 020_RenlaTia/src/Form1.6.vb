@@ -66,7 +66,7 @@ Partial Public Class Form1
         DICOM.Filter = "PellaRix file (*.TGC)|*.TGC"
         Dim Percorso As String
         If DICOM.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Percorso = UCase(DICOM.FileName)  'Selezione del file
+            Percorso = DICOM.FileName  'Selezione del file
         Else : Exit Sub
         End If
 
@@ -154,7 +154,7 @@ Partial Public Class Form1
         DICOM.RestoreDirectory = False
 
         If DICOM.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Percorso = UCase(DICOM.FileName)  'Selezione del file
+            Percorso = DICOM.FileName  'Selezione del file
         Else : Exit Sub
         End If
 

@@ -61,7 +61,7 @@ Partial Public Class Form1
         Dim Scelta As New OpenFileDialog With {.Filter = "Modulistica (*.PDF)|*.PDF"}
         If Scelta.ShowDialog() <> DialogResult.OK Then Exit Sub
         PDF_Modulistica = My.Computer.FileSystem.ReadAllText(Scelta.FileName)
-        NomeDelFile = UCase(Scelta.FileName)
+        NomeDelFile = Scelta.FileName
         EsplodiPDFPubblico()
         CaricaEstrattoOriginale()
         ZoomTuttoSiNo = 1

@@ -35,12 +35,12 @@ Partial Public Class Form1
             If .UltiMoSINO = 1 And Command() = "" Then
                 Call CaricaUltimoLavoro()
             Else
-                ' The argument is upper-cased and stripped of quotes, so paths with spaces work.
-                ' The keyword and extension tests below are case-insensitive.
-                Dim A As String = UCase(Command())
+                ' The argument is stripped of quotes, so paths with spaces work. The keyword and
+                ' extension tests below are case-insensitive; the path keeps its case.
+                Dim A As String = Command()
                 A = Replace(A, Chr(34), "")
                 Commando = A
-                If Commando = "PLANIMETRIE" Then
+                If UCase(Commando) = "PLANIMETRIE" Then
                     Call AzzeraTutto()
                     Call NumeroUnico()
                     ' Each new job gets its own folder named by NumeroUnico, which is set by the
@@ -138,7 +138,7 @@ Partial Public Class Form1
             openInput.Filter = "All files (*.*)|*.*"
             openInput.FilterIndex = 1
             openInput.RestoreDirectory = False
-            If openInput.ShowDialog() = Windows.Forms.DialogResult.OK Then F = UCase(openInput.FileName)
+            If openInput.ShowDialog() = Windows.Forms.DialogResult.OK Then F = openInput.FileName
         End If
         If F = "" Then Exit Sub
         MancaImmagine = 1

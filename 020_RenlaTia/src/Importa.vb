@@ -23,7 +23,7 @@ Module Importa
                 .FilterIndex = 1
                 .RestoreDirectory = False
                 If .ShowDialog() = DialogResult.OK Then
-                    FileRemoto = UCase(.FileName)
+                    FileRemoto = .FileName
                     ContinuaSiNo = 1
                 Else
                     ' Cancelling sets ContinuaSiNo to -1 and leaves before anything is read or

@@ -108,9 +108,8 @@ Module Module1
                 QualeIniz = OpenFileDialog1.FileName()
             End If
         End If
-        ' Upper-casing makes the extension checks below case-insensitive.
-        QualeIniz = UCase(QualeIniz)
-        If Path.GetExtension(QualeIniz) = ".ZIP" Then
+        ' The extension checks below are case-insensitive; the path keeps its case.
+        If UCase(Path.GetExtension(QualeIniz)) = ".ZIP" Then
             Dim ArchivioZIP As String = JalraTro.CartellaJalraTro & "\ZIPUNZIP"
             Directory.CreateDirectory(ArchivioZIP)
             ' ExtractToDirectory throws if a file to extract already exists, so the folder is
@@ -129,7 +128,7 @@ Module Module1
             ' From here on the ZIP is handled as the EMP it contained.
             QualeIniz = DrivePregeoProg & "\PREGEO\ESTRATTI\" & QualeIniz & ".EMP"
         End If
-        If Path.GetExtension(QualeIniz) = ".JPG" Then
+        If UCase(Path.GetExtension(QualeIniz)) = ".JPG" Then
             NomeJPEG = QualeIniz
             ' The JPG is copied under a PNG name so the lookup below finds it through
             ' ChangeExtension. The content stays JPEG.
@@ -145,7 +144,7 @@ Module Module1
             End If
             FileCopy(NomeJPEG, QualeIniz)
         End If
-        If Path.GetExtension(QualeIniz) = ".TIF" Then
+        If UCase(Path.GetExtension(QualeIniz)) = ".TIF" Then
             NomeTIFF = QualeIniz
             QualeIniz = JalraTro.CartellaJalraTro & "\temp\EX_TIF.PNG"
             If System.IO.File.Exists(JalraTro.CartellaJalraTro & "\temp\EX_TIF.PNG") Then
@@ -221,7 +220,7 @@ Module Module1
             OpenFileDialog1.RestoreDirectory = False
 
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-                Commando = UCase(OpenFileDialog1.FileName)
+                Commando = OpenFileDialog1.FileName
                 ' ContinuaSiNo tells the caller whether a file was chosen: 1 for yes, -1 for
                 ' cancelled. A preset path leaves it unchanged.
                 ContinuaSiNo = 1
@@ -258,7 +257,7 @@ Module Module1
             OpenFileDialog1.Filter = "CSV/XYZ/TXT files |*.CSV;*.XYZ;*.TXT;*.DAT;*.PDF"
             OpenFileDialog1.RestoreDirectory = False
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-                NomeFile = UCase(OpenFileDialog1.FileName)
+                NomeFile = OpenFileDialog1.FileName
             End If
         End If
         If NomeFile = "" Then
@@ -286,7 +285,7 @@ Module Module1
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.RestoreDirectory = False
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim NomeFileEstratto As String = UCase(OpenFileDialog1.FileName)
+            Dim NomeFileEstratto As String = OpenFileDialog1.FileName
             Dim FileXMP As String = My.Computer.FileSystem.ReadAllText(NomeFileEstratto)
             ListaSplit = Split(FileXMP, vbCrLf)
             With Configura
@@ -328,7 +327,7 @@ Module Module1
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.RestoreDirectory = False
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim NomeFileEstratto As String = UCase(OpenFileDialog1.FileName)
+            Dim NomeFileEstratto As String = OpenFileDialog1.FileName
             Dim FileXMP As String = My.Computer.FileSystem.ReadAllText(NomeFileEstratto)
             ListaSplit = Split(FileXMP, vbCrLf)
             With Configura
@@ -368,7 +367,7 @@ Module Module1
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.RestoreDirectory = False
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim NomeFileEstratto As String = UCase(OpenFileDialog1.FileName)
+            Dim NomeFileEstratto As String = OpenFileDialog1.FileName
             Dim FileXMP As String = My.Computer.FileSystem.ReadAllText(NomeFileEstratto)
             ListaSplit = Split(FileXMP, vbCrLf)
             With Configura
@@ -469,14 +468,14 @@ Module Module1
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.RestoreDirectory = False
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            NomePngImportato = UCase(OpenFileDialog1.FileName)
+            NomePngImportato = OpenFileDialog1.FileName
         End If
 
         If NomePngImportato = "" Then Exit Sub
 
         ' The EMP must sit beside the PNG with the same base name. Replace changes every ".PNG" in
-        ' the path.
-        NomeFileEmpImportato = Replace(UCase(NomePngImportato), ".PNG", ".EMP")
+        ' the path, in any case.
+        NomeFileEmpImportato = Replace(NomePngImportato, ".PNG", ".EMP", , , CompareMethod.Text)
         If Dir(NomeFileEmpImportato) <> "" Then
             Dim TSplitEMP As Object
             Dim DescrizionePuntiImportati As String
@@ -521,7 +520,7 @@ Module Module1
             OpenFileDialog1.RestoreDirectory = False
 
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-                FileRemoto = UCase(OpenFileDialog1.FileName)
+                FileRemoto = OpenFileDialog1.FileName
             Else
                 MsgBox("Nessun file selezionato!")
                 Exit Sub

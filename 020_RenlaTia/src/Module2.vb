@@ -32,7 +32,7 @@ Module Module2
             myOutStream.Close()
             ' Only each file's first line is checked, and the first match wins.
             If InStr(InfoFile, PDF_CodiceEstratto) > 0 Then
-                NomeEstratto = UCase(Percorso)
+                NomeEstratto = Percorso
                 Exit For
 
             End If

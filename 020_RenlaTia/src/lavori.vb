@@ -28,7 +28,7 @@ Public Class lavori
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click, ListBox1.DoubleClick
         Dim Lavoro As String = Scelto()
         If Lavoro = "" Then Exit Sub
-        NomeLavoro = UCase(Lavoro)
+        NomeLavoro = Lavoro
         Me.Dispose()
         SalvaUltimoLavoro()
         CaricaDisegno()
