@@ -28,31 +28,36 @@ Public Class RenlaTia020
         Assert.Equal(1, ContinuaSiNo)
     End Sub
 
+    ''' <summary>A lower-case folder of the test's own, as a user picks it in a file dialog.</summary>
+    Private Shared Function Cartella() As String
+        Dim C = Path.Combine(Path.GetTempPath(), "prova-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(C)
+        Return C
+    End Function
+
     <Fact>
     Sub ImportaCSVPENQDESalvaERiapreIlLavoroTGC()
-        Dim Lavoro = NuovoLavoro()
-        ' The program upper-cases the path: a relative upper-case name stays the same.
-        Dim Csv = "PUNTI.CSV"
-        Dim Prima = Environment.CurrentDirectory
-        Environment.CurrentDirectory = Path.GetDirectoryName(CartellaJalraTro)
+        NuovoLavoro()
+        Dim Csv = Path.Combine(Cartella(), "punti.csv")
         File.WriteAllText(Csv, "1,1000.5,2000,10,PICCHETTO" & vbCrLf & "2,1050,2000,10.5,SPIGOLO" & vbCrLf)
-        RenlaTia.Module1.NomeDelFile = Csv
-        Dim F = Mostra(New RenlaTia.CSV())
-        F.Text = Csv
-        F.CheckBox1.Checked = False
-        F.ToolStripButton1.PerformClick()
-        Environment.CurrentDirectory = Prima
+        Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {{"CSV", Sub(F)
+                                                                                    Dim C = CType(F, RenlaTia.CSV)
+                                                                                    C.CheckBox1.Checked = False
+                                                                                    C.ToolStripButton1.PerformClick()
+                                                                                End Sub}}
+        ChiudendoDialoghi(Sub() RenlaTia.Module1.ApriEstrattoCSV(), File:={Csv}, Risposte:=Risposte)
         Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
         Assert.Equal(1000.5, RenlaTia.ArchivioEntita.Punto(0).X1, 6)
         Assert.Equal(2000.0, RenlaTia.ArchivioEntita.Punto(0).Y1, 6)
 
-        RenlaTia.Module1.NomeLavoro = CartellaJalraTro & "\RenlaTia\LAVORI\PROVA.TGC"
-        Directory.CreateDirectory(CartellaJalraTro & "\RenlaTia\LAVORI")
-        RenlaTia.undo.Salvatutto()
-        Assert.True(File.Exists(CartellaJalraTro & "\RenlaTia\LAVORI\PROVA.TGC"))
+        Dim Tgc = Path.ChangeExtension(Csv, "TGC")
+        RenlaTia.Module1.NomeLavoro = ""
+        ChiudendoDialoghi(Sub() RenlaTia.undo.Salvatutto(), File:={Tgc})
+        Assert.Equal(Tgc, RenlaTia.Module1.NomeLavoro)
+        Assert.True(File.Exists(Tgc))
         RenlaTia.Comandi.AzzeraTutto()
         Assert.Equal(0, RenlaTia.ArchivioEntita.PuntoTot)
-        RenlaTia.Module1.NomeLavoro = CartellaJalraTro & "\RenlaTia\LAVORI\PROVA.TGC"
+        RenlaTia.Module1.NomeLavoro = File.ReadAllText(CartellaJalraTro & "\RenlaTia\UltimoLavoro.TXT")
         RenlaTia.Carica.CaricaDisegno()
         Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
         Assert.Equal("SPIGOLO", RenlaTia.ArchivioEntita.Punto(1).Descrizione)
@@ -146,5 +151,44 @@ Public Class RenlaTia020
         RenlaTia.My.MyProject.Forms.DXFIN.PolilineedaDaDX()
         Assert.Equal(1, RenlaTia.ArchivioEntita.PolilineaTot)
         Assert.Equal("1010.00=2010.00,1040.00=2010.00,1040.00=2030.00,", RenlaTia.ArchivioEntita.Polilinea(0).SETTE)
+    End Sub
+
+    <Fact>
+    Sub EstrattoEMPPNGSceltoNelDialogoVaNelLavoro()
+        Dim Lavoro = NuovoLavoro()
+        Dim Emp = Path.Combine(Cartella(), "estratto.EMP")
+        File.WriteAllText(Emp, "0|F123|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf)
+        Using B As New Bitmap(4, 4)
+            B.Save(Path.ChangeExtension(Emp, "PNG"))
+        End Using
+        ChiudendoDialoghi(Sub() RenlaTia.Module1.ApriEstratto(), File:={Emp})
+        Assert.Equal(File.ReadAllText(Emp), RenlaTia.Module1.EMP)
+        Assert.True(File.Exists(Lavoro & "\ESTRATTO.PNG"))
+    End Sub
+
+    <Fact>
+    Sub LibrettoDATSceltoNelDialogoDaIPuntiDellaProposta()
+        NuovoLavoro()
+        Dim Dat = Path.Combine(Cartella(), "libretto.DAT")
+        File.WriteAllText(Dat, "0|LIBRETTO|" & vbCrLf & "6|ESTRATTO DI MAPPA|" & vbCrLf & "6|ESTRATTO DI MAPPA AGGIORNATO|" & vbCrLf & "8|101|2000|1000|" & vbCrLf)
+        ChiudendoDialoghi(Sub() RenlaTia.Importa.CaricaDaLibrettoDat(), File:={Dat})
+        Assert.Equal(1, RenlaTia.ArchivioEntita.PuntoTot)
+        Assert.Equal({"101", "1000", "2000"}, {RenlaTia.ArchivioEntita.Punto(0).Nome, CStr(RenlaTia.ArchivioEntita.Punto(0).X1), CStr(RenlaTia.ArchivioEntita.Punto(0).Y1)})
+    End Sub
+
+    <Fact>
+    Sub DXFSceltoNelDialogoDaLeLineeDeiLayerScelti()
+        NuovoLavoro()
+        Dim Dxf = Path.Combine(Cartella(), "rilievo.DXF")
+        File.WriteAllText(Dxf, String.Join(vbCrLf, {"0", "SECTION", "2", "ENTITIES", "0", "LINE", "8", "MURI", "10", "0", "20", "0", "11", "10", "21", "5",
+            "0", "LINE", "8", "ALTRO", "10", "1", "20", "1", "11", "2", "21", "2", "0", "ENDSEC", "0", "EOF", ""}))
+        Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {{"DXFIN", Sub(F)
+                                                                                      Dim D = CType(F, RenlaTia.DXFIN)
+                                                                                      D.ListBox2.Items.Add("MURI")
+                                                                                      D.ToolStripButton1.PerformClick()
+                                                                                  End Sub}}
+        ChiudendoDialoghi(Sub() RenlaTia.Carica.CaricaDXF(), File:={Dxf}, Risposte:=Risposte)
+        Assert.Equal(1, RenlaTia.ArchivioEntita.LineaTot)
+        Assert.Equal({10.0, 5.0}, {RenlaTia.ArchivioEntita.Linea(0).X2, RenlaTia.ArchivioEntita.Linea(0).Y2})
     End Sub
 End Class

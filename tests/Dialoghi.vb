@@ -37,7 +37,8 @@ Module Dialoghi
                         Dim Nome = Controlli(F).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
                         Visti.Add(F.Text & "|" & Scelte.Peek())
                         Nome.Text = Scelte.Dequeue()
-                        Controlli(F).OfType(Of Button).First(Function(B) B.Text = "Open" Or B.Text = "Save").PerformClick()
+                        ' Posted, so that a prompt the button opens (create / overwrite) is closed by a later tick.
+                        F.BeginInvoke(New Action(AddressOf Controlli(F).OfType(Of Button).First(Function(B) B.Text = "Open" Or B.Text = "Save").PerformClick))
                     ElseIf F.Modal Then
                         Dim Messaggio = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                         Visti.Add(F.Text & "|" & If(Messaggio Is Nothing, String.Join("|", TestiDi(F)), Messaggio.GetValue(F)))
