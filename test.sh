@@ -12,7 +12,8 @@ if [ -n "$need" ]; then
 fi
 dotnet build JalraTro.sln -m:1 -v:q -nologo || exit 1
 # The runner goes into bin/, so that Application.StartupPath in a test is the suite's folder.
-cp -u "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
+pacchetti=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')
+cp -u "$pacchetti"/xunit.runner.console/2.9.3/tools/net48/* bin/ || exit 1
 export MONO_IOMAP=all STANDIN_SECONDI=2 PATH="$PWD/stubs/path:$PATH" MONO_PATH="$PWD/bin"
 # A fresh home for the run: the programs write $HOME/JalraTro.
 export HOME=$(mktemp -d /tmp/jalratro-home.XXXX)
