@@ -119,7 +119,7 @@ Module RoutineComuni
         If Dir(Application.StartupPath + "\" + Modulo, vbNormal) = "" Then
             MsgBox("Il file " + Application.StartupPath + "\" + Modulo + vbNewLine + vbNewLine + " NON è stato trovato!")
         Else
-            System.Diagnostics.Process.Start(IO.Path.GetFullPath(Application.StartupPath + "\" + Modulo))
+            System.Diagnostics.Process.Start(Application.StartupPath + "\" + Modulo)
         End If
     End Sub
 
