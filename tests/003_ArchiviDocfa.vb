@@ -50,7 +50,7 @@ Public Class ArchiviDocfa003
         Dim Archivi = Form1ConDocfa()
         Archivi.ListBox1.Items.Add("GE")
         Archivi.ListBox1.SelectedIndex = 0
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Clicca(Archivi, "Button2_Click"))
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Chiama(Archivi, "Button2_Click"))
         Assert.Equal(CartellaJalraTro & "\TempDocfa\GE\GE-TAR.DAT", Clipboard.GetText())
         Assert.Equal({"OK_ArchiviDocfa|copiato " & Clipboard.GetText()}, Dialoghi)
     End Sub

@@ -2,10 +2,6 @@
 ' Load (with the licence check) does not run.
 Public Class JalraTroMappa004
 
-    Private Shared Sub Clic(Pulsante As Button)
-        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Makes a working folder with the outside program's folder Cartella (c:\pregeo\exe ...) in it,
     ''' as the run prepares it, and makes it the current folder.</summary>
     Private Shared Function Lavoro(Cartella As String) As String

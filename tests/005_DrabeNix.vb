@@ -42,11 +42,6 @@ Module DocfaDiProva
         Return False
     End Function
 
-    ''' <summary>Il gestore di un clic, come quando l'utente clicca sul controllo del modulo mostrato.</summary>
-    Sub Clicca(Modulo As Form, Gestore As String)
-        Modulo.GetType().GetMethod(Gestore, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Modulo, {Modulo, EventArgs.Empty})
-    End Sub
-
     ''' <summary>Form6 con la cartella di Docfa di prova, fatto come dopo il controllo della licenza.</summary>
     Function Form6ConPratiche() As DrabeNix.Form6
         NuovaCasa()
@@ -170,7 +165,7 @@ Public Class DrabeNix005
         Dim Omnia = Form6ConPratiche()
         Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
         Directory.CreateDirectory(CartellaJalraTro & "/CES")
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Clicca(Omnia, "Button1_Click"))
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Chiama(Omnia, "Button1_Click"))
         Assert.Empty(Dialoghi)
         Assert.Equal("subalterni", File.ReadAllText(CartellaJalraTro & "\CES\EP00123.DAT"))
         Assert.True(Avviato("CES.EXE"))
@@ -180,10 +175,10 @@ Public Class DrabeNix005
     Sub DoppioClicOffreDiArchiviareLaPratica()
         Dim Omnia = Form6ConPratiche()
         Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Clicca(Omnia, "DataGridView1_DoubleClick"), DialogResult.Yes)
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Chiama(Omnia, "DataGridView1_DoubleClick"), DialogResult.Yes)
         Assert.Equal({"Archiviazione pratiche Docfa|Pratica non archiviata." & vbCrLf & "Vuoi archiviarla?"}, Dialoghi)
         Assert.True(File.Exists(CartellaJalraTro & "\PRATICHEDOCFA\DF00123\P000001.001.TIF"))
-        Assert.Empty(ChiudendoDialoghi(Sub() Clicca(Omnia, "DataGridView1_DoubleClick")))
+        Assert.Empty(ChiudendoDialoghi(Sub() Chiama(Omnia, "DataGridView1_DoubleClick")))
         Assert.True(Avviato("PRATICHEDOCFA"))
     End Sub
 

@@ -7,10 +7,6 @@ Public Class AutoTipologie011
         "6|PARTICELLA|345|01|SEMINATIVO|400|400|1|1||" & vbCrLf &
         "6|INQUADRAMENTO|4640010|2300010|2000|0|0|0|" & vbCrLf
 
-    Private Shared Sub Chiama(Oggetto As Object, Metodo As String)
-        Oggetto.GetType().GetMethod(Metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Oggetto, {Oggetto, EventArgs.Empty})
-    End Sub
-
     Private Shared Function Cartella() As String
         CartellaEstratti = NuovaCasa() & "/ESTRATTI/"
         Directory.CreateDirectory(CartellaEstratti)

@@ -34,10 +34,6 @@ Public Class Estratti013
         Return F
     End Function
 
-    Private Sub Clic(Controllo As Object)
-        Controllo.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Controllo, {EventArgs.Empty})
-    End Sub
-
     Private Function Righe(Cartella As String, Nome As String) As String()
         Return File.ReadAllText(Path.Combine(Cartella, Nome & ".EMP")).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
     End Function

@@ -2,8 +2,7 @@ Public Class JalraTroETM015
     Private Const Estratto = "0|15122026|0|A123|12|100|MI|0|0|0|" & vbCrLf & "8|%1|5000100.00|1500400.00|" & vbCrLf & "7|%1|%2|" & vbCrLf & "6|PARTICELLA|100|" & vbCrLf
 
     Private Sub Clic(Nome As String)
-        Dim F = JalraTroETM.My.MyProject.Forms.Form1
-        F.GetType().GetMethod(Nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {Nothing, EventArgs.Empty})
+        Chiama(JalraTroETM.My.MyProject.Forms.Form1, Nome)
     End Sub
 
     ' Record TAF di 251 caratteri: comune, numero, zona, PF, descrizione, nord, est.

@@ -1,7 +1,6 @@
 Public Class BelviVia018
     Private Sub Clic(Nome As String)
-        Dim F = BelviVia.My.MyProject.Forms.Form1
-        F.GetType().GetMethod(Nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {Nothing, EventArgs.Empty})
+        Chiama(BelviVia.My.MyProject.Forms.Form1, Nome)
     End Sub
 
     <Fact>

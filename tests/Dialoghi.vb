@@ -57,6 +57,17 @@ Module Dialoghi
         Return Visti
     End Function
 
+    ''' <summary>Calls a form's event handler by name, as its control's event does.</summary>
+    Sub Chiama(Oggetto As Object, Metodo As String)
+        Oggetto.GetType().GetMethod(Metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Oggetto, {Oggetto, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks a control or tool strip item through its OnClick, as a user's click does
+    ''' (PerformClick skips a control whose form is not shown).</summary>
+    Sub Clic(Controllo As Object)
+        Controllo.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Controllo, {EventArgs.Empty})
+    End Sub
+
     Private Function TestiDi(C As Control) As IEnumerable(Of String)
         Return Controlli(C).Where(Function(Figlio) Figlio.Text <> "").Select(Function(Figlio) Figlio.Text)
     End Function
