@@ -6,10 +6,11 @@ Public Class BelviVia018
     <Fact>
     Sub BackupDiPregeoConLaConfigurazioneSalvata()
         Dim Cartella = NuovaCasa()
+        ' Pregeo's archive and Fiducial's TAF where Pregeo keeps them: c:\ is a folder of the working folder.
         Dim Lavoro = Directory.CreateDirectory(Cartella & "/lavoro/c:/pregeo/arch").Parent.Parent.Parent.FullName
         File.WriteAllText(Lavoro & "/c:/pregeo/arch/arch2.db", "archivio")
-        ' File.Exists prende "c:\pregeo\arch\arch2.db" come nome nella cartella di lavoro.
-        Process.Start("ln", "-s c:/pregeo/arch/arch2.db " & Lavoro & "/c:\\pregeo\\arch\\arch2.db").WaitForExit()
+        Directory.CreateDirectory(Lavoro & "/c:/fiducial/dati")
+        File.WriteAllText(Lavoro & "/c:/fiducial/dati/taf.DB", "taf")
         File.WriteAllText(Cartella & "/pregeo.INI", "[DISCHI]")
         File.WriteAllText(Cartella & "/pregeo.ini", "[DISCHI]") ' CaricaComuni la legge con questo nome
         PercorsoWindows = Cartella
@@ -27,9 +28,9 @@ Public Class BelviVia018
             Environment.CurrentDirectory = Prima
         End Try
         Dim Copie = Directory.GetFiles(Cartella & "/backup").Select(Function(N) Path.GetFileName(N)).OrderBy(Function(N) N).ToList()
-        Assert.Equal(2, Copie.Count)
+        Assert.Equal(3, Copie.Count)
         Assert.EndsWith("_PROVA_ARCH2.DB", Copie(0))
-        Assert.Equal(Copie(0).Replace("ARCH2.DB", "PREGEO.INI"), Copie(1))
+        Assert.Equal({Copie(0).Replace("ARCH2.DB", "PREGEO.INI"), Copie(0).Replace("ARCH2.DB", "TAF.DB")}, {Copie(1), Copie(2)})
         Assert.Equal("archivio", File.ReadAllText(Cartella & "/backup/" & Copie(0)))
         Assert.Equal(Copie, F.ListBox1.Items.Cast(Of String).OrderBy(Function(N) N).ToList())
     End Sub

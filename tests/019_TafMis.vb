@@ -13,7 +13,8 @@ Public Class TafMis019
         F.ListBox1.Items.Add("MIDIS.DAT")
         F.ListBox1.SelectedIndex = 0
         F.GetType().GetMethod("Button1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.Button1, EventArgs.Empty})
-        Assert.Equal({"PF01/045A/A123X- PF02/460B/A123X      123.456       0.050  1234 1999/01",
-                      "PF01/045A/A123X- PF03/A23C/B456Y       87.500       0.100  1234 1999/01"}, File.ReadAllLines(Cartella & "/fiducial/dati/MI.DDD"))
+        ' Records of 71 characters and CRLF, as 015 reads them.
+        Assert.Equal("PF01/045A/A123X- PF02/460B/A123X      123.456       0.050  1234 1999/01" & vbCrLf &
+                     "PF01/045A/A123X- PF03/A23C/B456Y       87.500       0.100  1234 1999/01" & vbCrLf, File.ReadAllText(Cartella & "/fiducial/dati/MI.DDD"))
     End Sub
 End Class

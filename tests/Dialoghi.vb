@@ -4,13 +4,16 @@
 
 Module Dialoghi
     ''' <summary>Makes a new folder with a JalraTro tree (stubs/casa.sh), points the code's
-    ''' JalraTro folder globals at it and returns it.</summary>
+    ''' JalraTro and Windows folder globals at it and returns the JalraTro folder.</summary>
     Function NuovaCasa() As String
         Dim Casa = Path.Combine(Path.GetTempPath(), "jalratro-test-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Casa)
         Process.Start("bash", Path.Combine(Application.StartupPath, "..", "stubs", "casa.sh") & " " & Casa).WaitForExit()
         CartellaJalraTro = Path.Combine(Casa, "JalraTro")
         CartellaJalraTroRISORSE = CartellaJalraTro & "\RISORSE"
+        ' The Windows folder, whose pregeo.ini CaricaComuni reads: the test's own.
+        PercorsoWindows = Casa
+        File.WriteAllText(Casa & "/pregeo.ini", "")
         Return CartellaJalraTro
     End Function
 

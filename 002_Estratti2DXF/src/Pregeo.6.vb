@@ -305,7 +305,7 @@ Partial Module Pregeo
         End If
         ' If a backup with the same name already exists (same second), nothing is copied.
         If Not My.Computer.FileSystem.FileExists(percDest & "\" & AppName) Then
-            If My.Computer.FileSystem.FileExists("c:\pregeo\arch\arch2.db") Then
+            If Dir("c:\pregeo\arch\arch2.db") <> "" Then
                 My.Computer.FileSystem.CopyFile("c:\pregeo\arch\arch2.db", percDest & "\" & AppName)
             Else
                 ' Without an archive, the ini and TAF copies are skipped too.

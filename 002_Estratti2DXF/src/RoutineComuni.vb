@@ -281,7 +281,9 @@ Module RoutineComuni
         Dim rect As New Rectangle(0, 0, ImageOriginale.Width, ImageOriginale.Height)
         Dim clonedBitmap As Bitmap = ImageOriginale.Clone(rect, Imaging.PixelFormat.Format1bppIndexed)
         ImageOriginale.Dispose()
-        clonedBitmap.Save(Trasparente)
+        Using Uscita As New FileStream(Trasparente, FileMode.Create)
+            clonedBitmap.Save(Uscita, Imaging.ImageFormat.Png)
+        End Using
         clonedBitmap.Dispose()
     End Sub
 
@@ -297,7 +299,9 @@ Module RoutineComuni
         ' Only the extension changes, for example "mappa.tif" becomes "mappa.PNG". The 1x1 image
         ' is saved under that name.
         NomeImg = Path.ChangeExtension(NomeImg, "PNG")
-        ImageOriginale.Save(NomeImg)
+        Using Uscita As New FileStream(NomeImg, FileMode.Create)
+            ImageOriginale.Save(Uscita, Imaging.ImageFormat.Png)
+        End Using
         ImageOriginale.Dispose()
     End Sub
 

@@ -64,7 +64,7 @@ Module Module3
         End If
 
 
-        If Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) = "" Then
+        If NomeFileRilExt = "" OrElse Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) = "" Then
             If MsgBox("Nessun EStratto Associato a questo Libretto!" & vbNewLine & vbNewLine & "Vuoi associare un EStratto Georeferenziato?", vbYesNo) = vbYes Then
                 Parametro = "ASSOCIA"
                 Processo1 = Process.Start(Application.StartupPath & "\OK_Estratti.exe", Parametro)
@@ -81,7 +81,7 @@ Module Module3
         ' When no extract is found, a placeholder extract is written. It uses fields 1 and 2 of
         ' the first CSV row as the framing coordinates, so that row needs at least three
         ' comma-separated fields.
-        If Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) = "" Then
+        If NomeFileRilExt = "" OrElse Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) = "" Then
             NomeFileRilExt = AnnoRilevazione
             Splittarighe = Split(ElencoPuntiCSV, Chr(13) & Chr(10))
             Spiga5Splitta = Split(CStr(Splittarighe(0)), ",")

@@ -68,6 +68,7 @@ Module Module1
             RR = Mid(Pregeo.NomeFileDis, 1, 2) & ".DDD"
             FileNomeCompleto = Pregeo.DrivePregeoProg & "\fiducial\dati\" & RR
             FileDis = My.Computer.FileSystem.OpenTextFileWriter(FileNomeCompleto, False, System.Text.Encoding.ASCII)
+            FileDis.NewLine = vbCrLf
             For DD = 0 To Righe Step 1
                 FileDis.WriteLine(ElencoDis(DD))
             Next
