@@ -5,11 +5,11 @@ Public Class Estratti013
     Const Secondo = "RM_H5010_00420_20211123_0112950"
 
     ''' <summary>A new folder with two extracts (EMP + PNG), the second with 8 lines.</summary>
-    Private Function Estratti() As String
+    Private Function Estratti(Optional Cartella As String = Nothing) As String
         NuovaCasa()
         Directory.CreateDirectory(CartellaJalraTroRISORSE & "\COPIA")
         CaricaComuni()
-        Dim Cartella = Path.Combine(Path.GetTempPath(), "estratti-" & Guid.NewGuid().ToString("N"))
+        If Cartella Is Nothing Then Cartella = Path.Combine(Path.GetTempPath(), "estratti-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Cartella)
         For Each Nome In {Primo, Secondo}
             File.WriteAllText(Path.Combine(Cartella, Nome & ".EMP"),
@@ -50,11 +50,14 @@ Public Class Estratti013
     End Sub
 
     <Fact>
-    Sub NomeDiBaseScegliLEstratto()
-        Dim F = Form9Su(Estratti())
+    Sub NomeDiBaseScegliLEstrattoDiPregeo()
+        ' Pregeo's folder as Form9_Load names it: C:\ is a folder of the working folder.
+        DrivePregeoProg = "c:"
+        Estratti("C:/PREGEO/ESTRATTI")
+        Dim F = Form9Su(UCase(DrivePregeoProg & "\pregeo\Estratti"))
         F.ComandoAvvio = Secondo
         F.AvviaComando()
-        Assert.Equal(1, F.ListBox1.SelectedIndex)
+        Assert.Equal(Secondo & ".PNG", F.ListBox1.SelectedItem)
     End Sub
 
     <Fact>
@@ -268,9 +271,11 @@ Public Class Estratti013
     Sub PregeoEstrattiApreLaCartellaDiPregeo()
         Dim F = Form9Su(Estratti(), 1)
         DrivePregeoProg = "c:"
+        Dim Nome = Guid.NewGuid().ToString("N") & ".PNG"
+        File.Copy(Path.Combine(F.Label1.Text, Primo & ".PNG"), "C:/PREGEO/ESTRATTI/" & Nome)
         F.PregeoEstrattiToolStripMenuItem.PerformClick()
         Assert.Equal("C:\PREGEO\ESTRATTI", F.Label1.Text)
-        Assert.Empty(F.ListBox1.Items)
+        Assert.Contains(Nome, F.ListBox1.Items.Cast(Of String))
     End Sub
 
     <Fact>

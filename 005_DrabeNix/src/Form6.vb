@@ -29,8 +29,8 @@ Public Class Form6
         CaricaCartellaDefaultDocfa()
 
         DataGridView1.ScrollBars = ScrollBars.Both
-        DataGridView1.RowCount = 1
         DataGridView1.ColumnCount = 5
+        DataGridView1.RowCount = 1
         DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         DataGridView1.DefaultCellStyle.Font = New Font("Courier New", 8)
         DataGridView1.Columns(0).HeaderText = " NUMERO"
@@ -65,7 +65,7 @@ Public Class Form6
         ToolStripComboBox1.Items.Clear()
         ' Folder names listed here become the Docfa folder when picked in ToolStripComboBox1.
         For Each foundDir As String In My.Computer.FileSystem.GetDirectories(CartellaJalraTro & "\RISORSE\DocfaBackup")
-            AA = Split(foundDir, "\")
+            AA = Split(foundDir, IO.Path.DirectorySeparatorChar)
             ToolStripComboBox1.Items.Add(AA(UBound(AA)))
         Next
 

@@ -49,11 +49,11 @@ Partial Public Class Form9
         ListBox2.Items.Clear()
         ListBox2.Visible = False
         Label13.Text = "Provincia : "
-        If IO.Directory.Exists(Label1.Text) Then
-            For Each FilePNG In IO.Directory.GetFiles(Label1.Text)
-                If UCase(IO.Path.GetExtension(FilePNG)) = ".PNG" Then ListBox1.Items.Add(IO.Path.GetFileName(FilePNG))
-            Next
-        End If
+        Dim FilePNG = Dir(Label1.Text & "\*.PNG")
+        Do While FilePNG <> ""
+            ListBox1.Items.Add(FilePNG)
+            FilePNG = Dir()
+        Loop
         ToolStripLabel1.Text = "Estratti : " & ListBox1.Items.Count
     End Sub
 
@@ -89,7 +89,7 @@ Partial Public Class Form9
         Me.Close()
     End Sub
 
-    Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
+    Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged, ListBox2.Click
         ' The chosen EMP line in full, also where the list cuts it.
         If ListBox2.SelectedIndex > -1 Then ToolStripLabel1.Text = ListBox2.Items(ListBox2.SelectedIndex)
     End Sub
