@@ -38,6 +38,8 @@ Public Class AutoTipologie011
 
     Private Shared Function EstrattoEPregeo() As String
         CreaCartellaJalraTro()
+        PercorsoWindows = CartellaJalraTro
+        File.WriteAllText(PercorsoWindows & "/pregeo.ini", "")
         CaricaComuni()
         CartellaEstratti = CartellaJalraTro & "/ESTRATTI/"
         Directory.CreateDirectory(CartellaEstratti)
@@ -49,15 +51,26 @@ Public Class AutoTipologie011
         Return Emp
     End Function
 
+    Private Shared Sub TecnicoScelto(T As Form)
+        CType(T.Controls.Find("ListBox2", True)(0), ListBox).SelectedIndex = 0
+        Chiama(T, "ToolStripButton7_Click")
+        T.Close()
+    End Sub
+
+    <Fact>
+    Sub SenzaEnteUrbanoMappaliAvvisaEFerma()
+        Dim Emp = EstrattoEPregeo()
+        Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {{"Tecnici", AddressOf TecnicoScelto}}
+        Dim Visti = ChiudendoDialoghi(Sub() Chiama(OK_AutoTipologie6.My.MyProject.Forms.Form1, "Button12_Click"), DialogResult.Yes, {Emp}, Risposte)
+        Assert.Contains(Visti, Function(V) V.Contains("Non sono state trovate Particelle valide"))
+        Assert.Equal(-1, ContinuaSiNo)
+    End Sub
+
     <Fact>
     Sub ConfermaTopograficaScriveIlLibretto()
         Dim Emp = EstrattoEPregeo()
         Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {
-            {"Tecnici", Sub(T)
-                            CType(T.Controls.Find("ListBox2", True)(0), ListBox).SelectedIndex = 0
-                            Chiama(T, "ToolStripButton7_Click")
-                            T.Close()
-                        End Sub},
+            {"Tecnici", AddressOf TecnicoScelto},
             {"Mappali", Sub(M)
                             CType(M.Controls.Find("ListBox1", True)(0), ListBox).SetSelected(0, True)
                             Chiama(M, "ListBox1_Click")

@@ -149,7 +149,7 @@ Partial Module Pregeo
         Dim i As Long
         Dim k As Long
 
-
+        PDF_TempLibretto = "" : PDF_Proposta = ""
         ' Text before the first tag is ignored. Each tag body is cut at its closing tag, and Val
         ' reads the leading code up to "]".
         Split = Strings.Split(PDF_Modulistica, "[TAG")

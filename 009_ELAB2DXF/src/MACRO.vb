@@ -148,9 +148,9 @@ Public Class MACRO
 #Region "MACRO"
 
     Sub Eseguimacro()
-        ' Val reads only the leading number of the step text, so "01 Elimina Righe Vuote" runs
+        ' Val reads the number of the step text's first field, so "01 Elimina Righe Vuote" runs
         ' case 1. Text with no leading number gives 0, and any code without a case does nothing.
-        Select Case CInt(Val(EseguiComando))
+        Select Case CInt(Val(Split(EseguiComando, " ")(0)))
             Case 1
                 All2All.EliminaRigheVuote()
             Case 2

@@ -207,7 +207,7 @@ Public Class Mappali
         ' With no selectable parcels the dialog closes at once.
         If ListBox1.Items.Count < 1 Then
             MsgBox("Non sono state trovate Particelle valide nell'Estratto di Mappa!")
-            Me.Dispose()
+            Me.Close()
         End If
         ' A lone parcel is selected and its records are built without a click.
         If ListBox1.Items.Count = 1 Then

@@ -196,9 +196,9 @@ Public Class LibrettiPDF
         Dim NomeComune As String
         ' Specifica il percorso della cartella da cui leggere i file DAT
         ' Verifica che la cartella esista
-        If Directory.Exists(cartella) Then
+        If Dir(cartella, FileAttribute.Directory) <> "" Then
             ' Ottieni l'elenco dei file DAT nella cartella
-            Dim files As String() = Directory.GetFiles(cartella, "*.DAT")
+            Dim files As String() = My.Computer.FileSystem.GetFiles(cartella, FileIO.SearchOption.SearchTopLevelOnly, "*.DAT").ToArray()
             ' Leggi ciascun file DAT e copialo in archivio
             For Each FileDat As String In files
                 PDF_TempLibretto = My.Computer.FileSystem.ReadAllText(FileDat)
@@ -272,9 +272,9 @@ Public Class LibrettiPDF
         Dim NomeComune As String
         ' Specifica il percorso della cartella da cui leggere i file BCK
         ' Verifica che la cartella esista
-        If Directory.Exists(cartella) Then
+        If Dir(cartella, FileAttribute.Directory) <> "" Then
             ' Ottieni l'elenco dei file BCK nella cartella
-            Dim files As String() = Directory.GetFiles(cartella, "*.BCK")
+            Dim files As String() = My.Computer.FileSystem.GetFiles(cartella, FileIO.SearchOption.SearchTopLevelOnly, "*.BCK").ToArray()
             ' Leggi ciascun file BCK e copialo in archivio
             For Each FileDat As String In files
                 PDF_TempLibretto = My.Computer.FileSystem.ReadAllText(FileDat)

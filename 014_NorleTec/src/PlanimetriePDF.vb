@@ -152,7 +152,7 @@ Public Class PlanimetriePDF
         End If
 
 
-        FileRemoto = CartellaJalraTro + "\ARCHIVI\PlanimetriePDF\temp"
+        FileRemoto = CartellaJalraTro + "\ARCHIVI\PlanimetriePDF\TEMP"
 
         ' The viewer gets a copy in the emptied TEMP folder, never the archived PDF itself.
         FileCopy(CartellaJalraTro + "\ARCHIVI\PlanimetriePDF\" & ListBox1.Items(ListBox1.SelectedIndex),
