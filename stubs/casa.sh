@@ -23,15 +23,19 @@ for n in Particelle particelle; do lega "$j/ARCHIVI" PARTICELLE "$n"; done
 lega "$j/ARCHIVI" VISURE Visure; lega "$j/ARCHIVI" XML xml; lega "$j/ARCHIVI" DXF dxf; lega "$j/ARCHIVI" LibrettiPDF librettipdf
 mkdir -p "$j/ARCHIVI/DITTE"; lega "$j/ARCHIVI" DITTE ditte
 lega "$home" JalraTro JALRATRO
-mkdir -p c:/pregeo/ESTRATTI c:/pregeo/ARCH c:/pregeo/DATI c:/pregeo/EXE c:/pregeo/TMP c:/FIDUCIAL/DATI c:/FIDUCIAL/MONOGRAFIE c:/docs c:/P7M
+mkdir -p c:/pregeo/ESTRATTI c:/pregeo/ARCH c:/pregeo/DATI c:/pregeo/EXE c:/pregeo/TMP c:/FIDUCIAL/DATI c:/FIDUCIAL/MONOGRAFIE c:/FIDUCIAL/MODULISTICA c:/docs c:/P7M
 lega . c: C:
 lega c: pregeo PREGEO
 lega c: FIDUCIAL fiducial
 for n in ESTRATTI ARCH DATI EXE TMP; do lega c:/pregeo "$n" "${n,,}"; done
-for n in DATI MONOGRAFIE; do lega c:/FIDUCIAL "$n" "${n,,}"; done
+for n in DATI MONOGRAFIE MODULISTICA; do lega c:/FIDUCIAL "$n" "${n,,}"; done
+lega c:/FIDUCIAL MODULISTICA Modulistica
+for n in P7m p7m; do lega c: P7M "$n"; done
+# DP2000's folder of Documents, spelled dp2000\temp where the copy is written and DP2000\TEMP\COPIAINFILE.TXT where it is read.
+mkdir -p "$home/DP2000/TEMP"; lega "$home" DP2000 dp2000; lega "$home/DP2000" TEMP temp; lega "$home/DP2000/TEMP" COPIAINFILE.TXT CopiaInFile.TXT
 # Windows' system folder, where some jobs look for NOTEPAD.EXE and mspaint.exe, is "" under mono: "/".
 stubs=$(cd "$(dirname "$0")" && pwd)
 for n in NOTEPAD.EXE mspaint.exe; do ln -sfn "$stubs/path/$n" "/$n"; done
-# Program Files (x86) is "" under mono too: the launcher's DP2000 is looked for in /dp2020.
-mkdir -p /dp2020 && ln -sfn "$stubs/../bin/DP2000.exe" /dp2020/DP2000.exe
+# Program Files (x86) is "" under mono too: DP2000 is looked for in /dp2020 (004) and /DP2020 (009, 020).
+mkdir -p /dp2020 && ln -sfn "$stubs/../bin/DP2000.exe" /dp2020/DP2000.exe && lega / dp2020 DP2020
 exit 0

@@ -318,19 +318,19 @@ Public Class NorleTec014
     <Fact>
     Sub P7mImportaEArchiviaIlFoglioDXF()
         Dim Cartella = NuovaCasa()
-        ' C:\P7M of the p7m tools is a folder of the working folder, under the spellings the code uses.
-        Environment.CurrentDirectory = Cartella
-        Directory.CreateDirectory("C:/P7M")
-        For Each Legame In {"C: c:", "P7M C:/P7m", "P7M C:/p7m"}
-            Process.Start("ln", "-s " & Legame).WaitForExit()
-        Next
-        File.WriteAllText("F12.DXF", String.Join(vbCrLf, {"999", "XXXXXXXXXXXH501", "0", "SECTION", "2", "PROV RM", "9", "00012000", "0", "ENDSEC"}) & vbCrLf)
-        Process.Start("openssl", "req -x509 -newkey ec -pkeyopt ec_paramgen_curve:prime256v1 -nodes -keyout k.pem -out c.pem -subj /CN=prova -days 1").WaitForExit()
-        Process.Start("openssl", "cms -sign -binary -nodetach -in F12.DXF -signer c.pem -inkey k.pem -outform DER -out F12.DXF.p7m").WaitForExit()
+        ' C:\P7M of the p7m tools is a folder of the working folder (stubs/casa.sh), under the spellings the code uses.
+        Dim Firma As New ProcessStartInfo("openssl") With {.WorkingDirectory = Cartella, .UseShellExecute = False}
+        File.WriteAllText(Cartella & "/F12.DXF", String.Join(vbCrLf, {"999", "XXXXXXXXXXXH501", "0", "SECTION", "2", "PROV RM", "9", "00012000", "0", "ENDSEC"}) & vbCrLf)
+        Firma.Arguments = "req -x509 -newkey ec -pkeyopt ec_paramgen_curve:prime256v1 -nodes -keyout k.pem -out c.pem -subj /CN=prova -days 1"
+        Process.Start(Firma).WaitForExit()
+        Firma.Arguments = "cms -sign -binary -nodetach -in F12.DXF -signer c.pem -inkey k.pem -outform DER -out F12.DXF.p7m"
+        Process.Start(Firma).WaitForExit()
+        File.WriteAllText("C:/P7M/VECCHIO.CXF", "di un'importazione precedente")
         Dim F As New NorleTec.Form5
         Dim Dialoghi = ChiudendoDialoghi(Sub() Gestore(F, "Button18_Click", EventArgs.Empty), File:={Cartella & "/F12.DXF.p7m"})
         Assert.True(File.Exists(Cartella & "\ARCHIVI\P7M\F12.DXF.p7m"))
-        Assert.Equal(File.ReadAllText("F12.DXF"), File.ReadAllText(Cartella & "\ARCHIVI\DXF\RM_H501_00012000.DXF"))
+        Assert.Equal(File.ReadAllText(Cartella & "/F12.DXF"), File.ReadAllText(Cartella & "\ARCHIVI\DXF\RM_H501_00012000.DXF"))
+        Assert.False(File.Exists(Cartella & "\ARCHIVI\CXF\VECCHIO.CXF"))
         Assert.Contains(Dialoghi, Function(D) D.Contains("RM_H501_00012000.DXF"))
     End Sub
 End Class

@@ -248,7 +248,7 @@ Public Class Form1
     End Sub
 
     Private Sub Label2_Click(sender As Object, e As EventArgs) Handles Label2.Click
-        Process.Start("explorer.exe", CartellaJalraTro & "\TempDocfa\")
+        Process.Start("explorer.exe", CartellaJalraTro & "\TempDocfa")
 
     End Sub
 

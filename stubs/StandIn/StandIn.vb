@@ -6,7 +6,7 @@
 ' (xdg-open, which mono hands an address or a document to). The build copies it into bin/ under each of those names;
 ' stubs/path/ puts the bare names on PATH. As IOPRE2 ELENCO_LIBRETTI it also writes the empty list of an empty Pregeo archive.
 ' It shows the name it was started by and its arguments (for a text file, its text, also where mono dropped the
-' backslashes of an unquoted path), adds them to $HOME/StandIn.log,
+' backslashes of an unquoted path; notepad's arguments joined as one path), adds them to $HOME/StandIn.log,
 ' and ends when closed, after STANDIN_SECONDI seconds when that is set, or at once when there is no display.
 Module StandIn
     Sub Main(Argomenti As String())
@@ -21,7 +21,8 @@ Module StandIn
         If Environment.GetEnvironmentVariable("DISPLAY") = "" Then Exit Sub
 
         Dim Testo = "Stand-in di " & Nome & vbCrLf & "Argomenti: " & String.Join(" ", Argomenti) & vbCrLf
-        For Each Argomento In Argomenti
+        ' Windows' notepad takes its whole command line as one file name.
+        For Each Argomento In If(UCase(Nome).StartsWith("NOTEPAD"), {String.Join(" ", Argomenti)}, Argomenti)
             Dim Percorso = Argomento
             ' A Windows path is shorter than 260 characters.
             If Not IO.File.Exists(Percorso) AndAlso Argomento.Length < 260 Then Percorso = Ritrova(If(Argomento.StartsWith("/"), "/", Environment.CurrentDirectory), Argomento)
