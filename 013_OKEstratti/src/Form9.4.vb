@@ -69,7 +69,7 @@ Partial Public Class Form9
         LibrettoSplit.EstrattoNome = EstrattoSelezione
         LibrettoSplit.EstrattoNomeCompleto = Label1.Text & "\" & EstrattoSelezione
         LibrettoSplit.Estratto = ""
-        If IO.File.Exists(IO.Path.ChangeExtension(LibrettoSplit.EstrattoNomeCompleto, "EMP")) Then LibrettoSplit.Estratto = My.Computer.FileSystem.ReadAllText(IO.Path.ChangeExtension(LibrettoSplit.EstrattoNomeCompleto, "EMP"))
+        If Dir(IO.Path.ChangeExtension(LibrettoSplit.EstrattoNomeCompleto, "EMP")) <> "" Then LibrettoSplit.Estratto = My.Computer.FileSystem.ReadAllText(IO.Path.ChangeExtension(LibrettoSplit.EstrattoNomeCompleto, "EMP"))
         ListBox2.Items.Clear()
         For Each Riga In Split(LibrettoSplit.Estratto, vbCrLf)
             If Riga <> "" Then ListBox2.Items.Add(Riga)
