@@ -58,6 +58,7 @@ Public Class Estratti013
         F.ComandoAvvio = Secondo
         F.AvviaComando()
         Assert.Equal(Secondo & ".PNG", F.ListBox1.SelectedItem)
+        Assert.Equal(8, F.ListBox2.Items.Count)
     End Sub
 
     <Fact>
