@@ -191,4 +191,16 @@ Public Class RenlaTia020
         Assert.Equal(1, RenlaTia.ArchivioEntita.LineaTot)
         Assert.Equal({10.0, 5.0}, {RenlaTia.ArchivioEntita.Linea(0).X2, RenlaTia.ArchivioEntita.Linea(0).Y2})
     End Sub
+    <Fact>
+    Sub AreaDiUnContornoConcavo()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Info_Area
+        RenlaTia.Comandi.EseguiComando()
+        ' An L of 20 x 10 plus 10 x 20 (400 m2), begun at its inner corner: the running sum changes sign.
+        Dim Vertici = {1020, 2010, 1010, 2010, 1010, 2030, 1000, 2030, 1000, 2000, 1020, 2000}
+        For I = 0 To 10 Step 2
+            RenlaTia.ArchivioEntita.AggiungiContorno(CStr(I \ 2 + 1), Vertici(I), Vertici(I + 1), 0, "")
+        Next
+        Assert.Equal("Area = 400.000", RenlaTia.My.MyProject.Forms.MostraContorno.ListBox1.Items(6))
+    End Sub
 End Class

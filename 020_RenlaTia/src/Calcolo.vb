@@ -760,7 +760,7 @@ Module Calcolo
                 SecondoX = Contorno(NIT + 1).X1
                 SecondoY = Contorno(NIT + 1).Y1
                 Base = SecondoX - PrimoX
-                .Superficie = Math.Abs(.Superficie + ((SecondoY + PrimoY) / 2) * Base)
+                .Superficie = .Superficie + ((SecondoY + PrimoY) / 2) * Base
                 ' The bounding box covers vertices 0 to ContornoTot-1; Ingombrox and IngombroY are
                 ' the centre of that box, not the centroid of the area.
                 If .IngombroX1 > PrimoX Then .IngombroX1 = PrimoX
@@ -768,6 +768,7 @@ Module Calcolo
                 If .IngombroX2 < PrimoX Then .IngombroX2 = PrimoX
                 If .IngombroY2 < PrimoY Then .IngombroY2 = PrimoY
             Next
+            .Superficie = Math.Abs(.Superficie)
             .Ingombrox = (.IngombroX1 + .IngombroX2) / 2
             .IngombroY = (.IngombroY1 + .IngombroY2) / 2
         End With
