@@ -664,14 +664,14 @@ Module Calcolo
                 ContinuaSiNo = -1
             End If
 
-            .P12 = (.Y2 - .Y1) / .D12
-            .P34 = (.Y4 - .Y2) / .D34
+            .P12 = (Iz2 - Iz1) / .D12
+            .P34 = (Iz4 - Iz3) / .D34
             .Z5 = .Z1
             Iz5 = .Z5
             .Z6 = .Z3
             Select Case .Suretta1
                 Case -2, 0
-                    .Z5 = IX1 + .P12 * -.D15
+                    .Z5 = Iz1 + .P12 * .D15
                 Case 1
                     .Z5 = Iz1
                 Case 2
@@ -682,7 +682,7 @@ Module Calcolo
 
             Select Case .Suretta2
                 Case -2, 0
-                    .Z6 = IX3 + .P34 * -.D35
+                    .Z6 = Iz3 + .P34 * .D35
                 Case 1
                     .Z6 = Iz3
                 Case 2
