@@ -373,6 +373,8 @@ Partial Public Class Form1
                                     PuntoSquadro1.TextBox3.Text = PrimoPuntoNome
                                 Case 1
                                     OsnapPunto()
+                                    ' The point that Punto_Distanza_Seleziona moves.
+                                    IndiceSelezionato2 = IndiceSelezionato
                                     SecondoPuntoX = PuntoMouseX
                                     SecondoPuntoY = PuntoMouseY
                                     SecondoPuntoNome = PuntoMouseNome

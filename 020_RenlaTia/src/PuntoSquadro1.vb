@@ -267,6 +267,8 @@ Public Class PuntoSquadro1
   Public Sub ConfermaEsegui()
     Select Case Comando_Disegno
       Case Punto_Distanza_Seleziona
+        ' A second pick that caught no point leaves nothing to move.
+        If IndiceSelezionato2 < 0 Then Exit Sub
         With Configura
           ' CARPO is called again because other handlers may have left AZ and Pendenza set for a
           ' different pair of points.
@@ -278,7 +280,7 @@ Public Class PuntoSquadro1
           ' Height changes by distance times Pendenza, so the point keeps the slope of the
           ' origin-orientation line.
           Punto(IndiceSelezionato2).Z1 = PrimoPuntoZ + Val(TextBox2.Text) * .Pendenza
-          Call SpostaTutteLineeConPunto(PrimoPuntoX, PrimoPuntoY, Punto(IndiceSelezionato2).X1, Punto(IndiceSelezionato2).Y1)
+          Call SpostaTutteLineeConPunto(SecondoPuntoX, SecondoPuntoY, Punto(IndiceSelezionato2).X1, Punto(IndiceSelezionato2).Y1)
 
           Call RigeneraTutto()
         End With
