@@ -804,7 +804,8 @@ Module Calcolo
     End Sub
 
     Public Sub Inquadra2PF()
-        Dim Tempa, Tempb As String
+        Dim Tempa, Tempb, TempNome As String
+        Dim TempX, TempY, TempZ As Double
         Dim B, NCA As Long
         Dim APPO, APPOB As Object
         Dim Temp1 As String = ""
@@ -832,7 +833,7 @@ Module Calcolo
             For NCA = 1 To B Step 252
                 TempTaf = Mid(Tempb, NCA, 251)
                 Pregeo.DecoTaf()
-                If InStr(TempTaf, PrimoPuntoNome) > 0 Then
+                If InStr(TempTaf, TerzoPuntoNome) > 0 Then
                     APPOB = Split(TempTaf, "|")
                     PrimoPuntoNome = APPOB(1)
                     ' X is taken from field 3 and Y from field 2 of the record.
@@ -849,6 +850,11 @@ Module Calcolo
             Exit Sub
         End If
         ContinuaSiNo = -1
+        ' DecoTaf rewrites PrimoPunto* for every record it reads: the first PF found is kept aside.
+        TempNome = PrimoPuntoNome
+        TempX = PrimoPuntoX
+        TempY = PrimoPuntoY
+        TempZ = PrimoPuntoZ
         APPO = Split(SecondoPuntoNome, "/")
         Tempa = DrivePregeoProg + "\FIDUCIAL\DATI\" & APPO(2) & ".TAF"
         If Dir(Tempa) <> "" Then
@@ -867,6 +873,10 @@ Module Calcolo
                 End If
             Next
         End If
+        PrimoPuntoNome = TempNome
+        PrimoPuntoX = TempX
+        PrimoPuntoY = TempY
+        PrimoPuntoZ = TempZ
         If ContinuaSiNo = -1 Then
             MsgBox(SecondoPuntoNome + vbCrLf + "Non trovato!")
             Exit Sub
