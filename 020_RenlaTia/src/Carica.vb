@@ -712,6 +712,7 @@ Passa:
             Dim t As String = Configura.ColoreDefault
             PuntoNumero = 0
             PuntoEstrattoTot = 0
+            LineaEstrattoTot = 0
             NumeroLinee = 0
             NumeroFabb = 0
             NumeroLineeTrat = 0

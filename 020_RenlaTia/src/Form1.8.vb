@@ -487,8 +487,7 @@ Partial Public Class Form1
         Dim xxx As Long
         Dim NomeLayerTemp As String
         With Configura
-            ' BloccatoDefault and NomeLayer on Configura keep the last values set in this loop
-            ' after it ends.
+            NomeLayerTemp = .NomeLayer
             For xxx = 0 To RigeneraTot - 1
                 Select Case Rigenera(xxx).Entita
                     Case 11
@@ -509,7 +508,9 @@ Partial Public Class Form1
                 End Select
 
             Next
-
+            ' What comes after is drawn unlocked, on the layer it had.
+            .BloccatoDefault = 0
+            .NomeLayer = NomeLayerTemp
         End With
         ' The extract is dissociated only after its entities have been copied, because the copy
         ' reads from Rigenera.
