@@ -693,9 +693,9 @@ Module Calcolo
         End With
     End Sub
     ''' <summary>
-    ''' Marks as deleted every live, unfrozen point that has no other live point within 1.01 units.
-    ''' Temp holds 0 for points already out, 1 for candidates, and 2 for points found to have a
-    ''' close neighbour.
+    ''' Marks as deleted every live, unfrozen pixel (a point of layer PIXEL) that has no other such
+    ''' pixel within 1.01 units. Temp holds 0 for points left out, 1 for candidates, and 2 for
+    ''' pixels found to have a close neighbour.
     ''' </summary>
     Public Sub PulisciMappa()
         ContinuaSiNo = -1
@@ -704,7 +704,7 @@ Module Calcolo
         ' In VB the bound is the upper index, so the array has PuntoTot+1 slots.
         Dim Temp(PuntoTot) As Byte
         For NIT = 0 To PuntoTot - 1
-            If Punto(NIT).Eliminato = 0 And Punto(NIT).Congelato = 0 Then
+            If Punto(NIT).Eliminato = 0 And Punto(NIT).Congelato = 0 And Punto(NIT).NomeLayer = "PIXEL" Then
                 Temp(NIT) = 1
             End If
         Next
@@ -713,8 +713,8 @@ Module Calcolo
         For NIT = 0 To PuntoTot - 1
             If Temp(NIT) = 1 Then
                 Form1.Text = NIT & " " & PuntoTot
-                For NIT1 = NIT + 1 To PuntoTot - 2
-                    If Temp(NIT1) = 1 Then
+                For NIT1 = 0 To PuntoTot - 1
+                    If Temp(NIT1) > 0 And NIT1 <> NIT Then
                         ' Square test before the square root, so most pairs are rejected without
                         ' computing a distance.
                         If Math.Abs(Punto(NIT).X1 - Punto(NIT1).X1) <= 1 And Math.Abs(Punto(NIT).Y1 - Punto(NIT1).Y1) <= 1 Then
