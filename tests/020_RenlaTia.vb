@@ -201,6 +201,24 @@ Public Class RenlaTia020
         For I = 0 To 10 Step 2
             RenlaTia.ArchivioEntita.AggiungiContorno(CStr(I \ 2 + 1), Vertici(I), Vertici(I + 1), 0, "")
         Next
-        Assert.Equal("Area = 400.000", RenlaTia.My.MyProject.Forms.MostraContorno.ListBox1.Items(6))
+        Dim M = Mostra(RenlaTia.My.MyProject.Forms.MostraContorno)
+        Assert.Equal("Area = 400.000", M.ListBox1.Items(6))
+        M.Button1.PerformClick()
+    End Sub
+    <Fact>
+    Sub AnnullaRiportaIlPuntoEliminato()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("1", 1000, 2000, 10, "", "0")
+        RenlaTia.ArchivioEntita.AggiungiPunto("2", 1040, 2000, 10.5, "", "0")
+        RenlaTia.undo.DP_SALVAUNDO()
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Elimina_Punto
+        Dim Elimina = Mostra(RenlaTia.My.MyProject.Forms.Input_Punto)
+        Elimina.TextBox1.Text = "2"
+        Elimina.Button1.PerformClick()
+        Assert.Equal(-1, RenlaTia.ArchivioEntita.Punto(1).Eliminato)
+        RenlaTia.undo.DP_SALVAUNDO()
+        Chiama(RenlaTia.My.MyProject.Forms.Form1, "ToolStripButton8_Click_1")
+        Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
+        Assert.Equal({"2", "0"}, {RenlaTia.ArchivioEntita.Punto(1).Nome, CStr(RenlaTia.ArchivioEntita.Punto(1).Eliminato)})
     End Sub
 End Class

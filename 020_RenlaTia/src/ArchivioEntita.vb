@@ -567,6 +567,7 @@ Module ArchivioEntita
             Punto(PuntoTot).Bloccato = .BloccatoDefault
             Punto(PuntoTot).Congelato = CType(.CongelatoDefault, Integer)
             Punto(PuntoTot).Selezionato = 0
+            Punto(PuntoTot).Eliminato = 0
             Punto(PuntoTot).Planimetrico = .PlanimetricoDefault
             ' The offset in Configura applies to this point only. It is cleared right after the
             ' point is stored, so the next point starts with zero offset.
@@ -625,6 +626,7 @@ Module ArchivioEntita
             Linea(LineaTot).Tratteggio = Tratteggio
             Linea(LineaTot).Spessore = Spessore
             Linea(LineaTot).Selezionato = 0
+            Linea(LineaTot).Eliminato = 0
             Linea(LineaTot).Congelato = .CongelatoDefault
             Linea(LineaTot).Bloccato = .BloccatoDefault
             ' For lines, BloccatoDefault and CongelatoDefault are one-shot: a lock or freeze set
@@ -654,6 +656,7 @@ Module ArchivioEntita
             ContornoSette(SetteTot).ColoreCatastale = ColoreCatastale
             ContornoSette(SetteTot).Layer = .LayerDefault
             ContornoSette(SetteTot).Bloccato = 0
+            ContornoSette(SetteTot).Eliminato = 0
             ContornoSette(SetteTot).Congelato = 0
             ContornoSette(SetteTot).Colore = .ColoreDefault
             ContornoSette(SetteTot).Tratteggio = .TratteggioDefault
@@ -687,6 +690,7 @@ Module ArchivioEntita
             Polilinea(PolilineaTot).Font = .FontDefault
             Polilinea(PolilineaTot).HFont = .HFontDefault
             Polilinea(PolilineaTot).Bloccato = .BloccatoDefault
+            Polilinea(PolilineaTot).Eliminato = 0
             Polilinea(PolilineaTot).Congelato = CType(.CongelatoDefault, Integer)
             Polilinea(PolilineaTot).Ingombrox1 = .IngombroX1
             Polilinea(PolilineaTot).IngombroY1 = .IngombroY1
