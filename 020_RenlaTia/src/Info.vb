@@ -104,19 +104,19 @@ Module Info
         testo = "INFO_LINEA" & vbCrLf
         With Configura
             ' TrovaPuntoDaCoordinate takes no arguments, so .X and .Y are set before each of its
-            ' two calls.
+            ' two calls. It writes PrimoPuntoNome, so the second end is looked up first.
             PrimoPuntoX = Linea(.IndiceEntita).X1
             PrimoPuntoY = Linea(.IndiceEntita).Y1
             PrimoPuntoZ = Linea(.IndiceEntita).Z1
             SecondoPuntoX = Linea(.IndiceEntita).X2
             SecondoPuntoY = Linea(.IndiceEntita).Y2
             SecondoPuntoZ = Linea(.IndiceEntita).Z2
-            .X = PrimoPuntoX
-            .Y = PrimoPuntoY
-            TrovaPuntoDaCoordinate()
-            SecondoPuntoNome = PrimoPuntoNome
             .X = SecondoPuntoX
             .Y = SecondoPuntoY
+            TrovaPuntoDaCoordinate()
+            SecondoPuntoNome = PrimoPuntoNome
+            .X = PrimoPuntoX
+            .Y = PrimoPuntoY
             TrovaPuntoDaCoordinate()
             CARPO(PrimoPuntoX, PrimoPuntoY, PrimoPuntoZ, SecondoPuntoX, SecondoPuntoY, SecondoPuntoZ)
             ' Above 20 only the horizontal length .D is reported, with no header.
