@@ -740,7 +740,7 @@ Partial Public Class Form1
                                     ' no point.
                                     If PrimoPuntoNome <> "" And PrimoPuntoNome <> "*" Then
                                         Input_Punto.TextBox1.Text = PrimoPuntoNome
-                                        Punto(.IndicePunto).selezionato = 1
+                                        Punto(IndiceSelezionato).selezionato = 1
                                     End If
                             End Select
                         Case Seleziona_Libero
