@@ -974,7 +974,7 @@ Module Calcolo
             .Z = PrimoPuntoZ + .Pendenza * .Distanza1
             .X5 = Configura.X1 + .Distanza2 * Math.Sin(.AZ + Math.PI / 2)
             .Y5 = Configura.Y1 + .Distanza2 * Math.Cos(.AZ + Math.PI / 2)
-            AggiungiEstremoLinea(.X5, .Y5, .Z5)
+            AggiungiEstremoLinea(.X5, .Y5, .Z)
             IncrementaNuovoNome()
         End With
         RigeneraTutto()
