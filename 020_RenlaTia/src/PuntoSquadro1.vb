@@ -307,6 +307,8 @@ Public Class PuntoSquadro1
         Call PuntoRototraslazione()
       Case Punti_In_Arco
         Call PuntiInArco()
+      Case Serie_Lineare
+        Call SerieLineare()
     End Select
     ' The label is read again so that it shows the next point name after a point is created.
     Label4.Text = Configura.NuovoNomePunto
