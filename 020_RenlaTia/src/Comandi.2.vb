@@ -396,7 +396,11 @@ Partial Module Comandi
 
             Case Punto_neq_rel
                 '----------------------
-                NomePunto.Show()
+                NomePunto.ShowDialog()
+                If ContinuaSiNo = True Then
+                    Comando_Disegno = 0
+                    Return
+                End If
                 Form1.Label1.Text = "Punto n.e.q." & vbCrLf & "Indica Punto Origine"
                 Form1.Label1.Visible = True
 
