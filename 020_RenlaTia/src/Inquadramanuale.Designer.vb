@@ -23,6 +23,8 @@ Partial Class Inquadramanuale
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.TextBox3 = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.TextBox4 = New System.Windows.Forms.TextBox()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -78,21 +80,38 @@ Partial Class Inquadramanuale
         Me.TextBox3.TabIndex = 5
         Me.TextBox3.Text = ""
         '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(12, 99)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(120, 13)
+        Me.Label4.TabIndex = 6
+        Me.Label4.Text = "Ruota (gon):"
+        '
+        'TextBox4
+        '
+        Me.TextBox4.Location = New System.Drawing.Point(130, 96)
+        Me.TextBox4.Name = "TextBox4"
+        Me.TextBox4.Size = New System.Drawing.Size(150, 20)
+        Me.TextBox4.TabIndex = 7
+        Me.TextBox4.Text = ""
+        '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(90, 120)
+        Me.Button1.Location = New System.Drawing.Point(90, 128)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(90, 25)
-        Me.Button1.TabIndex = 6
+        Me.Button1.TabIndex = 8
         Me.Button1.Text = "&Conferma"
         Me.Button1.UseVisualStyleBackColor = True
         '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(190, 120)
+        Me.Button2.Location = New System.Drawing.Point(190, 128)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(90, 25)
-        Me.Button2.TabIndex = 7
+        Me.Button2.TabIndex = 9
         Me.Button2.Text = "&Annulla"
         Me.Button2.UseVisualStyleBackColor = True
         '
@@ -100,9 +119,11 @@ Partial Class Inquadramanuale
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(300, 160)
+        Me.ClientSize = New System.Drawing.Size(300, 168)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.TextBox4)
+        Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.TextBox3)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.TextBox2)
@@ -127,6 +148,8 @@ Partial Class Inquadramanuale
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
 End Class
