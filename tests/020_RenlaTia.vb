@@ -191,4 +191,34 @@ Public Class RenlaTia020
         Assert.Equal(1, RenlaTia.ArchivioEntita.LineaTot)
         Assert.Equal({10.0, 5.0}, {RenlaTia.ArchivioEntita.Linea(0).X2, RenlaTia.ArchivioEntita.Linea(0).Y2})
     End Sub
+    <Fact>
+    Sub AreaDiUnContornoConcavo()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Info_Area
+        RenlaTia.Comandi.EseguiComando()
+        ' An L of 20 x 10 plus 10 x 20 (400 m2), begun at its inner corner: the running sum changes sign.
+        Dim Vertici = {1020, 2010, 1010, 2010, 1010, 2030, 1000, 2030, 1000, 2000, 1020, 2000}
+        For I = 0 To 10 Step 2
+            RenlaTia.ArchivioEntita.AggiungiContorno(CStr(I \ 2 + 1), Vertici(I), Vertici(I + 1), 0, "")
+        Next
+        Dim M = Mostra(RenlaTia.My.MyProject.Forms.MostraContorno)
+        Assert.Equal("Area = 400.000", M.ListBox1.Items(6))
+        M.Button1.PerformClick()
+    End Sub
+    <Fact>
+    Sub AnnullaRiportaIlPuntoEliminato()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("1", 1000, 2000, 10, "", "0")
+        RenlaTia.ArchivioEntita.AggiungiPunto("2", 1040, 2000, 10.5, "", "0")
+        RenlaTia.undo.DP_SALVAUNDO()
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Elimina_Punto
+        Dim Elimina = Mostra(RenlaTia.My.MyProject.Forms.Input_Punto)
+        Elimina.TextBox1.Text = "2"
+        Elimina.Button1.PerformClick()
+        Assert.Equal(-1, RenlaTia.ArchivioEntita.Punto(1).Eliminato)
+        RenlaTia.undo.DP_SALVAUNDO()
+        Chiama(RenlaTia.My.MyProject.Forms.Form1, "ToolStripButton8_Click_1")
+        Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
+        Assert.Equal({"2", "0"}, {RenlaTia.ArchivioEntita.Punto(1).Nome, CStr(RenlaTia.ArchivioEntita.Punto(1).Eliminato)})
+    End Sub
 End Class

@@ -664,14 +664,14 @@ Module Calcolo
                 ContinuaSiNo = -1
             End If
 
-            .P12 = (.Y2 - .Y1) / .D12
-            .P34 = (.Y4 - .Y2) / .D34
+            .P12 = (Iz2 - Iz1) / .D12
+            .P34 = (Iz4 - Iz3) / .D34
             .Z5 = .Z1
             Iz5 = .Z5
             .Z6 = .Z3
             Select Case .Suretta1
                 Case -2, 0
-                    .Z5 = IX1 + .P12 * -.D15
+                    .Z5 = Iz1 + .P12 * .D15
                 Case 1
                     .Z5 = Iz1
                 Case 2
@@ -682,7 +682,7 @@ Module Calcolo
 
             Select Case .Suretta2
                 Case -2, 0
-                    .Z6 = IX3 + .P34 * -.D35
+                    .Z6 = Iz3 + .P34 * .D35
                 Case 1
                     .Z6 = Iz3
                 Case 2
@@ -693,9 +693,9 @@ Module Calcolo
         End With
     End Sub
     ''' <summary>
-    ''' Marks as deleted every live, unfrozen point that has no other live point within 1.01 units.
-    ''' Temp holds 0 for points already out, 1 for candidates, and 2 for points found to have a
-    ''' close neighbour.
+    ''' Marks as deleted every live, unfrozen pixel (a point of layer PIXEL) that has no other such
+    ''' pixel within 1.01 units. Temp holds 0 for points left out, 1 for candidates, and 2 for
+    ''' pixels found to have a close neighbour.
     ''' </summary>
     Public Sub PulisciMappa()
         ContinuaSiNo = -1
@@ -704,7 +704,7 @@ Module Calcolo
         ' In VB the bound is the upper index, so the array has PuntoTot+1 slots.
         Dim Temp(PuntoTot) As Byte
         For NIT = 0 To PuntoTot - 1
-            If Punto(NIT).Eliminato = 0 And Punto(NIT).Congelato = 0 Then
+            If Punto(NIT).Eliminato = 0 And Punto(NIT).Congelato = 0 And Punto(NIT).NomeLayer = "PIXEL" Then
                 Temp(NIT) = 1
             End If
         Next
@@ -713,8 +713,8 @@ Module Calcolo
         For NIT = 0 To PuntoTot - 1
             If Temp(NIT) = 1 Then
                 Form1.Text = NIT & " " & PuntoTot
-                For NIT1 = NIT + 1 To PuntoTot - 2
-                    If Temp(NIT1) = 1 Then
+                For NIT1 = 0 To PuntoTot - 1
+                    If Temp(NIT1) > 0 And NIT1 <> NIT Then
                         ' Square test before the square root, so most pairs are rejected without
                         ' computing a distance.
                         If Math.Abs(Punto(NIT).X1 - Punto(NIT1).X1) <= 1 And Math.Abs(Punto(NIT).Y1 - Punto(NIT1).Y1) <= 1 Then
@@ -760,7 +760,7 @@ Module Calcolo
                 SecondoX = Contorno(NIT + 1).X1
                 SecondoY = Contorno(NIT + 1).Y1
                 Base = SecondoX - PrimoX
-                .Superficie = Math.Abs(.Superficie + ((SecondoY + PrimoY) / 2) * Base)
+                .Superficie = .Superficie + ((SecondoY + PrimoY) / 2) * Base
                 ' The bounding box covers vertices 0 to ContornoTot-1; Ingombrox and IngombroY are
                 ' the centre of that box, not the centroid of the area.
                 If .IngombroX1 > PrimoX Then .IngombroX1 = PrimoX
@@ -768,6 +768,7 @@ Module Calcolo
                 If .IngombroX2 < PrimoX Then .IngombroX2 = PrimoX
                 If .IngombroY2 < PrimoY Then .IngombroY2 = PrimoY
             Next
+            .Superficie = Math.Abs(.Superficie)
             .Ingombrox = (.IngombroX1 + .IngombroX2) / 2
             .IngombroY = (.IngombroY1 + .IngombroY2) / 2
         End With
@@ -803,7 +804,8 @@ Module Calcolo
     End Sub
 
     Public Sub Inquadra2PF()
-        Dim Tempa, Tempb As String
+        Dim Tempa, Tempb, TempNome As String
+        Dim TempX, TempY, TempZ As Double
         Dim B, NCA As Long
         Dim APPO, APPOB As Object
         Dim Temp1 As String = ""
@@ -831,7 +833,7 @@ Module Calcolo
             For NCA = 1 To B Step 252
                 TempTaf = Mid(Tempb, NCA, 251)
                 Pregeo.DecoTaf()
-                If InStr(TempTaf, PrimoPuntoNome) > 0 Then
+                If InStr(TempTaf, TerzoPuntoNome) > 0 Then
                     APPOB = Split(TempTaf, "|")
                     PrimoPuntoNome = APPOB(1)
                     ' X is taken from field 3 and Y from field 2 of the record.
@@ -848,6 +850,11 @@ Module Calcolo
             Exit Sub
         End If
         ContinuaSiNo = -1
+        ' DecoTaf rewrites PrimoPunto* for every record it reads: the first PF found is kept aside.
+        TempNome = PrimoPuntoNome
+        TempX = PrimoPuntoX
+        TempY = PrimoPuntoY
+        TempZ = PrimoPuntoZ
         APPO = Split(SecondoPuntoNome, "/")
         Tempa = DrivePregeoProg + "\FIDUCIAL\DATI\" & APPO(2) & ".TAF"
         If Dir(Tempa) <> "" Then
@@ -866,6 +873,10 @@ Module Calcolo
                 End If
             Next
         End If
+        PrimoPuntoNome = TempNome
+        PrimoPuntoX = TempX
+        PrimoPuntoY = TempY
+        PrimoPuntoZ = TempZ
         If ContinuaSiNo = -1 Then
             MsgBox(SecondoPuntoNome + vbCrLf + "Non trovato!")
             Exit Sub
@@ -963,7 +974,7 @@ Module Calcolo
             .Z = PrimoPuntoZ + .Pendenza * .Distanza1
             .X5 = Configura.X1 + .Distanza2 * Math.Sin(.AZ + Math.PI / 2)
             .Y5 = Configura.Y1 + .Distanza2 * Math.Cos(.AZ + Math.PI / 2)
-            AggiungiEstremoLinea(.X5, .Y5, .Z5)
+            AggiungiEstremoLinea(.X5, .Y5, .Z)
             IncrementaNuovoNome()
         End With
         RigeneraTutto()

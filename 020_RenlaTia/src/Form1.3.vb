@@ -373,6 +373,8 @@ Partial Public Class Form1
                                     PuntoSquadro1.TextBox3.Text = PrimoPuntoNome
                                 Case 1
                                     OsnapPunto()
+                                    ' The point that Punto_Distanza_Seleziona moves.
+                                    IndiceSelezionato2 = IndiceSelezionato
                                     SecondoPuntoX = PuntoMouseX
                                     SecondoPuntoY = PuntoMouseY
                                     SecondoPuntoNome = PuntoMouseNome
@@ -738,7 +740,7 @@ Partial Public Class Form1
                                     ' no point.
                                     If PrimoPuntoNome <> "" And PrimoPuntoNome <> "*" Then
                                         Input_Punto.TextBox1.Text = PrimoPuntoNome
-                                        Punto(.IndicePunto).selezionato = 1
+                                        Punto(IndiceSelezionato).selezionato = 1
                                     End If
                             End Select
                         Case Seleziona_Libero
