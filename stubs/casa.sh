@@ -23,11 +23,11 @@ for n in Particelle particelle; do lega "$j/ARCHIVI" PARTICELLE "$n"; done
 lega "$j/ARCHIVI" VISURE Visure; lega "$j/ARCHIVI" XML xml; lega "$j/ARCHIVI" DXF dxf; lega "$j/ARCHIVI" LibrettiPDF librettipdf
 mkdir -p "$j/ARCHIVI/DITTE"; lega "$j/ARCHIVI" DITTE ditte
 lega "$home" JalraTro JALRATRO
-mkdir -p c:/pregeo/ESTRATTI c:/pregeo/ARCH c:/pregeo/DATI c:/pregeo/EXE c:/pregeo/TMP c:/FIDUCIAL/DATI c:/FIDUCIAL/MONOGRAFIE c:/FIDUCIAL/MODULISTICA c:/docs c:/P7M
+mkdir -p c:/pregeo/ESTRATTI c:/pregeo/ARCH c:/pregeo/DATI c:/pregeo/EXE c:/pregeo/TMP c:/pregeo/TEMP c:/FIDUCIAL/DATI c:/FIDUCIAL/MONOGRAFIE c:/FIDUCIAL/MODULISTICA c:/docs c:/P7M
 lega . c: C:
 lega c: pregeo PREGEO
 lega c: FIDUCIAL fiducial
-for n in ESTRATTI ARCH DATI EXE TMP; do lega c:/pregeo "$n" "${n,,}"; done
+for n in ESTRATTI ARCH DATI EXE TMP TEMP; do lega c:/pregeo "$n" "${n,,}"; done
 for n in DATI MONOGRAFIE MODULISTICA; do lega c:/FIDUCIAL "$n" "${n,,}"; done
 lega c:/FIDUCIAL MODULISTICA Modulistica
 for n in P7m p7m; do lega c: P7M "$n"; done
