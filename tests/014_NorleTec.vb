@@ -270,6 +270,19 @@ Public Class NorleTec014
     End Sub
 
     <Fact>
+    Sub ModulisticaUnPDFCheNonEModuloNonMostraIlLibrettoDiPrima()
+        CartellaModulistica()
+        File.WriteAllText("c:/fiducial/modulistica/ALTRO.PDF", "%PDF-1.4 nessun modulo")
+        Dim M As New NorleTec.Modulistica
+        M.Show()
+        M.ListBox1.SelectedItem = "MODULO.PDF"
+        M.ListBox1.SelectedItem = "ALTRO.PDF"
+        M.Close()
+        Assert.Empty(M.ListBox2.Items)
+        Assert.Empty(M.ListBox5.Items)
+    End Sub
+
+    <Fact>
     Sub ModulisticaArchiviaDitteEParticelle()
         Dim Cartella = CartellaModulistica()
         Dim M As New NorleTec.Modulistica
