@@ -361,7 +361,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ToolStripMenuItem29_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem29_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem29.Click
 
 
     End Sub
@@ -644,7 +644,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem12.Click
 
     End Sub
 
@@ -653,7 +653,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem31_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem31_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem31.Click
 
     End Sub
 

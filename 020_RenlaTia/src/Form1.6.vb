@@ -10,7 +10,7 @@ Partial Public Class Form1
         ModestaEntita()
     End Sub
 
-    Private Sub ToolStripMenuItem32_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem32_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem32.Click
     End Sub
     Private Sub DescrizioneDaLibrettoToolStripMenuItem_Click(sender As Object, e As EventArgs)
     End Sub
@@ -434,7 +434,7 @@ Partial Public Class Form1
     Private Sub ToolStripMenuItem38_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub ToolStripMenuItem43_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem43_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem43.Click
     End Sub
 
     Private Sub EsportaEstrattoDXFToolStripMenuItem1_Click(sender As Object, e As EventArgs)

@@ -824,7 +824,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem53_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem53_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem53.Click
 
     End Sub
 
