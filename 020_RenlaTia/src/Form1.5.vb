@@ -252,9 +252,7 @@ Partial Public Class Form1
             MsgBox("Nessun Punto Selezionato!")
         Else
             If fileSelezionato.ShowDialog() = DialogResult.OK Then
-                ' The whole path is upper-cased. Windows paths are case-insensitive, so the same
-                ' file is targeted, but the name is stored in capitals.
-                Nomefile = UCase$(fileSelezionato.FileName)
+                Nomefile = fileSelezionato.FileName
                 ' The order of these two replacements matters. With a comma decimal culture,
                 ' ToString gives "12,5", which first becomes "12.5", and only then do the pipe
                 ' separators become commas. Reversed, every field separator would turn into a dot.
@@ -294,7 +292,7 @@ Partial Public Class Form1
             MsgBox("Nessun Punto Selezionato!")
         Else
             If fileSelezionato.ShowDialog() = DialogResult.OK Then
-                Nomefile = UCase$(fileSelezionato.FileName)
+                Nomefile = fileSelezionato.FileName
                 testo = Replace(testo, ",", ".")
                 testo = Replace(testo, "|", ",")
                 My.Computer.FileSystem.WriteAllText(Nomefile, testo, False, System.Text.Encoding.ASCII)
