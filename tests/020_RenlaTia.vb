@@ -191,4 +191,21 @@ Public Class RenlaTia020
         Assert.Equal(1, RenlaTia.ArchivioEntita.LineaTot)
         Assert.Equal({10.0, 5.0}, {RenlaTia.ArchivioEntita.Linea(0).X2, RenlaTia.ArchivioEntita.Linea(0).Y2})
     End Sub
+
+    <Fact>
+    Sub AssociaFileTGCMostraPuntiELineeDelLavoroScelto()
+        Dim Altro = Cartella()
+        File.WriteAllText(Path.Combine(Altro, "PUNTI.TXT"), "7,100,200,0,SPIGOLO,1.5,2,0,0,0,Calibri,10,Red,0,0,8,Green,8,Black,0,0,Red,0,0,0," & vbCrLf)
+        File.WriteAllText(Path.Combine(Altro, "LINEE.TXT"), "100,200,0,150,200,0,,0,0,0,Red,0,1,,0," & vbCrLf)
+        Dim Tgc = Path.Combine(Cartella(), "vicino.TGC")
+        ZipFile.CreateFromDirectory(Altro, Tgc)
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("1", 90, 190, 0, "", "0")
+        ChiudendoDialoghi(Sub() Clic(RenlaTia.My.MyProject.Forms.Form1.AssociaToolStripMenuItem), File:={Tgc})
+        Assert.Equal(1, RenlaTia.ArchivioEntita.PuntoTot)
+        Dim Associati = RenlaTia.ArchivioEntita.Rigenera.Take(CInt(RenlaTia.ArchivioEntita.RigeneraTot)).Where(Function(R) R.Entita = 10 Or R.Entita = 20).ToList()
+        Assert.Equal({10, 20}, Associati.Select(Function(R) R.Entita))
+        Assert.Equal({"7", "SPIGOLO", "100", "200"}, {Associati(0).Nome, Associati(0).Descrizione, CStr(Associati(0).X1), CStr(Associati(0).Y1)})
+        Assert.Equal({150.0, 200.0}, {Associati(1).X2, Associati(1).Y2})
+    End Sub
 End Class

@@ -785,7 +785,30 @@ Module ArchivioEntita
         ' The cancel flag is reset so the next save starts clean.
         Pregeo.ContinuaSiNo = 0
     End Sub
+    ''' <summary>
+    ''' Reads the attached job's points (entity 10) and lines (entity 20) from the *_ASSOCIATI
+    ''' copies in the work folder, in the field order of PUNTI.TXT and LINEE.TXT, into
+    ''' ARCHIVIOASSOCIATO, which RigeneraAssociato draws.
+    ''' </summary>
     Public Sub CaricaDisegnoAssociato()
+        Dim Split_Rig, Splittata
+        ARCHIVIOASSOCIATOTOT = 0
+        With Configura
+            If File.Exists(.CartellaLavoro & "\PUNTI_ASSOCIATI.TXT") Then
+                Split_Rig = Split(My.Computer.FileSystem.ReadAllText(.CartellaLavoro & "\PUNTI_ASSOCIATI.TXT"), vbCrLf)
+                For I = 0 To UBound(Split_Rig) - 1
+                    Splittata = Split(Split_Rig(I) & ",,,,,,,,", ",")
+                    AggiungiArchivioAssociato(Trim(Splittata(0)), Val(Splittata(1)), Val(Splittata(2)), Val(Splittata(3)), 0, 0, 0, Trim(Splittata(4)), 10, Val(Splittata(7)))
+                Next I
+            End If
+            If File.Exists(.CartellaLavoro & "\LINEE_ASSOCIATE.TXT") Then
+                Split_Rig = Split(My.Computer.FileSystem.ReadAllText(.CartellaLavoro & "\LINEE_ASSOCIATE.TXT"), vbCrLf)
+                For I = 0 To UBound(Split_Rig) - 1
+                    Splittata = Split(Split_Rig(I) & ",,,,,,,,", ",")
+                    AggiungiArchivioAssociato("", Val(Splittata(0)), Val(Splittata(1)), Val(Splittata(2)), Val(Splittata(3)), Val(Splittata(4)), Val(Splittata(5)), Trim(Splittata(6)), 20, Val(Splittata(7)))
+                Next I
+            End If
+        End With
     End Sub
     Public Sub AggiungiRiapri()
         Dim TTT As String = ""

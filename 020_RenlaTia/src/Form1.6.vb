@@ -95,12 +95,12 @@ Partial Public Class Form1
         ' Each part of the archive is optional. A missing part is skipped, which leaves any
         ' earlier copy of that file in the work folder in place. FileCopy overwrites an existing
         ' target.
-        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\punti.txt") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\punti.txt", Configura.CartellaLavoro & "\PUNTI_ASSOCIATI.TXT")
-        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\linee.txt") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\linee.txt", Configura.CartellaLavoro & "\LINEE_ASSOCIATE.TXT")
-        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\polilinee.txt") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\polilinee.txt", Configura.CartellaLavoro & "\POLILINEE_ASSOCIATE.TXT")
-        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\SETTE.txt") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\SETTE.txt", Configura.CartellaLavoro & "\SETTE_ASSOCIATE.TXT")
+        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\PUNTI.TXT") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\PUNTI.TXT", Configura.CartellaLavoro & "\PUNTI_ASSOCIATI.TXT")
+        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\LINEE.TXT") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\LINEE.TXT", Configura.CartellaLavoro & "\LINEE_ASSOCIATE.TXT")
+        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\POLILINEE.TXT") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\POLILINEE.TXT", Configura.CartellaLavoro & "\POLILINEE_ASSOCIATE.TXT")
+        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\SETTE.TXT") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\SETTE.TXT", Configura.CartellaLavoro & "\SETTE_ASSOCIATE.TXT")
 
-        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\LAYER.txt") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\LAYER.txt", Configura.CartellaLavoro & "\LAYER_ASSOCIATI.TXT")
+        If Dir$(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\LAYER.TXT") <> "" Then FileCopy(CartellaJalraTro & "\RenlaTia\ZIP\Unzip\LAYER.TXT", Configura.CartellaLavoro & "\LAYER_ASSOCIATI.TXT")
         'rimette i layer , disegna etc
         CaricaDisegnoAssociato()
         Rigenerazione.RigeneraTutto()

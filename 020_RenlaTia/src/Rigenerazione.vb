@@ -25,6 +25,7 @@ Module Rigenerazione
 
 			RigeneraRaster()
 			RigeneraProposta()
+			RigeneraAssociato()
 			RigeneraSette()
 			RigeneraPolilinee()
 			RigeneraLinee()
@@ -132,20 +133,15 @@ Module Rigenerazione
 						.X2 = ARCHIVIOASSOCIATO(n).X2
 						.Y2 = ARCHIVIOASSOCIATO(n).Y2
 						.Z2 = ARCHIVIOASSOCIATO(n).Z2
-						.Nome = ARCHIVIOASSOCIATO(n).Nome
-						.DescrizioneDefault = ARCHIVIOASSOCIATO(n).Descrizione
-						.LayerDefault = ARCHIVIOASSOCIATO(n).Layer
-
 						.Bloccato = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer).Bloccato
 						.Congelato = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer).Congela
-						.ColoreDefault = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer).Colore
-						.FontDefault = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer).Font
-						.HFontDefault = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer).HFont
 						.Selezionato = 0
-						.TratteggioDefault = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer).Tratteggio
-						.SpessoreDefault = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer).Spessore
-
 						.IndiceEntita = 0
+						' The entry takes the layer's style as it is, so the defaults of new
+						' entities are left untouched. Index 0, as for the extract's points: the
+						' drawing takes a point's label sizes from Punto(IndiceEntita).
+						Dim Strato As A_Layer = LayerAssociato(ARCHIVIOASSOCIATO(n).Layer)
+						AggiungiRigenera(.Entita, .IndiceEntita, ARCHIVIOASSOCIATO(n).Nome, ARCHIVIOASSOCIATO(n).Descrizione, Strato.Colore, Strato.Font, Strato.HFont, Strato.Tratteggio, Strato.Spessore, "")
 
 					Case 77	'Sette
 
