@@ -55,14 +55,22 @@ Partial Public Class Form1
         ImportaMappaPNG()
     End Sub
 
-    ' The extract inside a filing PDF (Modulistica): its text is split by EsplodiPDFPubblico and
-    ' the extract is loaded as the job's.
+    ' The extract inside a filing PDF (Modulistica): its text is split by EsplodiPDFPubblico, and
+    ' the Pregeo extract it names (EMP and PNG) is copied into the job, whose ESTRATTO.EMP/.PNG
+    ' CaricaEstrattoOriginale reads, and shown, as the other extract imports do.
     Private Sub EstrattoDaModulisticaPDFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EstrattoDaModulisticaPDFToolStripMenuItem.Click
         Dim Scelta As New OpenFileDialog With {.Filter = "Modulistica (*.PDF)|*.PDF"}
         If Scelta.ShowDialog() <> DialogResult.OK Then Exit Sub
         PDF_Modulistica = My.Computer.FileSystem.ReadAllText(Scelta.FileName)
         NomeDelFile = Scelta.FileName
         EsplodiPDFPubblico()
+        If UCase(System.IO.Path.GetExtension(NomeEstratto)) = ".EMP" Then
+            FileCopy(NomeEstratto, Configura.CartellaLavoro & "\ESTRATTO.EMP")
+            FileCopy(System.IO.Path.ChangeExtension(NomeEstratto, "PNG"), Configura.CartellaLavoro & "\ESTRATTO.PNG")
+            Configura.EstrattoSiNo = 1
+            Configura.PuntiEstrattoSiNo = 1
+            Configura.MappaSiNo = 1
+        End If
         CaricaEstrattoOriginale()
         ZoomTuttoSiNo = 1
         RigeneraTutto()
