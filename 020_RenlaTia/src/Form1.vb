@@ -50,6 +50,11 @@ Partial Public Class Form1
                     NomeLavoro = CartellaJalraTro & "\RenlaTia\LAVORI\NUOVO.TGC"
                     ImportaDaCartellaCopia()
                 ElseIf UCase(Commando) = "PROVVISO.TXT" Then
+                    Call AzzeraTutto()
+                    Call NumeroUnico()
+                    Configura.CartellaLavoro = CartellaJalraTro & "\TempGeoCad\LAVORI\" & Configura.NumeroUnico
+                    Directory.CreateDirectory(Configura.CartellaLavoro)
+                    NomeLavoro = CartellaJalraTro & "\RenlaTia\LAVORI\NUOVO.TGC"
                     LibrettoSplit.Libretto = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\provviso.txt")
                     EsplodiLibretto()
                     .EstrattoSiNo = 1
@@ -72,6 +77,11 @@ Partial Public Class Form1
                             ApriEstratto()
                             CaricaEstrattoOriginale()
                         Case ".DAT"
+                            Call AzzeraTutto()
+                            Call NumeroUnico()
+                            Configura.CartellaLavoro = CartellaJalraTro & "\TempGeoCad\LAVORI\" & Configura.NumeroUnico
+                            Directory.CreateDirectory(Configura.CartellaLavoro)
+                            NomeLavoro = CartellaJalraTro & "\RenlaTia\LAVORI\NUOVO.TGC"
                             ApriEstrattoDat()
                             ' ApriEstrattoDat empties Commando; the booklet is the same file, which
                             ' CaricaDaLibrettoDat reads from FileRemoto when Commando is preset.
