@@ -324,7 +324,10 @@ Module Ridisegna
                             Select Case Rigenera(I).Entita
                                 Case 11, 12, 13
                                 Case Else
-                                    If Configura.PDescrizioneSiNo = 0 Then
+                                    ' An associated point (10) borrows the style of Punto(0), which
+                                    ' is blank (no colour, height 0) before the job's first point:
+                                    ' its description and elevation are then left out.
+                                    If Configura.PDescrizioneSiNo = 0 And ArchivioEntita.Punto(Rigenera(I).IndiceEntita).HDescrizione > 0 Then
                                         colore = ArchivioEntita.Punto(Rigenera(I).IndiceEntita).ColoreDescrizione
                                         If Configura.ColoreFondo = "Black" And colore = Configura.ColoreFondo Then
                                             colore = "White"
@@ -346,7 +349,7 @@ Module Ridisegna
                             Select Case Rigenera(I).Entita
                                 Case 11, 12, 13
                                 Case Else
-                                    If Configura.PQuoteSiNo = 0 Then
+                                    If Configura.PQuoteSiNo = 0 And ArchivioEntita.Punto(Rigenera(I).IndiceEntita).HQuota > 0 Then
                                         colore = ArchivioEntita.Punto(Rigenera(I).IndiceEntita).ColoreQuota
                                         If Configura.ColoreFondo = "Black" And colore = Configura.ColoreFondo Then
                                             colore = "White"
