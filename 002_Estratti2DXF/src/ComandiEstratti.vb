@@ -298,7 +298,6 @@ Module ComandiEstratti
         End If
         Dim NomePDF = Trim(Replace(My.Computer.FileSystem.ReadAllText(FileNomePDF), vbCrLf, ""))
         PDF_Modulistica = My.Computer.FileSystem.ReadAllText(NomePDF)
-        PDF_TempLibretto = "" : PDF_Proposta = ""
         EsplodiPDFPubblicoPregeo()
         AzzeraDXF()
         With LibrettoSplit
