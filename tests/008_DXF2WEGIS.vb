@@ -11,8 +11,7 @@ Public Class DXF2WEGIS008
     <InlineData(DialogResult.No)>
     <InlineData(DialogResult.Yes)>
     Sub DaDXFAEstrattoAutoallestitoEInPregeo(Risposta As DialogResult)
-        PercorsoWindows = NuovaCasa()
-        File.WriteAllText(PercorsoWindows & "/pregeo.ini", "")
+        NuovaCasa()
         CaricaComuni()
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) ' il dialogo dei file di mono vi si apre
         Dim Nome = "e" & Guid.NewGuid().ToString("N")

@@ -98,10 +98,6 @@ Public Class Elab2DXF009
     <Fact>
     Sub EsportaPerDP2000()
         Dim F = Editor("1,100.5,200.25,10,spigolo" & vbCrLf & "noncsv" & vbCrLf)
-        ' DP2000's folder in Documents (mono: the runner's home); removed again if the test made it.
-        Dim Dp = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "/dp2000"
-        Dim Nuova = Not Directory.Exists(Dp)
-        Directory.CreateDirectory(Dp & "/temp")
         F.ToolStripLabel1.Text = "Estratto"
         Dim Dialoghi = ChiudendoDialoghi(Sub() F.CopiaPerDioptraToolStripMenuItem.PerformClick())
         Assert.Contains(Dialoghi, Function(D) D.Contains("CopiaInFile.TXT creato"))
@@ -110,6 +106,5 @@ Public Class Elab2DXF009
                      File.ReadAllText(FileRemoto))
         Assert.Equal("", ComandoDaPassare)
         F.Close()
-        If Nuova Then Directory.Delete(Dp, True)
     End Sub
 End Class

@@ -16,8 +16,6 @@ Public Class JalraTroETM015
     <Fact>
     Sub ApriEstrattoNeElencaComuneEProvincia()
         Dim Cartella = NuovaCasa()
-        PercorsoWindows = Cartella
-        File.WriteAllText(Cartella & "/pregeo.ini", "")
         CaricaComuni()
         File.WriteAllText(Cartella & "/A123_12.EMP", Estratto)
         Dim F = JalraTroETM.My.MyProject.Forms.Form1
@@ -51,8 +49,6 @@ Public Class JalraTroETM015
     <Fact>
     Sub EstrattoArricchitoEsportatoInDXF()
         Dim Cartella = NuovaCasa()
-        PercorsoWindows = Cartella
-        File.WriteAllText(Cartella & "/pregeo.ini", "")
         CaricaComuni()
         File.WriteAllText(Cartella & "/A123_12.EMP", Estratto)
         Using Immagine As New Bitmap(20, 10)
