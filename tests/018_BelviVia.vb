@@ -11,9 +11,6 @@ Public Class BelviVia018
         File.WriteAllText(Lavoro & "/c:/pregeo/arch/arch2.db", "archivio")
         Directory.CreateDirectory(Lavoro & "/c:/fiducial/dati")
         File.WriteAllText(Lavoro & "/c:/fiducial/dati/taf.DB", "taf")
-        File.WriteAllText(Cartella & "/pregeo.INI", "[DISCHI]")
-        File.WriteAllText(Cartella & "/pregeo.ini", "[DISCHI]") ' CaricaComuni la legge con questo nome
-        PercorsoWindows = Cartella
         Dim F = BelviVia.My.MyProject.Forms.Form1
         F.TextBox1.Text = "c:\pregeo\exe"
         F.TextBox2.Text = Cartella & "/backup"

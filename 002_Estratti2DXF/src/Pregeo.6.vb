@@ -314,7 +314,7 @@ Partial Module Pregeo
             ' The ini and TAF copies reuse the archive's name prefix, so one backup set shares one
             ' timestamp.
             AppName = Replace(AppName, "ARCH2.DB", "PREGEO.INI")
-            My.Computer.FileSystem.CopyFile(PercorsoWindows & "\pregeo.INI", percDest & "\" & AppName)
+            My.Computer.FileSystem.CopyFile(PercorsoWindows & "\pregeo.ini", percDest & "\" & AppName)
             If Dir("c:\fiducial\dati\taf.DB") <> "" Then
                 AppName = Replace(AppName, "PREGEO.INI", "TAF.DB")
                 My.Computer.FileSystem.CopyFile("c:\fiducial\dati\taf.DB", percDest & "\" & AppName)
