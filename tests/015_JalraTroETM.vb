@@ -61,7 +61,7 @@ Public Class JalraTroETM015
         JalraTroETM.Module3.Lista1.Clear() : JalraTroETM.Module3.Lista1.Add("PF01/045A/A123|PF02/460B/A123|123.456|0.050|1234 1999/01|")
         ChiudendoDialoghi(Sub() Clic("Button5_Click"))
         Assert.Equal({"0|15122026|0|A123|12|100|MI|0|0|0|", "8|%1|5000100.00|1500400.00|", "8|PF01/045A/A123|5000123.00|1500456.00|", "7|%1|%2|", "6|PARTICELLA|100|",
-                      "6|DISTANZA|PF01/045A/A123|PF02/460B/A123|123.456|0.050|1234 1999/01|", "6|INQUADRAMENTO|5000123.00|1500456.00|1|0|0|0|"}, File.ReadAllLines(Cartella & "/TEMP/OK_ETM.EMP"))
+                      "6|DISTANZA|PF01/045A/A123|PF02/460B/A123|123.456|0.050|1234 1999/01|", "6|INQUADRAMENTO|5000123.00|1500456.00|1|0|0|0|"}, File.ReadAllText(Cartella & "/TEMP/OK_ETM.EMP").Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
         Using Immagine = Image.FromFile(Cartella & "/TEMP/OK_ETM.PNG")
             Assert.Equal(New Size(20, 10), Immagine.Size)
         End Using

@@ -182,6 +182,7 @@ Module Module3
             Dim NomeEMP As String = JalraTro.CartellaJalraTro & "\temp\OK_ETM.EMP"
             ' ASCII encoding writes any non-ASCII character as "?".
             Dim FILE_OUTPUT As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(NomeEMP, False, Text.Encoding.ASCII)
+            FILE_OUTPUT.NewLine = vbCrLf
             FILE_OUTPUT.WriteLine(Replace(.Estratto0, vbCrLf, ""))
             REDITO = Split(.Estratto8, vbCrLf)
             ' Each block is expected to end with vbCrLf. The element after the last separator is
