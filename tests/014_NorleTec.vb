@@ -246,6 +246,18 @@ Public Class NorleTec014
         Assert.Equal(File.ReadAllText(Cartella & "\TEMP\Report.TXT"), String.Join(vbCrLf, L.ListBox3.Items.Cast(Of String)))
     End Sub
 
+    <Fact>
+    Sub LibrettiPDFCopiaIlLibrettoDiUnDAT()
+        Dim Cartella = NuovaCasa()
+        File.WriteAllText(Cartella & "/ARCHIVI/LibrettiPDF/PREGEO.DAT", "0|15122026|1234|H501|0012||ROSSI MARIO|GEOMETRA|" & vbCrLf & "9|0||||10.00|TM|GPS|" & vbCrLf)
+        Dim L As New NorleTec.LibrettiPDF
+        L.Show()
+        L.ListBox1.SelectedItem = "PREGEO.DAT"
+        ChiudendoDialoghi(Sub() L.ToolStripButton6.PerformClick())
+        L.Close()
+        Assert.Equal(File.ReadAllText(Cartella & "/ARCHIVI/LibrettiPDF/PREGEO.DAT"), File.ReadAllText(Cartella & "/TEMP/Libretto.TXT"))
+    End Sub
+
     ' Modulistica keeps the forms in Fiducial's folder c:\fiducial\modulistica, a folder of the working folder here.
     Private Function CartellaModulistica() As String
         Dim Cartella = NuovaCasa()

@@ -80,7 +80,7 @@ Public Class LibrettiPDF
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         PDF_Modulistica = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & ListBox1.Items(ListBox1.SelectedIndex))
-        EsplodiPDFPubblicoPregeo()
+        If Path.GetExtension(UCase(ListBox1.Text)) = ".DAT" Then PDF_TempLibretto = PDF_Modulistica Else EsplodiPDFPubblicoPregeo()
         If PDF_TempLibretto = "" Then MsgBox("Il documento non contiene Libretto delle Misure!") : Exit Sub
         LibrettoSplit.Libretto = PDF_TempLibretto
         EsplodiLibretto()
@@ -96,7 +96,7 @@ Public Class LibrettiPDF
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         PDF_Modulistica = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & ListBox1.Items(ListBox1.SelectedIndex))
-        EsplodiPDFPubblicoPregeo()
+        If Path.GetExtension(UCase(ListBox1.Text)) = ".DAT" Then PDF_TempLibretto = PDF_Modulistica Else EsplodiPDFPubblicoPregeo()
         If PDF_TempLibretto = "" Then MsgBox("Il documento non contiene Libretto delle Misure!") : Exit Sub
         ' The ASCII encoding turns any non-ASCII character into "?".
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\Libretto.TXT", PDF_TempLibretto, False, System.Text.Encoding.ASCII)
@@ -112,7 +112,7 @@ Public Class LibrettiPDF
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         PDF_Modulistica = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\ARCHIVI\LibrettiPDF\" & ListBox1.Items(ListBox1.SelectedIndex))
-        EsplodiPDFPubblicoPregeo()
+        If Path.GetExtension(UCase(ListBox1.Text)) = ".DAT" Then PDF_TempLibretto = PDF_Modulistica Else EsplodiPDFPubblicoPregeo()
         If PDF_TempLibretto = "" Then MsgBox("Il documento non contiene Libretto delle Misure!") : Exit Sub
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\provviso.TXT", PDF_TempLibretto, False, System.Text.Encoding.ASCII)
         ' The booklet is handed over through provviso.TXT, and this window closes once the module
