@@ -24,8 +24,9 @@ Module StandIn
         ' Windows' notepad takes its whole command line as one file name.
         For Each Argomento In If(UCase(Nome).StartsWith("NOTEPAD"), {String.Join(" ", Argomenti)}, Argomenti)
             Dim Percorso = Argomento
-            ' A Windows path is shorter than 260 characters.
-            If Not IO.File.Exists(Percorso) AndAlso Argomento.Length < 260 Then Percorso = Ritrova(If(Argomento.StartsWith("/"), "/", Environment.CurrentDirectory), Argomento)
+            ' A Windows path is shorter than 260 characters. A name not found in the working folder is looked for from the root too
+            ' (Windows' folder is "" under mono, so "\pregeo.ini" there arrives as "pregeo.ini").
+            If Not IO.File.Exists(Percorso) AndAlso Argomento.Length < 260 Then Percorso = If(Ritrova(If(Argomento.StartsWith("/"), "/", Environment.CurrentDirectory), Argomento), Ritrova("/", Argomento))
             ' A file with no NUL byte is shown as text.
             If IO.File.Exists(Percorso) AndAlso Not IO.File.ReadAllBytes(Percorso).Contains(CByte(0)) Then
                 Testo &= vbCrLf & "--- " & Percorso & vbCrLf & IO.File.ReadAllText(Percorso).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
