@@ -39,6 +39,7 @@ Public Class Form6
         DataGridView1.Columns(3).HeaderText = " DATA ACQ"
         DataGridView1.Columns(4).HeaderText = " SOGGETTO DELLA NOTIFICA"
         DataGridView1.DefaultCellStyle.Font = New Font("Arial", 12, FontStyle.Bold)
+        DataGridView1.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
         With DataGridView1
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .MultiSelect = False
