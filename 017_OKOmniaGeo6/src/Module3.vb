@@ -64,6 +64,8 @@ Module Module3
         End If
 
 
+        ' A name from ASSOCIA_ESTRATTO.TXT is in the extracts folder; the extract chosen through OK_Estratti comes as a full path.
+        Dim CartellaRilExt As String = Pregeo.CartellaEstratti
         If NomeFileRilExt = "" OrElse Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) = "" Then
             If MsgBox("Nessun EStratto Associato a questo Libretto!" & vbNewLine & vbNewLine & "Vuoi associare un EStratto Georeferenziato?", vbYesNo) = vbYes Then
                 Parametro = "ASSOCIA"
@@ -74,6 +76,7 @@ Module Module3
                 If Dir(JalraTro.CartellaJalraTro & "\TEMP\ESTRATTOASSOCIATO.txt", FileAttribute.Normal) <> "" Then   'PREGEO10 MODIFICA
                     NomeEstrattoAssociato = My.Computer.FileSystem.ReadAllText(JalraTro.CartellaJalraTro & "\TEMP\ESTRATTOASSOCIATO.txt")
                     NomeFileRilExt = Path.ChangeExtension(NomeEstrattoAssociato, "EMP")
+                    CartellaRilExt = ""
                 End If
             End If
         End If
@@ -81,7 +84,7 @@ Module Module3
         ' When no extract is found, a placeholder extract is written. It uses fields 1 and 2 of
         ' the first CSV row as the framing coordinates, so that row needs at least three
         ' comma-separated fields.
-        If NomeFileRilExt = "" OrElse Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) = "" Then
+        If NomeFileRilExt = "" OrElse Dir(CartellaRilExt & NomeFileRilExt, FileAttribute.Normal) = "" Then
             NomeFileRilExt = AnnoRilevazione
             Splittarighe = Split(ElencoPuntiCSV, Chr(13) & Chr(10))
             Spiga5Splitta = Split(CStr(Splittarighe(0)), ",")
@@ -89,10 +92,10 @@ Module Module3
             My.Computer.FileSystem.WriteAllText(CartellaXRiferimento & "RILIEVO.EMP", TestoEMP, False, System.Text.Encoding.ASCII)
             RoutineComuni.CreaImmagine1x1(CartellaXRiferimento & "RILIEVO.PNG")
         End If
-        If Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) <> "" Then
-            FileCopy(Pregeo.CartellaEstratti & NomeFileRilExt, CartellaXRiferimento & "RILIEVO.EMP")
+        If Dir(CartellaRilExt & NomeFileRilExt, FileAttribute.Normal) <> "" Then
+            FileCopy(CartellaRilExt & NomeFileRilExt, CartellaXRiferimento & "RILIEVO.EMP")
             NomeFileRilExt = Path.ChangeExtension(NomeFileRilExt, "PNG")
-            If Dir(Pregeo.CartellaEstratti & NomeFileRilExt, FileAttribute.Normal) <> "" Then FileCopy(Pregeo.CartellaEstratti & NomeFileRilExt, CartellaXRiferimento & "RILIEVO.PNG")
+            If Dir(CartellaRilExt & NomeFileRilExt, FileAttribute.Normal) <> "" Then FileCopy(CartellaRilExt & NomeFileRilExt, CartellaXRiferimento & "RILIEVO.PNG")
         End If
 
         ' Everything from the map extract section onward is dropped, so only the measurement rows
