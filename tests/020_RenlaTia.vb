@@ -223,6 +223,15 @@ Public Class RenlaTia020
     End Sub
 
     <Fact>
+    Sub CARPODaLaPendenzaInDiscesaEVersoSud()
+        ' Falling 1 m over 40 m east, then 0.5 m over 32 m due south: no value of the first call may stay.
+        RenlaTia.Calcolo.CARPO(1000, 2000, 11, 1040, 2000, 10)
+        Assert.Equal(-0.025, Configura.Pendenza)
+        RenlaTia.Calcolo.CARPO(1000, 2032, 10.5, 1000, 2000, 10)
+        Assert.Equal({32.0, 200.0, -0.015625, -0.5, 32.004}, {Configura.D, Configura.AZCent, Configura.Pendenza, Configura.Dislivello, Math.Round(Configura.DistanzaInclinata, 3)})
+    End Sub
+
+    <Fact>
     Sub AssociaFileTGCMostraPuntiELineeDelLavoroScelto()
         Dim Altro = Cartella()
         File.WriteAllText(Path.Combine(Altro, "PUNTI.TXT"), "7,100,200,0,SPIGOLO,1.5,2,0,0,0,Calibri,10,Red,0,0,8,Green,8,Black,0,0,Red,0,0,0," & vbCrLf)

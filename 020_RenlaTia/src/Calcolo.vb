@@ -383,36 +383,33 @@ Module Calcolo
         DZ = Z2 - Z1
         With Configura
             .D = Math.Sqrt(DX ^ 2 + DY ^ 2)
+            ' A step with no horizontal length (point 2 on top of point 1) gives Pendenza 0.
+            If .D < 0.00001 Then
+                .Pendenza = 0
+            Else
+                .Pendenza = DZ / .D
+            End If
+
             ' DY + D is near zero only when point 2 lies due south of point 1 or on top of it. The
-            ' half-angle formula would divide by zero there, so AZ is fixed at π. In this branch
-            ' Pendenza, AZCent, Dislivello and DistanzaInclinata keep the values of the previous
-            ' call.
+            ' half-angle formula would divide by zero there, so AZ is fixed at π.
             If DY + .D < 0.0001 Then
                 .AZ = Math.PI
             Else
-                ' Only a rise of more than 0.00001 gives a slope. A level or falling step gives
-                ' Pendenza 0.
-                If DZ < 0.00001 Then
-                    .Pendenza = 0
-                Else
-                    .Pendenza = DZ / .D
-                End If
-
                 ' Half-angle form of the azimuth. DX=1, DY=0 gives D=1, AZ=2·atan(1)=π/2,
                 ' AZCent=100. DX=-1, DY=0 gives -π/2, which the next step wraps to 3π/2 (300 gon).
                 .AZ = 2 * Math.Atan(DX / (DY + .D))
                 If .AZ < 0 Then
                     .AZ = .AZ + 2 * Math.PI
                 End If
-                .AZCent = 0
-                ' A Double used in If is true when it is non-zero, so AZCent stays 0 for an
-                ' azimuth of exactly 0.
-                If .AZ Then
-                    .AZCent = (.AZ / Math.PI) * 200
-                End If
-                .Dislivello = Z2 - Z1
-                .DistanzaInclinata = Math.Sqrt(.D ^ 2 + .Dislivello ^ 2)
             End If
+            .AZCent = 0
+            ' A Double used in If is true when it is non-zero, so AZCent stays 0 for an
+            ' azimuth of exactly 0.
+            If .AZ Then
+                .AZCent = (.AZ / Math.PI) * 200
+            End If
+            .Dislivello = Z2 - Z1
+            .DistanzaInclinata = Math.Sqrt(.D ^ 2 + .Dislivello ^ 2)
         End With
     End Sub
     Public Sub DistanzaDuePuntiIndice()
