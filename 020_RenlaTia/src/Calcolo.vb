@@ -582,11 +582,10 @@ Module Calcolo
             If .D15 + .D25 - .D12 < 0.0001 Then
                 ContinuaSiNo = 1
                 .Suretta1 = 0
-            ' .D1 and .D2 are the values left by the caller, not the distances computed here.
-            ElseIf .D1 < 0.0001 Then
+            ElseIf .D15 < 0.0001 Then
                 .Suretta1 = 1
                 ContinuaSiNo = 1
-            ElseIf .D2 < 0.0001 Then
+            ElseIf .D25 < 0.0001 Then
                 .Suretta1 = 2
                 ContinuaSiNo = 1
             ElseIf .D15 > .D25 And .D15 > .D12 Then
@@ -622,15 +621,14 @@ Module Calcolo
             .D15 = Math.Sqrt((IX5 - IX1) ^ 2 + (Iy5 - Iy1) ^ 2)
             .D25 = Math.Sqrt((IX5 - IX2) ^ 2 + (Iy5 - Iy2) ^ 2)
             ' Suretta1 codes for the position on 1-2: 0 strictly between the ends, -2 beyond point
-            ' 2, -1 beyond point 1. Codes 1 and 2 depend on .D1 and .D2 as left by the caller, not
-            ' on the distances computed here.
+            ' 2, -1 beyond point 1, 1 on point 1 and 2 on point 2.
             If .D15 < .D12 And .D25 < .D12 And .D15 > 0 And .D25 > 0 Then
                 ContinuaSiNo = 1
                 .Suretta1 = 0
-            ElseIf .D1 < 0.0001 Then
+            ElseIf .D15 < 0.0001 Then
                 .Suretta1 = 1
                 ContinuaSiNo = 1
-            ElseIf .D2 < 0.0001 Then
+            ElseIf .D25 < 0.0001 Then
                 .Suretta1 = 2
                 ContinuaSiNo = 1
             ElseIf .D15 > .D25 And .D15 > .D12 Then
@@ -647,10 +645,10 @@ Module Calcolo
             If .D35 < .D34 And .D45 < .D34 And .D35 > 0 And .D45 > 0 Then
                 ContinuaSiNo = 1
                 .Suretta2 = 0
-            ElseIf .D3 < 0.0001 Then
+            ElseIf .D35 < 0.0001 Then
                 .Suretta2 = 1
                 ContinuaSiNo = 1
-            ElseIf .D4 < 0.0001 Then
+            ElseIf .D45 < 0.0001 Then
                 .Suretta2 = 2
                 ContinuaSiNo = 1
             ElseIf .D25 > .D45 And .D25 > .D34 Then
