@@ -901,7 +901,7 @@ Module Calcolo
             ' (AZ2=π/2), so AZ3=π/2 and every entity turns 90° clockwise about Terzo and is then
             ' placed relative to Primo.
             .AZ3 = .AZ2 - .AZ1
-            .Z3 = TerzoPuntoZ - PrimoPuntoZ
+            .Z3 = PrimoPuntoZ - TerzoPuntoZ
             ' Each vertex is re-placed by its polar coordinates from the old pivot: same distance
             ' D, azimuth plus AZ3, measured from the new pivot. Distances are kept, so this step
             ' never scales the drawing. A vertex on top of the pivot gives D=0 and lands on the
