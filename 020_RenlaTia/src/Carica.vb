@@ -39,6 +39,7 @@ Module Carica
                 DP_CaricaSette()
                 DP_CaricaPoliLinee()
                 DP_CaricaRaster()
+                CaricaDisegnoAssociato()
 
                 .ColoreDefault = ColoreDefaul
                 RigeneraTutto()

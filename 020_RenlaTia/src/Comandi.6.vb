@@ -152,6 +152,7 @@ Partial Module Comandi
         SetteTot = 0
         LineaEstrattoTot = 0
         PuntoEstrattoTot = 0
+        ARCHIVIOASSOCIATOTOT = 0
         Comando_Disegno = 0
         LibrettoSplit.Libretto = ""
         RasterTot = 0
