@@ -275,12 +275,13 @@ Public Class PuntoSquadro1
           Call CARPO(PrimoPuntoX, PrimoPuntoY, PrimoPuntoZ, SecondoPuntoX, SecondoPuntoY, SecondoPuntoZ)
           ' X uses Sin and Y uses Cos, so AZ is in radians and counted clockwise from the Y axis.
           ' With AZ = π/2 and a distance of 10, X grows by 10 and Y is unchanged.
+          Dim VecchioX As Double = Punto(IndiceSelezionato2).X1, VecchioY As Double = Punto(IndiceSelezionato2).Y1
           Punto(IndiceSelezionato2).X1 = PrimoPuntoX + Val(TextBox2.Text) * Math.Sin(.AZ)
           Punto(IndiceSelezionato2).Y1 = PrimoPuntoY + Val(TextBox2.Text) * Math.Cos(.AZ)
           ' Height changes by distance times Pendenza, so the point keeps the slope of the
           ' origin-orientation line.
           Punto(IndiceSelezionato2).Z1 = PrimoPuntoZ + Val(TextBox2.Text) * .Pendenza
-          Call SpostaTutteLineeConPunto(SecondoPuntoX, SecondoPuntoY, Punto(IndiceSelezionato2).X1, Punto(IndiceSelezionato2).Y1)
+          Call SpostaTutteLineeConPunto(VecchioX, VecchioY, Punto(IndiceSelezionato2).X1, Punto(IndiceSelezionato2).Y1)
 
           Call RigeneraTutto()
         End With
