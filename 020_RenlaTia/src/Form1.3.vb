@@ -373,8 +373,9 @@ Partial Public Class Form1
                                     PuntoSquadro1.TextBox3.Text = PrimoPuntoNome
                                 Case 1
                                     OsnapPunto()
-                                    ' The point that Punto_Distanza_Seleziona moves.
-                                    IndiceSelezionato2 = IndiceSelezionato
+                                    ' The point that Punto_Distanza_Seleziona moves: none when the
+                                    ' point caught is not one of the drawing's (an extract point).
+                                    IndiceSelezionato2 = If(.Entita = 1, IndiceSelezionato, -1)
                                     SecondoPuntoX = PuntoMouseX
                                     SecondoPuntoY = PuntoMouseY
                                     SecondoPuntoNome = PuntoMouseNome
@@ -740,7 +741,7 @@ Partial Public Class Form1
                                     ' no point.
                                     If PrimoPuntoNome <> "" And PrimoPuntoNome <> "*" Then
                                         Input_Punto.TextBox1.Text = PrimoPuntoNome
-                                        Punto(IndiceSelezionato).selezionato = 1
+                                        If .Entita = 1 Then Punto(IndiceSelezionato).selezionato = 1
                                     End If
                             End Select
                         Case Seleziona_Libero
