@@ -290,7 +290,7 @@ Partial Module Comandi
 
         With Configura
             .D4 = .Intorno / 2
-            .IndiceLinea = -1
+            .IndiceEntita = -1
             For i = 0 To RigeneraTot - 1
                 ' Ruttino reads these shared variables, so all nine must be set before each call.
                 PrimoPuntoX = Rigenera(i).X1
