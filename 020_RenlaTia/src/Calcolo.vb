@@ -383,36 +383,33 @@ Module Calcolo
         DZ = Z2 - Z1
         With Configura
             .D = Math.Sqrt(DX ^ 2 + DY ^ 2)
+            ' A step with no horizontal length (point 2 on top of point 1) gives Pendenza 0.
+            If .D < 0.00001 Then
+                .Pendenza = 0
+            Else
+                .Pendenza = DZ / .D
+            End If
+
             ' DY + D is near zero only when point 2 lies due south of point 1 or on top of it. The
-            ' half-angle formula would divide by zero there, so AZ is fixed at π. In this branch
-            ' Pendenza, AZCent, Dislivello and DistanzaInclinata keep the values of the previous
-            ' call.
+            ' half-angle formula would divide by zero there, so AZ is fixed at π.
             If DY + .D < 0.0001 Then
                 .AZ = Math.PI
             Else
-                ' Only a rise of more than 0.00001 gives a slope. A level or falling step gives
-                ' Pendenza 0.
-                If DZ < 0.00001 Then
-                    .Pendenza = 0
-                Else
-                    .Pendenza = DZ / .D
-                End If
-
                 ' Half-angle form of the azimuth. DX=1, DY=0 gives D=1, AZ=2·atan(1)=π/2,
                 ' AZCent=100. DX=-1, DY=0 gives -π/2, which the next step wraps to 3π/2 (300 gon).
                 .AZ = 2 * Math.Atan(DX / (DY + .D))
                 If .AZ < 0 Then
                     .AZ = .AZ + 2 * Math.PI
                 End If
-                .AZCent = 0
-                ' A Double used in If is true when it is non-zero, so AZCent stays 0 for an
-                ' azimuth of exactly 0.
-                If .AZ Then
-                    .AZCent = (.AZ / Math.PI) * 200
-                End If
-                .Dislivello = Z2 - Z1
-                .DistanzaInclinata = Math.Sqrt(.D ^ 2 + .Dislivello ^ 2)
             End If
+            .AZCent = 0
+            ' A Double used in If is true when it is non-zero, so AZCent stays 0 for an
+            ' azimuth of exactly 0.
+            If .AZ Then
+                .AZCent = (.AZ / Math.PI) * 200
+            End If
+            .Dislivello = Z2 - Z1
+            .DistanzaInclinata = Math.Sqrt(.D ^ 2 + .Dislivello ^ 2)
         End With
     End Sub
     Public Sub DistanzaDuePuntiIndice()
@@ -585,11 +582,10 @@ Module Calcolo
             If .D15 + .D25 - .D12 < 0.0001 Then
                 ContinuaSiNo = 1
                 .Suretta1 = 0
-            ' .D1 and .D2 are the values left by the caller, not the distances computed here.
-            ElseIf .D1 < 0.0001 Then
+            ElseIf .D15 < 0.0001 Then
                 .Suretta1 = 1
                 ContinuaSiNo = 1
-            ElseIf .D2 < 0.0001 Then
+            ElseIf .D25 < 0.0001 Then
                 .Suretta1 = 2
                 ContinuaSiNo = 1
             ElseIf .D15 > .D25 And .D15 > .D12 Then
@@ -625,15 +621,14 @@ Module Calcolo
             .D15 = Math.Sqrt((IX5 - IX1) ^ 2 + (Iy5 - Iy1) ^ 2)
             .D25 = Math.Sqrt((IX5 - IX2) ^ 2 + (Iy5 - Iy2) ^ 2)
             ' Suretta1 codes for the position on 1-2: 0 strictly between the ends, -2 beyond point
-            ' 2, -1 beyond point 1. Codes 1 and 2 depend on .D1 and .D2 as left by the caller, not
-            ' on the distances computed here.
+            ' 2, -1 beyond point 1, 1 on point 1 and 2 on point 2.
             If .D15 < .D12 And .D25 < .D12 And .D15 > 0 And .D25 > 0 Then
                 ContinuaSiNo = 1
                 .Suretta1 = 0
-            ElseIf .D1 < 0.0001 Then
+            ElseIf .D15 < 0.0001 Then
                 .Suretta1 = 1
                 ContinuaSiNo = 1
-            ElseIf .D2 < 0.0001 Then
+            ElseIf .D25 < 0.0001 Then
                 .Suretta1 = 2
                 ContinuaSiNo = 1
             ElseIf .D15 > .D25 And .D15 > .D12 Then
@@ -650,10 +645,10 @@ Module Calcolo
             If .D35 < .D34 And .D45 < .D34 And .D35 > 0 And .D45 > 0 Then
                 ContinuaSiNo = 1
                 .Suretta2 = 0
-            ElseIf .D3 < 0.0001 Then
+            ElseIf .D35 < 0.0001 Then
                 .Suretta2 = 1
                 ContinuaSiNo = 1
-            ElseIf .D4 < 0.0001 Then
+            ElseIf .D45 < 0.0001 Then
                 .Suretta2 = 2
                 ContinuaSiNo = 1
             ElseIf .D25 > .D45 And .D25 > .D34 Then
@@ -906,7 +901,7 @@ Module Calcolo
             ' (AZ2=π/2), so AZ3=π/2 and every entity turns 90° clockwise about Terzo and is then
             ' placed relative to Primo.
             .AZ3 = .AZ2 - .AZ1
-            .Z3 = TerzoPuntoZ - PrimoPuntoZ
+            .Z3 = PrimoPuntoZ - TerzoPuntoZ
             ' Each vertex is re-placed by its polar coordinates from the old pivot: same distance
             ' D, azimuth plus AZ3, measured from the new pivot. Distances are kept, so this step
             ' never scales the drawing. A vertex on top of the pivot gives D=0 and lands on the
