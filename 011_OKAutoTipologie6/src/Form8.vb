@@ -18,6 +18,7 @@ Public Class Form8
         If File.Exists(Application.StartupPath & "\Iopre2.exe") = False Then
             MsgBox("IOPre2.EXE NON trovato!")
             ' The dialog closes here with ContinuaSiNo still -1.
+            Me.Close()
             Me.Dispose()
             Exit Sub
         End If
@@ -130,6 +131,7 @@ Public Class Form8
 
         ProtocolloSelezionato = ""
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
 
     End Sub
@@ -156,6 +158,7 @@ Public Class Form8
         End If
 
 
+        Me.Close()
         Me.Dispose()
 
     End Sub

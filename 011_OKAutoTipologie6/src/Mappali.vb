@@ -232,6 +232,7 @@ Public Class Mappali
     ''' Annulla closes with ContinuaSiNo left at -1.
     ''' </summary>
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
         Me.Dispose()
 
     End Sub
@@ -310,6 +311,7 @@ Public Class Mappali
         LibrettoSplit.Censuario = ModelloCensuario
 
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub ListBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.Click

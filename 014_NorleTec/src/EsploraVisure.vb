@@ -55,6 +55,7 @@ Public Class EsploraVisure
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -117,7 +117,8 @@ Public Class EstrattiPDF
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        ' Disposing the form closes it.
+        ' Close ends the dialog, then Dispose frees the form.
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -48,6 +48,7 @@ Public Class FOGLIDXF
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

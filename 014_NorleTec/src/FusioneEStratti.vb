@@ -63,6 +63,7 @@ Public Class FusioneEStratti
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -38,6 +38,7 @@ Public Class LibrettiElaborati
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -73,7 +73,8 @@ Public Class LibrettiPDF
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        ' Dispose closes the window.
+        ' Close ends the dialog, then Dispose frees the window.
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -117,7 +118,7 @@ Public Class LibrettiPDF
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\provviso.TXT", PDF_TempLibretto, False, System.Text.Encoding.ASCII)
         ' The booklet is handed over through provviso.TXT, and this window closes once the module
         ' starts.
-        ModuloDaAttivare = "JalraTroLibretti.EXE" : AttivaModulo() : Me.Dispose()
+        ModuloDaAttivare = "JalraTroLibretti.EXE" : AttivaModulo() : Me.Close() : Me.Dispose()
     End Sub
 
 #Region "Drag&Drop"

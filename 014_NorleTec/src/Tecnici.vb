@@ -3,6 +3,7 @@ Imports System.IO
 Public Class Tecnici
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

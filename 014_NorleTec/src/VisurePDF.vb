@@ -191,6 +191,7 @@ Public Class VisurePDF
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
