@@ -247,4 +247,15 @@ Public Class RenlaTia020
         Assert.Equal({"7", "SPIGOLO", "100", "200"}, {Associati(0).Nome, Associati(0).Descrizione, CStr(Associati(0).X1), CStr(Associati(0).Y1)})
         Assert.Equal({150.0, 200.0}, {Associati(1).X2, Associati(1).Y2})
     End Sub
+
+    <Fact>
+    Sub ConfermaDiNomePuntoLasciaAttivaLaFinestraSotto()
+        NuovoLavoro()
+        Dim Sotto = Mostra(New Form())
+        Dim Conferma As New Dictionary(Of String, Action(Of Form)) From {{"NomePunto", Sub(F) Clic(CType(F, RenlaTia.NomePunto).Button1)}}
+        ChiudendoDialoghi(Sub() RenlaTia.My.MyProject.Forms.NomePunto.ShowDialog(), Risposte:=Conferma)
+        Assert.Equal(1, ContinuaSiNo)
+        Assert.True(Sotto.Enabled)
+        Sotto.Dispose()
+    End Sub
 End Class

@@ -220,6 +220,7 @@ LIBRETTO:
         RipristinaTuttoSiNo()
         DP_SALVAUNDO()
         ' The form is disposed after every load, so none of its controls can be used afterwards.
+        Close()
         Dispose()
 
     End Sub

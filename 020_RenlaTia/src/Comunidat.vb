@@ -10,6 +10,7 @@ Public Class Comunidat
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -22,11 +22,13 @@ Public Class ConfiguraInfo
         Configura.VisualizzaInfo = Modo
         DP_SalvaGeoTGC()
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -41,12 +41,14 @@ Public Class EditMappe
         DP_SalvaRaster()
         DP_CaricaRaster()
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
         RigeneraTutto()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

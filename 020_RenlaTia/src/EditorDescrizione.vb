@@ -10,11 +10,13 @@ Public Class EditorDescrizione
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Configura.DescrizioneDefault = TextBox1.Text
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -28,11 +28,13 @@ Public Class ElencoColoriConNome
         End If
         Configura.ColoreDefault = ListBox1.SelectedItem
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

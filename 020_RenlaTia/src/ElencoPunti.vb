@@ -8,6 +8,7 @@ Public Class ElencoPunti
         Call SalvaElencoPunti()
         ' The form is disposed whether or not the user agrees to save, so answering No drops the
         ' edits.
+        Close()
         Dispose()
     End Sub
 

@@ -19,11 +19,13 @@ Public Class Form2
         ScalaImmagine = ScalaImmagine * DistanzaReale / DistanzaMisurata
         EstrattoWegis.Scala = ScalaImmagine
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

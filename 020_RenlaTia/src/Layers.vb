@@ -74,6 +74,7 @@ Public Class Layers
 
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

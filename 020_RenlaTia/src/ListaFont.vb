@@ -32,6 +32,7 @@ Public Class ListaFont
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         ' ContinuaSiNo tells the caller the outcome: -1 cancelled, 1 confirmed.
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -40,6 +41,7 @@ Public Class ListaFont
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         Configura.FontDefault = ListBox1.Items(ListBox1.SelectedIndex)
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -55,6 +57,7 @@ Public Class ListaFont
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         Configura.FontDefault = ListBox1.Items(ListBox1.SelectedIndex)
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -8,6 +8,7 @@ Public Class Messaggi
             Configura.InquadraBaricentrico = 0
         End If
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -24,6 +25,7 @@ Public Class Messaggi
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
 
     End Sub

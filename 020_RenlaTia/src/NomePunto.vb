@@ -24,11 +24,13 @@ Public Class NomePunto
             If Val(TextBox3.Text) <> 0 Then .Incrementa = Val(TextBox3.Text)
         End With
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -22,6 +22,7 @@ Public Class Riapri
         End If
         NomeLavoro = ListBox1.SelectedItem
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
         SalvaUltimoLavoro()
         CaricaDisegno()
@@ -29,6 +30,7 @@ Public Class Riapri
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -29,6 +29,7 @@ Public Class Spessori
         RoutineComuni.Configura.SpessoreDefault = Val(ListBox1.Items.Item(ListBox1.SelectedIndex))
 
         Pregeo.ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -39,6 +40,7 @@ Public Class Spessori
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
         RoutineComuni.Configura.SpessoreDefault = Val(ListBox1.Items.Item(ListBox1.SelectedIndex))
         Pregeo.ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -14,11 +14,13 @@ Public Class Tratteggio
         End If
         Configura.TratteggioDefault = ListBox1.SelectedIndex
         ContinuaSiNo = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ContinuaSiNo = -1
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -29,6 +29,7 @@ Public Class lavori
         Dim Lavoro As String = Scelto()
         If Lavoro = "" Then Exit Sub
         NomeLavoro = Lavoro
+        Me.Close()
         Me.Dispose()
         SalvaUltimoLavoro()
         CaricaDisegno()
@@ -57,6 +58,7 @@ Public Class lavori
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class
