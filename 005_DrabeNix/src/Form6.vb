@@ -39,7 +39,7 @@ Public Class Form6
         DataGridView1.Columns(3).HeaderText = " DATA ACQ"
         DataGridView1.Columns(4).HeaderText = " SOGGETTO DELLA NOTIFICA"
         DataGridView1.DefaultCellStyle.Font = New Font("Arial", 12, FontStyle.Bold)
-        DataGridView1.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
+        DataGridView1.RowTemplate.Height = DataGridView1.DefaultCellStyle.Font.Height * 3 \ 2
         With DataGridView1
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .MultiSelect = False
