@@ -249,6 +249,16 @@ Public Class RenlaTia020
     End Sub
 
     <Fact>
+    Sub SquadroOffreIlNomeSeguente()
+        NuovoLavoro()
+        Configura.NuovoNomePunto = "500" : Configura.Incrementa = 1
+        PrimoPuntoX = 0 : PrimoPuntoY = 0 : PrimoPuntoZ = 0 : SecondoPuntoX = 0 : SecondoPuntoY = 10 : SecondoPuntoZ = 0
+        Configura.Distanza1 = 4 : Configura.Distanza2 = 3
+        RenlaTia.Calcolo.CalcolaPuntoSquadro()
+        Assert.Equal({"500", "3", "4", "501"}, {RenlaTia.ArchivioEntita.Punto(0).Nome, CStr(RenlaTia.ArchivioEntita.Punto(0).X1), CStr(RenlaTia.ArchivioEntita.Punto(0).Y1), Configura.NuovoNomePunto})
+    End Sub
+
+    <Fact>
     Sub ConfermaDiNomePuntoLasciaAttivaLaFinestraSotto()
         NuovoLavoro()
         Dim Sotto = Mostra(New Form())

@@ -970,7 +970,6 @@ Module Calcolo
             .X5 = Configura.X1 + .Distanza2 * Math.Sin(.AZ + Math.PI / 2)
             .Y5 = Configura.Y1 + .Distanza2 * Math.Cos(.AZ + Math.PI / 2)
             AggiungiEstremoLinea(.X5, .Y5, .Z)
-            IncrementaNuovoNome()
         End With
         RigeneraTutto()
     End Sub

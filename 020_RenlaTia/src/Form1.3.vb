@@ -236,7 +236,7 @@ Partial Public Class Form1
                             Select Case PrimoPunto
                                 Case 0
                                     LapiuVicinaLinea()
-                                    If .IndiceEntita >= 0 Then
+                                    If .IndiceEntita >= 0 And .Entita = 2 Then
                                         InfoLinea()
                                     End If
                             End Select
@@ -373,9 +373,8 @@ Partial Public Class Form1
                                     PuntoSquadro1.TextBox3.Text = PrimoPuntoNome
                                 Case 1
                                     OsnapPunto()
-                                    ' The point that Punto_Distanza_Seleziona moves: none when the
-                                    ' point caught is not one of the drawing's (an extract point).
-                                    IndiceSelezionato2 = If(.Entita = 1, IndiceSelezionato, -1)
+                                    ' The point that Punto_Distanza_Seleziona moves.
+                                    IndiceSelezionato2 = IndiceSelezionato
                                     SecondoPuntoX = PuntoMouseX
                                     SecondoPuntoY = PuntoMouseY
                                     SecondoPuntoNome = PuntoMouseNome
@@ -1102,6 +1101,7 @@ Partial Public Class Form1
                                     ' The index is kept here because the second snap overwrites
                                     ' IndiceSelezionato.
                                     IndiceSelezionato1 = IndiceSelezionato
+                                    If IndiceSelezionato < 0 Then MsgBox("Selezionare un Punto esistente!") : Exit Sub
                                     Label1.Text = "Sposta Nome" & vbCrLf & "del Punto" & PrimoPuntoNome & vbCrLf & "al Punto"
                                     PrimoPunto = 1
                                 Case 1

@@ -70,7 +70,7 @@ Module OSnap
                             .Entita = Rigenera(I).Entita
                             .IndiceEntita = Rigenera(I).IndiceEntita
                             LaPiuvicinaEntita = 1
-                            IndiceSelezionato = Rigenera(I).IndiceEntita
+                            If Rigenera(I).Entita = 1 Then IndiceSelezionato = Rigenera(I).IndiceEntita
                             OsnapNome = Rigenera(I).Nome
                             OsnapDescrizione = Rigenera(I).Descrizione
                             OsnapX = Rigenera(I).X1
