@@ -268,4 +268,19 @@ Public Class RenlaTia020
         Assert.True(Sotto.Enabled)
         Sotto.Dispose()
     End Sub
+
+    <Fact>
+    Sub FontAssegnatoColClicDopoUnMovimentoDelPuntatore()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("2", 1040, 2000, 10.5, "", "0")
+        RenlaTia.ArchivioEntita.AggiungiLinea(1000, 2000, 10, 1040, 2000, 10.5, "", "Red", 0, 1)
+        RenlaTia.Rigenerazione.RigeneraTutto()
+        Configura.FontDefault = "Arial" : Configura.Intorno = 4
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Assegna_Font_Singolo
+        RenlaTia.ArchivioEntita.PrimoPunto = 0 : ContinuaSiNo = -1
+        RenlaTia.Module1.CentroX = 1040 : RenlaTia.Module1.CentroY = 2000 : RenlaTia.Module1.Scala = 1
+        Dim F = RenlaTia.My.MyProject.Forms.Form1
+        F.GetType().GetMethod("PictureBox1_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Assert.Equal("Arial", RenlaTia.ArchivioEntita.Punto(0).Font)
+    End Sub
 End Class

@@ -535,15 +535,10 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Gives every selected point, line, contour and polyline the default font, then clears their
-    ''' selection. A second call therefore changes nothing. It does nothing unless ContinuaSiNo is
-    ''' 1.
+    ''' selection. A second call therefore changes nothing.
     ''' </summary>
     Sub AssegnaFont()
 
-        If ContinuaSiNo = 1 Then
-        Else
-            Exit Sub
-        End If
         Dim J As Long
         With Configura
             .FontDefault = .FontDefault

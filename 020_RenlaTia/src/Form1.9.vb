@@ -10,17 +10,6 @@ Partial Public Class Form1
         PictureBox1.Focus()
     End Sub
 
-    ' Under Mono a dialog that ends by disposing itself (as most of this program's dialogs do)
-    ' leaves the main window disabled, which .NET does not; it is enabled again as soon as no
-    ' modal form is open.
-    Private Sub Form1_HandleCreated(sender As Object, e As EventArgs) Handles Me.HandleCreated
-        AddHandler Application.Idle, AddressOf RiabilitaDopoDialogo
-    End Sub
-
-    Private Sub RiabilitaDopoDialogo(sender As Object, e As EventArgs)
-        If Not Enabled AndAlso Not Application.OpenForms.Cast(Of Form)().Any(Function(F) F.Modal) Then Enabled = True
-    End Sub
-
     ' Menu items that had no code joined: each to the routine its name asks for.
 
     Private Sub ToolStripButton35_Click(sender As Object, e As EventArgs) Handles ToolStripButton35.Click

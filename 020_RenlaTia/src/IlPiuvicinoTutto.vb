@@ -18,7 +18,8 @@ Module IlPiuvicinoTutto
                         DistDaRetta(Rigenera(I).X1, Rigenera(I).Y1, Rigenera(I).X2, Rigenera(I).Y2, PrimoPuntoX, PrimoPuntoY)
                         Distanza = .DisDaLinea
                 End Select
-                If Distanza < .D4 Then
+                ' A point wins over a line that ends on it, as OsnapPunto puts the pick on the point.
+                If Distanza < .D4 Or (Distanza = .D4 And Trovato >= 0 And (Rigenera(I).Entita = 1 Or Rigenera(I).Entita = 11)) Then
                     .D4 = Distanza
                     Trovato = I
                 End If
