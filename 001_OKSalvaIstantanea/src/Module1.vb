@@ -81,7 +81,7 @@ Module Module1
         Graphics1.Dispose()
         Bitmap1.Dispose()
         Bitmap2.Dispose()
-
+        EliminaCornice = True
     End Function
     Public Sub SalvaConfigurazione()
         Dim Sw As System.IO.StreamWriter
