@@ -34,7 +34,7 @@ Partial Module Pregeo
 
         ' An empty booklet writes the report straight away, and no other check runs.
         If Libretto = "" Then
-            wErrori += wRiga1
+            wErrori += "Libretto vuoto." & vbCrLf
             My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\TEMP\Report.TXT", wErrori, False, System.Text.Encoding.ASCII)
             Exit Sub
         End If
@@ -102,7 +102,7 @@ Partial Module Pregeo
         col = " AGROTECNICO ARCHITETTO DOTT. AGRONOMO O F. GEOMETRA INGEGNERE PERITO AGRARIO PERITO EDILE" 'Professioni ammesse
         ' InStr matches any substring, so an empty or partial profession such as "GEO" also
         ' passes.
-        If InStr(col, subFiltro(7)) < 1 Then wErrori += "Professione del Tecnico errata : " & subFiltro(6) & vbCrLf
+        If InStr(col, subFiltro(7)) < 1 Then wErrori += "Professione del Tecnico errata : " & subFiltro(7) & vbCrLf
 
         If Val(wLibretto2(1)) = 9 Then
             '----------------- RIGA 9 DEL FILE       ----------------------------------------------------------
@@ -264,7 +264,7 @@ Partial Module Pregeo
                     NomeStazionePrec1 = Totale(1)                               ' se cella corrente contiene 2 la memorizza nella variabile NomeStazionePrec1
                     If Mid(NomeStazionePrec1, 1, 2) <> "PF" Then
                         If Val(NomeStazionePrec1) < Val(NomeStazionePrec) Then  ' Se variabile Punto mem. è minore di quella della Stazione
-                            If (Val(NomeStazionePrec1) / 100 * 100).ToString <> NomeStazionePrec1 Or (Val(NomeStazionePrec1) / 1000 * 1000).ToString <> NomeStazionePrec1 Then
+                            If ((Val(NomeStazionePrec1) \ 100) * 100).ToString <> NomeStazionePrec1 And ((Val(NomeStazionePrec1) \ 1000) * 1000).ToString <> NomeStazionePrec1 Then
                                 wErrori += "Punto rilevato non conforme circ. 2/88 : " & wLibretto2(j) & vbCrLf
                             End If
                         End If
