@@ -293,11 +293,11 @@ Partial Module Pregeo
 
 
         ' Estrae la data di modifica del file originale
-        Dim dataModificaOriginale As String = IO.File.GetLastWriteTime(percorsoFile).ToString("dd/MM/yyyy HH:mm:ss")
+        Dim dataModificaOriginale As String = IO.File.GetLastWriteTime(percorsoFile).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
 
-        ' In a custom format string, "/" and ":" stand for the current culture's separators. These
-        ' Replace calls remove only a literal "/" and ":", so the layout below assumes a culture
-        ' that uses those characters.
+        ' In a custom format string, "/" and ":" stand for the culture's separators. The invariant
+        ' culture is used, so they are always a literal "/" and ":", which these Replace calls
+        ' remove.
         dataModificaOriginale = Replace(dataModificaOriginale, "/", "")
 
         Dim Split_dataModificaOriginale
