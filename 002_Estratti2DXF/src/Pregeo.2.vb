@@ -24,6 +24,8 @@ Partial Module Pregeo
             .RigheLEstratto = ""
             .PuntiEstratto = ""
             .PuntiLEstratto = ""
+            .PuntiTEstratto = ""
+            .PuntiSEstratto = ""
             .EstrattoZona = ""
             Dim i As Long, J As Long, X As String, Pt
             Dim Bkik As Long
@@ -186,7 +188,7 @@ Partial Module Pregeo
                 If Mid(Est(i), 1, 4) = "7|0|" Then
                     ' This drops the 4-character "7|0|" prefix and the last 3 characters of each
                     ' continuation piece.
-                    Ctrs = Ctrs + Mid(Est(i), 5, Len(Est(i)) - 7)
+                    Ctrs = Mid(Est(i), 5, Len(Est(i)) - 7) + Ctrs
                 Else
                     ' The gathered pieces are inserted before the head line's last 3 characters,
                     ' and Ctrs is then cleared.
