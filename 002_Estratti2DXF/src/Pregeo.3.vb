@@ -31,7 +31,7 @@ Partial Module Pregeo
             Main = Split(Stringa, vbCrLf)
             Stringa = ""
             For J = 0 To UBound(xMap) - 1
-                For i = 0 To UBound(Main) - 1
+                For i = 0 To UBound(Main)
                     ' A record is kept when the parcel appears twice in a row, bare or with "+" or
                     ' "-". A record matching several parcels is added once per match.
                     If InStr(Main(i), "|" & xMap(J) & "|" & xMap(J) & "|") > 0 Then Stringa = Stringa & Main(i) & vbCrLf
