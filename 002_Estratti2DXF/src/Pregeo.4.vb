@@ -30,9 +30,9 @@ Partial Module Pregeo
             'Trovato file PREGEO.INI nella cartella WINDOWS
             PregeoINI = Replace(PregeoINI, "[[", "[")
             RigheTmp = Split(PregeoINI, vbCrLf)
-            ' The last split element is never copied. With text ending in CrLf, that element is
-            ' the empty piece after the final break.
-            For i = 0 To UBound(RigheTmp) - 1
+            ' Every split element is examined. With text ending in CrLf, the last element is
+            ' the empty piece after the final break, dropped below as blank.
+            For i = 0 To UBound(RigheTmp)
                 ' A line containing a semicolon anywhere is dropped whole, as are blank lines.
                 ' Kept lines are trimmed and each ends with CrLf.
                 If InStr(RigheTmp(i), ";") <= 0 And Trim(RigheTmp(i)) <> "" Then
