@@ -57,7 +57,7 @@ Partial Module Pregeo
         ' PercorsoWindows must be set before this call. Clearing the read-only flag lets later
         ' writes to pregeo.ini succeed.
         f = My.Computer.FileSystem.GetFileInfo(PercorsoWindows & "\pregeo.ini")
-        If f.IsReadOnly = True Then
+        If f.Exists AndAlso f.IsReadOnly = True Then
             f.IsReadOnly = False
         End If
     End Sub
