@@ -140,11 +140,13 @@ Partial Module Pregeo
             .TecnicoEmail = temp10(6)
             .TecnicoTelefono = temp10(7)
             ' The first word becomes the surname and the second the name. Further words are
-            ' dropped. With a single word, TecnicoNome keeps its previous value.
+            ' dropped. With a single word, TecnicoNome is left empty.
             temp10 = Split(.Tecnico, " ")
             .TecnicoCognome = temp10(0)
             If UBound(temp10) >= 1 Then
                 .TecnicoNome = temp10(1)
+            Else
+                .TecnicoNome = ""
             End If
         End With
     End Sub
@@ -279,11 +281,11 @@ Partial Module Pregeo
         PFNomeDopo = UCase(PFNomeDopo)
         temp10 = Split(PFNomeDopo, "/")
         ' Val returns 0 for a field that starts with a letter, so only lettered fields are
-        ' expanded. For example, "A34" gives (65-55)*100+34 = 1034.
+        ' expanded. For example, "A234" gives (65-55)*1000+234 = 10234.
         If Val(temp10(1)) = 0 Then
-            temp11 = Right(temp10(1), 2)
+            temp11 = Right(temp10(1), 3)
             temp12 = Left(temp10(1), 1)
-            temp10(1) = Format((Asc(temp12) - 55) * 100 + Val(temp11), "######")
+            temp10(1) = Format((Asc(temp12) - 55) * 1000 + Val(temp11), "######")
             temp10(1) = Trim(temp10(1))
         End If
         PFNomePrima = Join(temp10, "/")
