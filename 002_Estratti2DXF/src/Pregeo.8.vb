@@ -43,6 +43,10 @@ Partial Module Pregeo
             .PuntiLProposta = ""
             .Righe7Proposta = ""
             .RigheLProposta = ""
+            .PuntiTEstratto = ""
+            .PuntiSEstratto = ""
+            .PuntiTProposta = ""
+            .PuntiSProposta = ""
             .LibrettoPFSchema = ""
             .LibrettoStazioniSchema = ""
             .LibrettoPFSchemaCombinazioni = ""
@@ -145,7 +149,7 @@ Partial Module Pregeo
             ' Riga8 holds the same rows as PF.
             .Riga8 = .PF
 
-            Campi = Split(.RigaZero & "|||||||", "|")
+            Campi = Split(.RigaZero & "||||||||", "|")
             .LibrettoData = Trim(Campi(1))
             .LibrettoProtocollo = Trim(Campi(2))
             .LibrettoCFComune = Trim(Campi(3))
