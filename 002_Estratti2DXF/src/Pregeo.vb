@@ -185,7 +185,7 @@ Partial Module Pregeo
             .LibrettoCFComune = SplitRigaZero(3)
             .LibrettoSoloCF = Mid(SplitRigaZero(3), 1, 4)
             ' The appended "0" makes the section "0" when the code has only four characters.
-            .LibrettoSezione = Mid(SplitRigaZero(3) & "0", 5)
+            .LibrettoSezione = Mid(SplitRigaZero(3) & "0", 5, 1)
             .LibrettoFoglio = SplitRigaZero(4)
             .LibrettoFoglioNumerico = Mid(SplitRigaZero(4), 1, 3)
             .LibrettoAllegato = Mid(SplitRigaZero(4), 4, 1)
@@ -228,7 +228,7 @@ Partial Module Pregeo
         For i = 0 To UBound(ProSiglaSplit) - 1
             ' This is a substring match and the first matching line wins. If nothing matches, the
             ' sigla is left unchanged.
-            If InStr(ProSiglaSplit(i), TempProvincia1) > 0 Then
+            If TempProvincia1 <> "" AndAlso InStr(ProSiglaSplit(i), TempProvincia1) > 0 Then
                 TempSiglaProvincia = Mid(ProSiglaSplit(i), 1, 2)
                 Exit Sub
             End If
