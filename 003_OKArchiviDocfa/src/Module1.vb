@@ -87,7 +87,7 @@ Module Module1
             Form1.FolderBrowserDialog1.ShowDialog()
             CartellaDocfa = Form1.FolderBrowserDialog1.SelectedPath
             ' Cancelling the dialog leaves SelectedPath empty, and the program then stops.
-            If CartellaDocfa <> "" Then
+            If CartellaDocfa <> "" AndAlso Dir(CartellaDocfa & "\NCUSTO.DAT") <> "" Then
                 My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\JalraTroPlan.TXT", CartellaDocfa, False, System.Text.Encoding.ASCII)
             Else
                 MsgBox("IL file NCUSTO.DAT NON è STATO TROVATO!" & vbCrLf & "Verificare installazione di Docfa!")
