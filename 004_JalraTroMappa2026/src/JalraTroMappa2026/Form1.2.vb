@@ -323,6 +323,7 @@ Partial Public Class Form1
         End If
 
         subFont.Dispose()
+        roundPath.Dispose()
     End Sub
 
     Private Sub GestoreBottoni_Invalidate(ByVal sender As Object, ByVal e As EventArgs)
