@@ -235,6 +235,7 @@ Partial Public Class Form1
         openFileDialog1.FilterIndex = 1
         openFileDialog1.RestoreDirectory = False
         Dim Provincia$
+        Dim CartellaEstratto$
         If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Dim source As Object = openFileDialog1.FileNames.ToArray
             Dim index As Integer
@@ -245,6 +246,7 @@ Partial Public Class Form1
                 FileCopy(FileRemoto, "C:\P7M\" & GetFileName(FileRemoto))
                 FileCopy(FileRemoto, CartellaJalraTro & "\ARCHIVI\P7M\" & GetFileName(FileRemoto))
             Next
+            CartellaEstratto = Path.GetDirectoryName(FileRemoto)
             ' WaitForExit holds the scan until P7mTOTUS.EXE has unpacked the extracts into C:\P7M.
             ' Without it, the loop could read the folder before the files exist.
             Process.Start(Application.StartupPath & "\P7mTOTUS.EXE").WaitForExit()
@@ -273,23 +275,22 @@ Partial Public Class Form1
                         ' "<TempProvincia>_ABCD0010.DXF".
                         ProvinciaDaComune(Mid(GetFileName(foundFile), 1, 4), Provincia)
                         FileCopy(foundFile, CartellaJalraTro & "\ARCHIVI\DXF\" & TempProvincia & "_" & GetFileName(foundFile))
-                        ' FileRemoto holds the last value assigned before this file in the loop.
-                        ' That is either a CXF already processed or the last selected extract, so
-                        ' the target folder depends on file order.
-                        FileCopy(foundFile, Path.GetDirectoryName(FileRemoto) & "\" & TempProvincia & "_" & GetFileName(foundFile))
+                        ' CartellaEstratto holds the folder of the last selected extract, so the
+                        ' copy lands beside it whatever the file order.
+                        FileCopy(foundFile, CartellaEstratto & "\" & TempProvincia & "_" & GetFileName(foundFile))
                     Case ".CMF"
                         ProvinciaDaComune(Mid(GetFileName(foundFile), 1, 4), Provincia)
                         FileCopy(foundFile, CartellaJalraTro & "\ARCHIVI\CMF\" & TempProvincia & "_" & GetFileName(foundFile))
-                        FileCopy(foundFile, Path.GetDirectoryName(FileRemoto) & "\" & TempProvincia & "_" & GetFileName(foundFile))
+                        FileCopy(foundFile, CartellaEstratto & "\" & TempProvincia & "_" & GetFileName(foundFile))
                     ' .CMB files are filed in the CMF archive alongside .CMF files.
                     Case ".CMB"
                         ProvinciaDaComune(Mid(GetFileName(foundFile), 1, 4), Provincia)
                         FileCopy(foundFile, CartellaJalraTro & "\ARCHIVI\CMF\" & TempProvincia & "_" & GetFileName(foundFile))
-                        FileCopy(foundFile, Path.GetDirectoryName(FileRemoto) & "\" & TempProvincia & "_" & GetFileName(foundFile))
+                        FileCopy(foundFile, CartellaEstratto & "\" & TempProvincia & "_" & GetFileName(foundFile))
                     Case ".GEOJSON"
                         ProvinciaDaComune(Mid(GetFileName(foundFile), 1, 4), Provincia)
                         FileCopy(foundFile, CartellaJalraTro & "\ARCHIVI\GEOJSON\" & TempProvincia & "_" & GetFileName(foundFile))
-                        FileCopy(foundFile, Path.GetDirectoryName(FileRemoto) & "\" & TempProvincia & "_" & GetFileName(foundFile))
+                        FileCopy(foundFile, CartellaEstratto & "\" & TempProvincia & "_" & GetFileName(foundFile))
                     ' XML files keep their own name with no province prefix and are copied only
                     ' into the archive.
                     Case ".XML"
