@@ -20,9 +20,11 @@ Module Module1
         Dim datipath As String = "https://aggiornamenti.example/collaudo/VERSIONE.TXT"
         Using wb As New System.Net.WebClient()
             Try
-                Dim stream As System.IO.Stream = wb.OpenRead(datipath)
-                Dim webread As New System.IO.StreamReader(stream)
-                DatiGitHub = webread.ReadToEnd   ' Legge l'intero contenuto del webread
+                Using stream As System.IO.Stream = wb.OpenRead(datipath)
+                    Using webread As New System.IO.StreamReader(stream)
+                        DatiGitHub = webread.ReadToEnd   ' Legge l'intero contenuto del webread
+                    End Using
+                End Using
             Catch ex As Exception
             End Try
 
