@@ -20,11 +20,11 @@ Public Class Form2
             'PROVVEDO A COPIARE IL SETUP
             FileCopy(Application.StartupPath & "\DocfaPDF_setup.EXE", "C:\DOCFAPDF\DocfaPDF_setup.EXE")
             'LO MANDO IN ESECUZIONE
-            Process.Start("C:\DOCFAPDF\DOCFAPDF_SETUP.EXE")
+            Process.Start("C:\DOCFAPDF\DOCFAPDF_SETUP.EXE").WaitForExit()
 
         End If
         'LANCIO sempre docfapdf con la tabella
-        Process.Start("C:\DOCFAPDF\DocfaPDF.exe", "C:\DOCFAPDF\PDF\NCV029.DAT")
+        Process.Start("C:\DOCFAPDF\DocfaPDF.exe", "C:\DOCFAPDF\PDF\NCV029.DAT").WaitForExit()
 
         ' lancio il file PDF
         Process.Start("C:\DOCFAPDF\PDF\NCV029.PDF")
