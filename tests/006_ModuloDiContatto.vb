@@ -4,8 +4,8 @@ Public Class ModuloDiContatto006
         Dim Modulo = ModuloDiContatto.My.MyProject.Forms.Form1
         Modulo.ListBox1.Items.Add("vecchio")
         Modulo.Show()
-        ' Qui WMI non dà dischi: LeggiDrivers svuota la lista e lascia la sola riga vuota di Split.
-        Assert.Equal({""}, Modulo.ListBox1.Items.Cast(Of String)().ToArray())
+        ' Qui WMI non dà dischi: LeggiDrivers svuota la lista e non vi aggiunge la riga vuota di Split.
+        Assert.Empty(Modulo.ListBox1.Items)
         Modulo.Close()
     End Sub
 End Class

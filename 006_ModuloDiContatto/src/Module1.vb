@@ -62,13 +62,13 @@ Module Module1
                 Next
             Next
         Next
-        ' Every entry ends with vbCrLf, so Split also returns an empty last element, and it is
-        ' added to the list. With no drives it returns one empty element.
+        ' Every entry ends with vbCrLf, so Split also returns an empty last element, which the
+        ' loop below skips. With no drives it returns one empty element.
         a = Split(strResult, vbCrLf)
 
         ' Clearing first stops repeated calls from piling up entries.
         Form1.ListBox1.Items.Clear()
-        For i As Integer = 0 To UBound(a)
+        For i As Integer = 0 To UBound(a) - 1
             Form1.ListBox1.Items.Add(a(i))
         Next
 
