@@ -55,15 +55,15 @@ Public Class Calcoli007
         NuovaCasa()
         Dim F As New OK_Calcoli.Form5
         F.Show()
-        ' Raggio 10, arco di 100 gon, 4 punti: passo 25 gon, corda 2·10·sin(12.5 gon), centro N 100 E 200, inizio a nord.
+        ' Raggio 10, arco di 100 gon, 4 corde: passo 25 gon, 5 punti fino alla fine dell'arco, corda 2·10·sin(12.5 gon), centro N 100 E 200, inizio a nord.
         F.TextBox1.Text = "10" : F.TextBox2.Text = "100" : F.TextBox6.Text = "4"
         F.TextBox10.Text = "100" : F.TextBox11.Text = "200" : F.TextBox12.Text = "200" : F.TextBox13.Text = "110"
         F.Button3.PerformClick()
         Assert.Equal({"3.9018", "25.0000", "15.7080"}, {F.TextBox4.Text, F.TextBox5.Text, F.TextBox7.Text})
         Assert.Equal({"0|AUTOALLESTITO|0|0|0|0|0|0|0|0|", "8|1|110.000|200.000|", "8|2|109.239|203.827|",
-                      "8|3|107.071|207.071|", "8|4|103.827|209.239|", "8|5|100.000|200.000|", "7|4|1|2|3|4|NC|1|1|1|",
-                      "7|3|1|5|4|NC|2|2|2|", "6|INQUADRAMENTO|103.827|209.239|1|0|0|0|", ""}, F.ListBox1.Items.Cast(Of String))
-        F.Close()
+                      "8|3|107.071|207.071|", "8|4|103.827|209.239|", "8|5|100.000|210.000|", "8|6|100.000|200.000|",
+                      "7|5|1|2|3|4|5|NC|1|1|1|", "7|3|1|6|5|NC|2|2|2|", "6|INQUADRAMENTO|100.000|210.000|1|0|0|0|", ""}, F.ListBox1.Items.Cast(Of String))
+        F.ToolStripButton5.PerformClick()
         Assert.StartsWith("10.0000|100.0000|", File.ReadAllText(CartellaJalraTro & "\risorse\puntiinarco.txt"))
     End Sub
 End Class

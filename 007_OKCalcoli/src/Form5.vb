@@ -65,7 +65,7 @@ Public Class Form5
     End Sub
 
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub Label9_Click(sender As Object, e As EventArgs) Handles Label9.Click
@@ -201,6 +201,7 @@ Public Class Form5
         Dim vs7 As String
         Dim vs
         Dim n9 As Long
+        Dim nArco As Long
         Dim testo As String
         ' The check reads the text box, not TempNumeroPunti. On exit calcoloPunti is left
         ' unchanged, so GeneraLibretto8 lists the previous output.
@@ -210,7 +211,10 @@ Public Class Form5
         Else
 
             testo = "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf
-            For a = 0 To TempNumeroPunti - 1
+            ' An arc ends on its last step, so it gets one point more than its step count.
+            nArco = TempNumeroPunti
+            If TempAngoloAlCentro < 400 Then nArco = TempNumeroPunti + 1
+            For a = 0 To nArco - 1
                 ' AZIMUT is in radians, clockwise from North, so Sin gives the East offset and Cos
                 ' the North offset. Point a sits a steps of TempAngoloSotteso past the start
                 ' direction, so point 1 lies on that direction.
@@ -222,13 +226,13 @@ Public Class Form5
                                 Replace(Format(y, "#########0.000"), ",", ".") & "|" &
                                 Replace(Format(x, "#########0.000"), ",", ".") & "|" & vbCrLf
             Next
-            ' An arc also gets the centre as point N+1. A full circle does not.
+            ' An arc also gets the centre as the point after its last arc point. A full circle does not.
             If TempAngoloAlCentro < 400 Then
-                testo = testo & "8|" & Format(TempNumeroPunti + 1, "###") & "|" &
+                testo = testo & "8|" & Format(nArco + 1, "###") & "|" &
                                 Replace(Format(NC, "#########0.000"), ",", ".") & "|" &
                                 Replace(Format(EC, "#########0.000"), ",", ".") & "|" & vbCrLf
             End If
-            For a = 0 To TempNumeroPunti - 1
+            For a = 0 To nArco - 1
                 s1 = s1 & Format(a + 1, "###") & "|"
             Next
             ' A full circle repeats point 1 at the end so its polyline closes.
@@ -236,7 +240,7 @@ Public Class Form5
                 s1 = s1 & "1|"
                 vs7 = "7|" & Format(TempNumeroPunti + 1, "###") & "|"
             Else
-                vs7 = "7|" & Format(TempNumeroPunti, "###") & "|"
+                vs7 = "7|" & Format(nArco, "###") & "|"
             End If
             vs = Split(s1, "|")
             n9 = 0
@@ -263,7 +267,7 @@ Public Class Form5
             If TempAngoloAlCentro < 400 Then
                 ' Arc outline from point 1 through the centre to the last arc point, drawn as the
                 ' two radii.
-                s1 = s1 & "7|3|1|" & Format(TempNumeroPunti + 1, "###") & "|" & Format(TempNumeroPunti, "###") & "|NC|2|2|2|" & vbCrLf
+                s1 = s1 & "7|3|1|" & Format(nArco + 1, "###") & "|" & Format(nArco, "###") & "|NC|2|2|2|" & vbCrLf
             End If
             testo = testo & s1
             ' x and y still hold the last point computed in the first loop.
@@ -282,6 +286,10 @@ Public Class Form5
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         AssegnaValori()
+        If TempNumeroPunti < 1 Then
+            MsgBox("Numero punti da creare < 1 !" & vbCrLf & "No digo altro!")
+            Exit Sub
+        End If
         ' Chord and sagitta are derived from the chosen count. Calcola then rebuilds the step
         ' angle from them and rounds the count back to the same value.
         TempAngoloSotteso = TempAngoloAlCentro / TempNumeroPunti
