@@ -175,8 +175,8 @@ Module Module3
             End If
         Next
 
-        ' Names ending in "+" or "-" are left out of the list. Index 0 is never checked.
-        For indice2 = Form1.ListBox2.Items.Count - 1 To 1 Step -1
+        ' Names ending in "+" or "-" are left out of the list. Index 0 is checked too.
+        For indice2 = Form1.ListBox2.Items.Count - 1 To 0 Step -1
             If Right(Form1.ListBox2.Items(indice2), 1) = "+" Or Right(Form1.ListBox2.Items(indice2), 1) = "-" Then Form1.ListBox2.Items.RemoveAt(indice2)
         Next
         For indice2 = Form1.ListBox2.Items.Count - 1 To 1 Step -1
@@ -186,7 +186,7 @@ Module Module3
         For Indice = 0 To Form1.ListBox2.Items.Count - 2
             Testo = Testo & Trim(Form1.ListBox2.Items(Indice)) & ","
         Next
-        Testo = Testo & Trim(Form1.ListBox2.Items(Form1.ListBox2.Items.Count - 1))
+        If Form1.ListBox2.Items.Count > 0 Then Testo = Testo & Trim(Form1.ListBox2.Items(Form1.ListBox2.Items.Count - 1))
         Testo2 = Testo
 
 
@@ -284,7 +284,7 @@ Module Module3
                 ' point. For example, "3%|2%|1%|" does not end on 3%, so 3% is appended and the
                 ' count becomes 4.
                 indice2 = UBound(Elenco)
-                If Elenco(0) <> Elenco(indice2 - 1) Then
+                If indice2 > 0 AndAlso Elenco(0) <> Elenco(indice2 - 1) Then
                     indice2 = indice2 + 1
                     'se il primo PC non è quello dell'ultimo vertice lo metto altrimenti scade!
                     Testo = Testo & Elenco(0) & "|"
