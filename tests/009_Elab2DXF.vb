@@ -87,11 +87,11 @@ Public Class Elab2DXF009
 
     <Fact>
     Sub MacroEseguitaSullaLista()
-        Dim F = Editor("1.5 9999.000" & vbCrLf)
+        Dim F = Editor("1.5 9999.000" & vbCrLf & "2 4519999.5 9999.000" & vbCrLf)
         Dim M As New ELAB2DXF.MACRO
         M.ListBox2.Items.AddRange({"30 9999.000 > 0.000", "19 Spazi in Virgola", "24 Punto . in Virgola", "12 Aggiungi Virgola a SX"})
         M.ToolStripButton1.PerformClick()
-        Assert.Equal({",1,5,0,000"}, Righe(F))
+        Assert.Equal({",1,5,0,000", ",2,4519999,5,0,000"}, Righe(F))
         F.Close()
     End Sub
 

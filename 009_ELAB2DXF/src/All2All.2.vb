@@ -133,8 +133,8 @@ Partial Public Class All2All
     Public Sub Quota9999in0()
         Dim i As Integer
         For i = 0 To ListBox1.Items.Count - 1
-            ' This matches "9999." anywhere in the row, not only as a whole field.
-            ListBox1.Items(i) = Replace(ListBox1.Items(i), "9999.", "0.")
+            ' "9999." is changed only where no digit precedes it, so 4519999.5 is left alone.
+            ListBox1.Items(i) = System.Text.RegularExpressions.Regex.Replace(ListBox1.Items(i), "(?<![0-9])9999\.", "0.")
         Next
     End Sub
 
@@ -225,10 +225,10 @@ Partial Public Class All2All
             TestoLM = Split(S, vbCrLf)
 
             For i = 0 To ListBox1.Items.Count - 1
-                ' Padding with two empty fields gives index 4 to any row with at least three
-                ' fields, so the description always lands in the fifth column. For example
+                ' Padding with four empty fields gives index 4 to any row, so the description
+                ' always lands in the fifth column. For example
                 ' "12,100.5,200.3" becomes "12,100.5,200.3,,DESC".
-                riordino = Split(ListBox1.Items(i) & ",,", ",")
+                riordino = Split(ListBox1.Items(i) & ",,,,", ",")
                 For j = 0 To UBound(TestoLM) - 1
                     segmento = Split(TestoLM(j), "|")
                     ' The first book entry with a matching point name wins because of Exit For.
@@ -338,7 +338,7 @@ Partial Public Class All2All
         'X=418460.0286, Y=4978147.8664, Z=800.002
         '-----------------------------------------
 
-        For i = 0 To UBound(text1) - 1
+        For i = 0 To UBound(text1)
             If InStr(text1(i), "X=") > 0 And InStr(text1(i), "Y=") > 0 Then
                 Testo = Trim(text1(i))
                 ' "X=418460.0286, Y=4978147.8664, Z=800.002" splits on "=" into four parts. Val
@@ -371,8 +371,7 @@ Partial Public Class All2All
             If InStr(zz1, "TESTO") > 0 Then
                 ' YX keeps its value across lines, so a TESTO line takes the most recent
                 ' coordinate line above it. The name is taken from the 20th character on.
-                YX = Trim(Mid(text1(i), 20)) & YX   ' spazio per una prima colonna libera dove avverra' inserimeno 
-                ListBox1.Items.Add(YX)
+                ListBox1.Items.Add(Trim(Mid(text1(i), 20)) & YX)   ' spazio per una prima colonna libera dove avverra' inserimeno 
             End If
         Next
     End Sub
@@ -387,7 +386,7 @@ Partial Public Class All2All
         For i = 0 To ListBox2.Items.Count - 1
             S = S & ListBox2.Items(i) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(File, S, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(File, S, False, System.Text.Encoding.UTF8)
 
         Dim miaProcessInfo As Process
         ' The form blocks until Notepad is closed, and then reloads whatever was saved in the
