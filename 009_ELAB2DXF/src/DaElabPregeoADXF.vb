@@ -123,14 +123,15 @@ Module DaElabPregeoADXF
                     ' ContaCoordinate still holds the last point of the preceding row, so the
                     ' first segment here joins on from it and continues that row's chain. Each
                     ' output line is "from to RILIEVO_owner".
-                    RigaSubstring = RigaSubstring + ContaCoordinate + " " + CampoSuccessivo + " " + "RILIEVO_" + CampoApice + vbCrLf
+                    If ContaCoordinate <> "" Then RigaSubstring = RigaSubstring + ContaCoordinate + " " + CampoSuccessivo + " " + "RILIEVO_" + CampoApice + vbCrLf
                     ContaCoordinate = CampoSuccessivo
                 Next 'Fine del conta dei campi all'interno dello slit per record
 
             ElseIf Mid(ArraySiglaStazionProprietario(ContaSubString), 1, 2) = "7|" Then
-                ' The scan stops before the last field, so the owner is found only when the row
-                ' ends with "|". For example, "7|S|PF01|12|34|OWN|" stops at OWN, giving
+                ' The scan stops before the last field; when it finds no owner, the last non-empty
+                ' field is taken as the owner. For example, "7|S|PF01|12|34|OWN|" stops at OWN, giving
                 ' NumeroCampi 3 and the segments PF01-12 and 12-34.
+                If ArrayCoordinate(UBound(ArrayCoordinate)) = "" Then NumeroCampi = UBound(ArrayCoordinate) - 3 Else NumeroCampi = UBound(ArrayCoordinate) - 2
                 For Aggiorna = 2 To UBound(ArrayCoordinate) - 1
                     If Mid(ArrayCoordinate(Aggiorna), 1, 2) <> "PF" And Not IsNumeric(ArrayCoordinate(Aggiorna)) Then
                         NumeroCampi = Aggiorna - 2
@@ -211,14 +212,14 @@ Module DaElabPregeoADXF
                     ArraySiglaStazionProprietario = Split(.SplitLibrettoPFSchemaCombinazioni(ContaSubString), "|")
                     For Conta = 0 To UBound(ArrayCoordinateTemp) - 1
 
-                        If InStr(ArrayCoordinateTemp(Conta), ArraySiglaStazionProprietario(0)) > 0 Then
+                        If InStr(ArrayCoordinateTemp(Conta), ArraySiglaStazionProprietario(0) + ",") = 1 Then
                             ArrayCoordinate2 = Split(ArrayCoordinateTemp(Conta), ",")
                             Stringa2 = Stringa2 + "L|" + ArrayCoordinate2(0) + "," + ArrayCoordinate2(1) + "," + ArrayCoordinate2(2) + "," + ArrayCoordinate2(3)
                         End If
                     Next
                     For Conta = 0 To UBound(ArrayCoordinateTemp) - 1
 
-                        If InStr(ArrayCoordinateTemp(Conta), ArraySiglaStazionProprietario(1)) > 0 Then
+                        If InStr(ArrayCoordinateTemp(Conta), ArraySiglaStazionProprietario(1) + ",") = 1 Then
                             ArrayCoordinate2 = Split(ArrayCoordinateTemp(Conta), ",")
                             Stringa2 = Stringa2 + "|" + ArrayCoordinate2(0) + "," + ArrayCoordinate2(1) + "," + ArrayCoordinate2(2) + "," + ArrayCoordinate2(3) + ",RILIEVO_MI" + vbCrLf
                         End If
@@ -356,7 +357,7 @@ Module DaElabPregeoADXF
                         ParametriPianta = Split("L,28.5098533630371,71.305419921875,0,39.8399038314819,79.6798038482666,0,1,1,0,0,0", ",")
                         ParametriPianta(1) = ArrayCoordinate(2) 'X primo vertice
                         ParametriPianta(2) = ArrayCoordinate(1) 'Y primo vertice
-                        ParametriPianta(3) = ArrayCoordinate(3)
+                        ParametriPianta(3) = Split(ArrayCoordinate(3), "|")(0)
                         ' The second vertex swaps its axes as well: field 5 goes to slot 4 and
                         ' field 4 to slot 5.
                         ParametriPianta(4) = ArrayCoordinate(5)
@@ -382,7 +383,7 @@ Module DaElabPregeoADXF
             ' The viewer is started without waiting, while OUTDXF is waited for. Both receive the
             ' PNG next to the output.
             If Logato = 10 Then
-                System.Diagnostics.Process.Start(Application.StartupPath + "\OK_Geovisualizza.exe", System.IO.Path.ChangeExtension(JalraTro.FileRemoto, "PNG"))
+                System.Diagnostics.Process.Start(Application.StartupPath + "\OK_Geovisualizza.exe", ControlChars.Quote & System.IO.Path.ChangeExtension(JalraTro.FileRemoto, "PNG") & ControlChars.Quote)
             Else
                 Dim myProcess As Process = Process.Start(Application.StartupPath + "\OUTDXF.EXE", System.IO.Path.ChangeExtension(JalraTro.FileRemoto, "PNG"))
                 myProcess.WaitForExit()
