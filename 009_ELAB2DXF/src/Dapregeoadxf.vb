@@ -7,6 +7,7 @@ Public Class Dapregeoadxf
         ' below.
         objProcess = Process.Start(Application.StartupPath & "\iopre2.exe", "ELENCO_LIBRETTI") 'iOPre2
         objProcess.WaitForExit()
+        objProcess.Dispose()
 
         Me.Text = "Da Pregeo Elaborato a DXF - Ultimi libretti elaborati"
         ListBox3.Items.Clear()
@@ -89,7 +90,7 @@ Public Class Dapregeoadxf
             For I = 0 To ListBox1.Items.Count - 1
                 sLong = ListBox1.Items(I)
                 If UBound(voci) > 1 Then
-                    If InStr(sLong, voci(1) & "|") > 0 And InStr(sLong, voci(2) & "|") > 0 Then
+                    If CampoPresente(sLong, voci(1)) And InStr(sLong, voci(2) & "|") > 0 Then
                         ListBox1.SelectedIndex = I
                         LancioEstrazioneDaPregeo()
                         Exit For
@@ -99,6 +100,13 @@ Public Class Dapregeoadxf
         End If
         Rem *********************************************************************
     End Sub
+    Private Function CampoPresente(riga As String, valore As String) As Boolean
+        For Each campo As String In Split(riga, "|")
+            If Trim(campo) = valore Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
         ScattaUnaFoto()
     End Sub
@@ -126,6 +134,7 @@ Public Class Dapregeoadxf
 
         objProcess = Process.Start(Application.StartupPath & "\iopre2.exe", "ESPORTA_TUTTO " & FileLocale) 'iOPre2
         objProcess.WaitForExit() '*********
+        objProcess.Dispose()
         Dim EleBuf As String, objAll As Object, txt As String
         If Dir(CartellaJalraTro & "\TEMP\ESPORTA_PUNTI_ELABORATI.TXT") <> "" Then
             EleBuf = My.Computer.FileSystem.ReadAllText(CartellaJalraTro & "\TEMP\ESPORTA_PUNTI_ELABORATI.TXT")
