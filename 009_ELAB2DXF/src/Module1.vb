@@ -100,21 +100,21 @@ Module Module1
         For ContatoreUndoRedo = 0 To All2All.ListBox1.Items.Count - 1
             TestoFileUndoRedo = TestoFileUndoRedo & All2All.ListBox1.Items(ContatoreUndoRedo) & vbCrLf
         Next
-        ' ASCII encoding turns any non-ASCII character in an item into "?", so a restored list can
-        ' differ from the saved one.
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\LISTBOX1_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.ASCII)
+        ' UTF-8 encoding keeps every character of an item, so a restored list matches the saved
+        ' one.
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\LISTBOX1_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.UTF8)
 
         TestoFileUndoRedo = ""
         For ContatoreUndoRedo = 0 To All2All.ListBox2.Items.Count - 1
             TestoFileUndoRedo = TestoFileUndoRedo & All2All.ListBox2.Items(ContatoreUndoRedo) & vbCrLf
         Next
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\LISTBOX2_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\LISTBOX2_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.UTF8)
 
         TestoFileUndoRedo = All2All.Text
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\FILENAME_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\FILENAME_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.UTF8)
 
         TestoFileUndoRedo = All2All.ToolStripLabel1.Text
-        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\ESTRATTO_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\UNDOREDO\ESTRATTO_" & NumeroUnivoco & ".TXT", TestoFileUndoRedo, False, System.Text.Encoding.UTF8)
 
         IndiceNumeroUnivoco = IndiceNumeroUnivoco + 1
 
