@@ -33,6 +33,13 @@ Public Class Misurate010
         OK_MISURATE.My.MyProject.Forms.Form1.ToolStripButton1.PerformClick()
         Assert.Equal({"Distanza Massima     " & vbCrLf & Record(21, 22, 1020.5), "Distanza Minima > 10 " & vbCrLf & Record(3, 4, 12.5),
                       "Distanza Minima > 0  " & vbCrLf & Record(1, 2, 5.5)}, Elenco())
+        ' Row 3 holding the shortest distance (under 10) must not seed the minima.
+        Dim Lista = Misurate()
+        Lista(3) = Lista(0) : Lista(0) = Record(7, 8, 150, "-9999.000")
+        OK_MISURATE.My.MyProject.Forms.Form3.Lista1 = Lista
+        OK_MISURATE.My.MyProject.Forms.Form1.ToolStripButton1.PerformClick()
+        Assert.Equal({"Distanza Massima     " & vbCrLf & Record(21, 22, 1020.5), "Distanza Minima > 10 " & vbCrLf & Record(3, 4, 12.5),
+                      "Distanza Minima > 0  " & vbCrLf & Record(1, 2, 5.5)}, Elenco())
     End Sub
 
     <Fact>

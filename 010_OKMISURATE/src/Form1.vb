@@ -48,17 +48,17 @@ Public Class Form1
         Dim stringa As String
         Dim riga As Long
 
-        ' Row 3 seeds all three trackers, so it is reported unless a later row beats it.
-        Dim NumDistMinima As String = Form3.Lista1(3)
+        ' Row 3 seeds the maximum tracker, so it is reported unless a later row beats it.
+        Dim NumDistMinima As String
         stringa = Form3.Lista1(3)
         ' The distance sits in columns 33–46. For example, " 123.456" gives 123.456, and a blank
         ' or text field gives 0.
         Dim Dist As Double = Val(Trim(Mid$(stringa, 33, 14)))
         Dim DistMax = Dist
-        Dim DistMin1 = Dist
-        Dim DistMin2 = Dist
+        Dim DistMin1 = Double.MaxValue
+        Dim DistMin2 = Double.MaxValue
 
-        Dim numDistMassima As String
+        Dim numDistMassima As String = Form3.Lista1(3)
 
         ListBox1.Items.Clear()
         Dim NumDistMinima20 As String
@@ -136,7 +136,7 @@ Public Class Form1
             End If
 
         Next
-        ListBox1.Items.Add(Form3.Lista1(riga))
+        If Form3.Lista1.Count > 0 Then ListBox1.Items.Add(Form3.Lista1(riga))
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
