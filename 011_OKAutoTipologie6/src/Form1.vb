@@ -283,6 +283,7 @@ Public Class Form1
 
         ' Libera risorse
         fontSotto.Dispose()
+        path.Dispose()
 
     End Sub
     Private Sub GestoreBottoni_Invalidate(sender As Object, e As EventArgs)
@@ -413,7 +414,7 @@ Public Class Form1
         ' coincide; otherwise the step is passed over without a message.
         If TipologiaAutomatizzata = 20 Then
             'Controllo se il contorno è chiuso prima di procedere
-            If a(0) = a(UBound(a) - 1) Then
+            If UBound(a) > 0 AndAlso a(0) = a(UBound(a) - 1) Then
                 Clipboard.SetText(somma)
                 ListaGaussx.Clear()
                 ListaGaussy.Clear()
@@ -1532,6 +1533,9 @@ Public Class Form1
                     .LibrettoFoglio = FoglioDopo
                     MappaliDaStralciare = .EstrattoMappali
                     Mappali.ShowDialog()
+                    If ContinuaSiNo < 1 Then
+                        Exit Sub
+                    End If
                     MappaliDaStralciare = ParticelleAssociate
                     .LibrettoMappali = MappaliDaStralciare
                     .LibrettoEstMedia = CStr(.EstrattoEstMedia)
