@@ -138,8 +138,6 @@ Public Class Form8
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
 
-        ContinuaSiNo = 1
-
         If Not IsNumeric(TextBox1.Text) Then
             MessageBox.Show("Solo numeri!")
             Exit Sub
@@ -150,6 +148,7 @@ Public Class Form8
             Exit Sub
         End If
 
+        ContinuaSiNo = 1
         ProtocolloSelezionato = TextBox1.Text
         LibrettoSplit.LibrettoProtocollo = ProtocolloSelezionato
 
@@ -260,6 +259,11 @@ Public Class Form8
             End If
 
         Next
+        If ListBox3.Items.Count = 0 Then
+            ProtocolloNumero = 1
+            TextBox1.Text = Trim(Format(ProtocolloNumero, "#############0"))
+            Exit Sub
+        End If
         ProtocolloNumero = Val(TextBox1.Text)
         '-----------------------------------------------------------------------
         Protocollo = ""
