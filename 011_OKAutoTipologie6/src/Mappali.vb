@@ -503,8 +503,10 @@ Public Class Mappali
                         For gg As Long = 0 To UBound(x) - 1
                             If InStr(x(gg), cont) Then
                                 Qualita = Mid(x(gg), 22, 3)
-                                CheckBox2.Visible = False
-                                CheckBox2.Checked = False
+                                If TipologiaAutomatizzata <> 20 Then
+                                    CheckBox2.Visible = False
+                                    CheckBox2.Checked = False
+                                End If
                                 Exit For
                             End If
                         Next
@@ -651,7 +653,7 @@ Public Class Mappali
     ''' used elsewhere.
     ''' </summary>
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-        System.Diagnostics.Process.Start("RenlaTia.exe", System.IO.Path.ChangeExtension(Label1.Text, "EMP"))
+        System.Diagnostics.Process.Start("RenlaTia.exe", ControlChars.Quote & System.IO.Path.ChangeExtension(Label1.Text, "EMP") & ControlChars.Quote)
     End Sub
 
     Private Sub ListBox2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox2.SelectedIndexChanged
@@ -831,7 +833,7 @@ Public Class Mappali
                         Exit For
                     End If
                 Next
-                If parSecoQualita = "282" Then parSecoProprieta = "  "
+                If parSecoQualita > "129" Then parSecoProprieta = "  "
                 ListBox4.Items.Add("6|O|" & Mid(parSecondaria & "     ", 1, 5) & _
                              "|000|  |     |" & Format(parSecoMq, "000000000") & "|SN|  |     |" & parSecoQualita & "|" & parSecoProprieta & "|                 |")
                 ListBox4.Items.Add("6|S|" & Mid(parSecondaria & "     ", 1, 5) & "|000|  |     |000000000|  |A |" & Mid(parPrimaria & "     ", 1, 5) & "|000|  |                 |")
@@ -888,7 +890,7 @@ Public Class Mappali
                         Exit For
                     End If
                 Next
-                If parSecoQualita = "282" Then parSecoProprieta = "  "
+                If Val(parSecoQualita) > 129 Then parSecoProprieta = "  "
                 ListBox4.Items.Add("6|O|" & Mid(parSecondaria & "     ", 1, 5) & _
                              "|000|  |     |" & Format(parSecoMq, "000000000") & "|" & parSecoCtrlCambio & "|  |     |" & parSecoQualita & "|" & parSecoProprieta & "|                 |")
                 ListBox4.Items.Add("6|S|" & Mid(parSecondaria & "     ", 1, 5) & "|000|  |     |000000000|  |A |" & Mid(parPrimaria & "     ", 1, 5) & "|000|  |                 |")
@@ -974,9 +976,9 @@ Public Class Mappali
         CSV = Split(FusioneDestra, "|")
         Dim parPrimaria As String = CSV(2)
         Dim parPrimariaMq As Long = Val(CSV(5))
-        ' The primary line needs at least eleven fields, because index 10 is read before the value
+        ' The primary line needs at least ten fields, because index 9 is read before the value
         ' is replaced by "SN".
-        Dim parSecoCtrlCambio As String = CSV(10)
+        Dim parSecoCtrlCambio As String = CSV(9)
         Dim parSecoProprieta As String = CSV(3)
         Dim parSecoCategoria As String = CSV(4)
         Dim parSecoQualita As String
@@ -1068,7 +1070,7 @@ Public Class Mappali
                 SplitEstrattoSette()
                 My.Computer.FileSystem.WriteAllText(CartellaJalraTro & "\temp\Temp.EMP", LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
                 FileCopy(Label1.Text, CartellaJalraTro & "\temp\Temp.PNG")
-                System.Diagnostics.Process.Start(Application.StartupPath & "\OK_Geovisualizza.exe", CartellaJalraTro & "\temp\Temp.PNG")
+                System.Diagnostics.Process.Start(Application.StartupPath & "\OK_Geovisualizza.exe", ControlChars.Quote & CartellaJalraTro & "\temp\Temp.PNG" & ControlChars.Quote)
         End Select
     End Sub
 
@@ -1081,7 +1083,7 @@ Public Class Mappali
     End Sub
 
     Private Sub Label7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label7.Click
-        System.Diagnostics.Process.Start("OK_Geovisualizza.exe", Label1.Text)
+        System.Diagnostics.Process.Start("OK_Geovisualizza.exe", ControlChars.Quote & Label1.Text & ControlChars.Quote)
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
