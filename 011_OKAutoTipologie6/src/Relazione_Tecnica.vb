@@ -175,6 +175,12 @@ Public Class Relazione_Tecnica
         A = Replace(A, "ì", "i'")
         A = Replace(A, "è", "e'")
         A = Replace(A, "é", "e'")
+        A = Replace(A, "À", "A'")
+        A = Replace(A, "Ò", "O'")
+        A = Replace(A, "Ù", "U'")
+        A = Replace(A, "Ì", "I'")
+        A = Replace(A, "È", "E'")
+        A = Replace(A, "É", "E'")
 
         ' Every "." ends an output line, including a point inside a number, so "2.5" is split in
         ' two. Only segments before the last "." are trimmed, closed with "." and wrapped.
@@ -190,9 +196,9 @@ Public Class Relazione_Tecnica
             P = Split(PR(I), " ")
             For IP = 0 To UBound(P)
                 ' Wraps greedily on spaces. A word is moved to a new line once the current line
-                ' plus that word would exceed 70 characters. A single word longer than 70 still
+                ' plus that word would exceed 69 characters. A single word longer than 69 still
                 ' gets its own line and is later cut to 69.
-                If Len(LR + P(IP)) <= 70 Then
+                If Len(LR + P(IP)) <= 69 Then
                     LR = LR + P(IP) + " "
                 Else
                     AL = AL + LR + vbCrLf
@@ -279,7 +285,7 @@ Public Class Relazione_Tecnica
         Dim Editor As String
         Dim Scriptp As Process
 
-        A = TextBox1.Text
+        A = TextBox2.Text
         ' Prefixes, borders and repeated spaces are removed so Notepad shows flowing text. The
         ' result goes back into TextBox2 to be rewrapped.
         A = Replace(A, "6| ", "")
@@ -289,14 +295,15 @@ Public Class Relazione_Tecnica
             A = Replace(A, "  ", " ")
         End While
 
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica.txt", A, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica_Notepad.txt", A, False, System.Text.Encoding.ASCII)
         Editor = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
-        Scriptp = Process.Start(Editor + "\NOTEPAD.EXE", CartellaJalraTro + "\temp\" + "Relazione_Tecnica.txt")
+        Scriptp = Process.Start(Editor + "\NOTEPAD.EXE", CartellaJalraTro + "\temp\" + "Relazione_Tecnica_Notepad.txt")
         ' Blocks the form until Notepad closes, then rereads the same file.
         Scriptp.WaitForExit()
+        Scriptp.Dispose()
 
-        Testo1 = My.Computer.FileSystem.ReadAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica.txt")
+        Testo1 = My.Computer.FileSystem.ReadAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica_Notepad.txt")
         TextBox2.Text = Testo1
         Omogeneizzarelaz()
     End Sub
@@ -355,13 +362,14 @@ Public Class Relazione_Tecnica
 
         A = TextBox1.Text
 
-        My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica.txt", A, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica_Notepad.txt", A, False, System.Text.Encoding.ASCII)
         Editor = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
-        Scriptp = Process.Start(Editor + "\NOTEPAD.EXE", CartellaJalraTro + "\temp\" + "Relazione_Tecnica.txt")
+        Scriptp = Process.Start(Editor + "\NOTEPAD.EXE", CartellaJalraTro + "\temp\" + "Relazione_Tecnica_Notepad.txt")
         Scriptp.WaitForExit()
+        Scriptp.Dispose()
 
-        Testo1 = My.Computer.FileSystem.ReadAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica.txt")
+        Testo1 = My.Computer.FileSystem.ReadAllText(CartellaJalraTro + "\temp\" + "Relazione_Tecnica_Notepad.txt")
         ' The edited preview goes into TextBox1 as is, without reformatting. Any change to
         ' TextBox2 or the check boxes later overwrites it.
         TextBox1.Text = Testo1
@@ -379,7 +387,7 @@ Public Class Relazione_Tecnica
 
         ' The saved file is header, preview and footer. Load and Ricarica expect exactly this
         ' shape when they skip the first and last lines.
-        Testo1 = Label1.Text + vbCrLf + TextBox1.Text + Label2.Text + vbCrLf
+        Testo1 = Label1.Text + vbCrLf + TextBox1.Text + If(TextBox1.Text = "" Or TextBox1.Text.EndsWith(vbCrLf), "", vbCrLf) + Label2.Text + vbCrLf
 
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\temp\" + "relazione_tecnica.txt", Testo1, False, System.Text.Encoding.ASCII)
 
@@ -428,7 +436,7 @@ Public Class Relazione_Tecnica
 
     Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
         Dim Testo1 As String
-        Testo1 = Label1.Text + vbCrLf + TextBox1.Text + Label2.Text + vbCrLf
+        Testo1 = Label1.Text + vbCrLf + TextBox1.Text + If(TextBox1.Text = "" Or TextBox1.Text.EndsWith(vbCrLf), "", vbCrLf) + Label2.Text + vbCrLf
         My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\temp\" + "relazione_tecnica.txt", Testo1, False, System.Text.Encoding.ASCII)
 
     End Sub
@@ -443,9 +451,15 @@ Public Class Relazione_Tecnica
         Dim Testo1 As String
         Testo1 = ""
 
-        ' Unlike Load, technician lines are not filtered here. They come back as ordinary text in
-        ' TextBox2.
+        ' As in Load, technician lines are dropped here because Omogeneizzarelaz rebuilds them from
+        ' the check boxes.
         For RigaI = 1 To UBound(LibrettoSplit) - 2
+            If InStr(LibrettoSplit(RigaI), "Dati Tecnico") > 0 Then LibrettoSplit(RigaI) = ""
+            If InStr(LibrettoSplit(RigaI), "Codice Fiscale Tecnico =") > 0 Then LibrettoSplit(RigaI) = ""
+            If InStr(LibrettoSplit(RigaI), "Telefono =") > 0 Then LibrettoSplit(RigaI) = ""
+            If InStr(LibrettoSplit(RigaI), "E-Mail =") > 0 Then LibrettoSplit(RigaI) = ""
+            If InStr(LibrettoSplit(RigaI), "Nome Estratto =") > 0 Then LibrettoSplit(RigaI) = ""
+            If InStr(LibrettoSplit(RigaI), "Numero Iscrizione =") > 0 Then LibrettoSplit(RigaI) = ""
             Testo1 = Testo1 & LibrettoSplit(RigaI) & vbCrLf
         Next RigaI
 
