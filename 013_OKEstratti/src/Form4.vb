@@ -57,7 +57,7 @@ Public Class Form4
         ' Val of a non-numeric field gives 0, shown as "00000000".
         TextBox5.Text = Format(Val(Result(1)), "00000000") ' Data
         ' Skips the two-letter province prefix that ComponiNome puts before the code in field 2.
-        TextBox6.Text = Mid(Result(2), 3, 7) ' Codice Immagine
+        TextBox6.Text = Mid(Split(Result(2), "/")(0), 3, 7) ' Codice Immagine
     End Sub
     Sub ComponiNome()
         Dim NuovoNome, Data, PosizioneMosaicatura, FoglioDopo As String
@@ -223,6 +223,7 @@ Public Class Form4
             MsgBox("Selezionare un Foglio!") : Exit Sub
         Else
             TextBox4.Text = ListBox1.Items(ListBox1.SelectedIndex)
+            Call ComponiNome()
         End If
     End Sub
     Private Sub ListBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox4.SelectedIndexChanged
@@ -246,8 +247,10 @@ Public Class Form4
         NuovaRiga = Label9.Text
         ' Only the header line changes; all other lines are written back as loaded.
         ListBox5.Items(0) = NuovaRiga
-        ' Replace is case-sensitive, so only an uppercase ".PNG" becomes ".EMP".
-        FileDaCreareEMP = Form9.Label1.Text & "\" & Replace(Label1.Text, ".PNG", ".EMP")
+        ' The sidecar is found as in Load, by replacing the last extension with "EMP".
+        Dim PartiNome() As String = Split(Form9.Label1.Text & "\" & Label1.Text, ".")
+        PartiNome(UBound(PartiNome)) = "EMP"
+        FileDaCreareEMP = Join(PartiNome, ".")
         For J = 0 To ListBox5.Items.Count - 1
             DatiBR = DatiBR & ListBox5.Items(J) & vbCrLf
         Next
@@ -260,7 +263,7 @@ Public Class Form4
         ' The EMP is renamed before the PNG, so if the second rename fails the pair is left under
         ' different names; Rename also fails if the target name already exists.
         Rename(FileOld, FileNew)
-        FileOld = Replace(FileDaCreareEMP, ".EMP", ".PNG") : FileNew = Form9.Label1.Text & "\" & Label8.Text & ".PNG"
+        FileOld = Form9.Label1.Text & "\" & Label1.Text : FileNew = Form9.Label1.Text & "\" & Label8.Text & ".PNG"
         Rename(FileOld, FileNew)
         Me.Dispose()
         Form9.AggiornaListon()
