@@ -126,6 +126,9 @@ Public Class Estratti013
     <Fact>
     Sub EliminaGeometriaLasciaTestataEUltimaRigaNellaCopia()
         Dim Cartella = Estratti()
+        ' A copy of the first extract under a name of the user's: its own copy does not sort right after it.
+        File.Copy(Path.Combine(Cartella, Primo & ".EMP"), Path.Combine(Cartella, "NUOVO.EMP"))
+        File.Copy(Path.Combine(Cartella, Primo & ".PNG"), Path.Combine(Cartella, "NUOVO.PNG"))
         Dim F = Form9Su(Cartella, 0)
         F.EliminaGeometriaToolStripMenuItem.PerformClick()
         Dim Copia = Righe(Cartella, "RM_H5010_00310_20211123_0112940")

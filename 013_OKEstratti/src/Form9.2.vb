@@ -10,12 +10,13 @@ Partial Public Class Form9
     Private Sub ModificaEMPToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModificaEMPToolStripMenuItem.Click
         ' The command does nothing unless ListBox2 is shown.
         If ListBox2.Visible = False Then Exit Sub
+        If ListBox1.SelectedIndex < 0 Then MsgBox("Seleziona un Estratto!") : Exit Sub
         Dim LineaScelta As String
         LineaScelta = ListBox1.Items(ListBox1.SelectedIndex)
         Dim StrFields
         Dim filename As String
         StrFields = Split(LineaScelta, ".")
-        filename = Label1.Text & "\" & StrFields(0) & ".EMP"
+        filename = Label1.Text & "\" & System.IO.Path.ChangeExtension(LineaScelta, "EMP")
 
         Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
@@ -117,10 +118,9 @@ Partial Public Class Form9
         Newfile = Replace(Newfile, ".EMP", ".PNG")
         FileCopy(Label1.Text & "\" & Newfile, Label1.Text & "\" & NomeFile & ".PNG")
         AggiornaListon()
-        ' NomePregeo holds the index as a string; adding 1 converts it back to a number. The entry
-        ' after the original must be the new copy, because the next steps strip it.
-        ListBox1.SelectedIndex = NomePregeo + 1
-        Newfile = ListBox1.Items(ListBox1.SelectedIndex)
+        ' The new copy is selected by its name, and its file is the one the next steps strip.
+        ListBox1.SelectedIndex = ListBox1.FindString(NomeFile & ".")
+        Newfile = NomeFile & ".EMP"
         Riga = Split(Newfile, ".")
         Riga(UBound(Riga)) = "EMP"
         Newfile = Join(Riga, ".")
@@ -187,7 +187,7 @@ Partial Public Class Form9
         Newfile = Replace(Newfile, ".EMP", ".PNG")
         FileCopy(Label1.Text & "\" & Newfile, Label1.Text & "\" & NomeFile & ".PNG")
         AggiornaListon()
-        ListBox1.SelectedIndex = NomePregeo + 1
+        ListBox1.SelectedIndex = ListBox1.FindString(NomeFile & ".")
     End Sub
 
     Private Sub PregeoEstrattiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PregeoEstrattiToolStripMenuItem.Click
