@@ -226,7 +226,7 @@ Partial Public Class Form9
 
         AggiornaListon()
         ' Reselects the same position after the list is refreshed.
-        ListBox1.SelectedIndex = selitem
+        ListBox1.SelectedIndex = Math.Min(selitem, ListBox1.Items.Count - 1)
 
     End Sub
 
@@ -270,18 +270,22 @@ Partial Public Class Form9
 
 
                 Case Is = "ZIP"
-                    ' ExtractToDirectory throws if a file to extract already exists, and Dir below
-                    ' must see only this zip's files, so earlier contents are removed first.
+                    ' ExtractToDirectory throws if a file to extract already exists, so earlier
+                    ' contents are removed first.
                     If Dir(CartellaJalraTro & "\temp\*.EMP") <> "" Then Kill(CartellaJalraTro & "\temp\*.EMP")
                     If Dir(CartellaJalraTro & "\temp\*.PNG") <> "" Then Kill(CartellaJalraTro & "\temp\*.PNG")
                     If Dir(CartellaJalraTro & "\temp\*.PDF") <> "" Then Kill(CartellaJalraTro & "\temp\*.PDF")
-                    ZipFile.ExtractToDirectory(sPathscActor, CartellaJalraTro & "\temp\")
-                    ' Only the first EMP and first PNG that Dir finds are imported.
-                    sNomeP1 = Dir(CartellaJalraTro & "\temp\*.EMP")
-                    FileCopy(CartellaJalraTro & "\temp\" & sNomeP1, Label1.Text & "\" & sNomeP1)
-                    sNomeP1 = Dir(CartellaJalraTro & "\temp\*.PNG")
-                    FileCopy(CartellaJalraTro & "\temp\" & sNomeP1, Label1.Text & "\" & sNomeP1)
-                    EstrattoSelezione = sNomeP1
+                    Dim sZipTemp As String = CartellaJalraTro & "\temp\IMPORTAZIP"
+                    If Directory.Exists(sZipTemp) Then Directory.Delete(sZipTemp, True)
+                    ZipFile.ExtractToDirectory(sPathscActor, sZipTemp)
+                    ' Only the first EMP and first PNG found, in any subfolder, are imported.
+                    sPathscIN = Directory.GetFiles(sZipTemp, "*.EMP", System.IO.SearchOption.AllDirectories)(0)
+                    sNomeP1 = Path.GetFileName(sPathscIN)
+                    FileCopy(sPathscIN, Label1.Text & "\" & sNomeP1)
+                    sPathscIN = Directory.GetFiles(sZipTemp, "*.PNG", System.IO.SearchOption.AllDirectories)(0)
+                    sNomeP1 = Path.GetFileName(sPathscIN)
+                    FileCopy(sPathscIN, Label1.Text & "\" & sNomeP1)
+                    EstrattoSelezione = UCase(sNomeP1)
 
             End Select
 
