@@ -107,11 +107,11 @@ Public Class AttiApprovazione
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         S22 = CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" & UCase(ListBox1.Items(ListBox1.SelectedIndex))
         If Dir(Path.ChangeExtension(S22, "TXT")) = "" Then
-            If MsgBox("Il file " + vbCrLf + vbCrLf + Path.ChangeExtension(S22, "TXT") + vbCrLf + "Non è stato trovato!" + vbCrLf + "Vuoi generarlo dal corrispondente PDF?", vbCritical + vbYesNo + vbQuestion, "Generazione file TXT") = vbYes Then
+            If MsgBox("Il file " + vbCrLf + vbCrLf + Path.ChangeExtension(S22, "TXT") + vbCrLf + "Non è stato trovato!" + vbCrLf + "Vuoi generarlo dal corrispondente PDF?", vbYesNo + vbQuestion, "Generazione file TXT") = vbYes Then
                 S22 = Path.ChangeExtension(S22, ".PDF")
-                ' The handler blocks until the PDF viewer exits.
+                ' When a new viewer process is started, the handler blocks until it exits.
                 Dim pdf = Process.Start(S22)
-                pdf.WaitForExit()
+                If pdf IsNot Nothing Then pdf.WaitForExit()
 
                 ' Reloading the list clears the selection and re-enters this handler, which
                 ' empties ListBox2 and exits; this call then goes on with the path kept in S22.
@@ -315,8 +315,8 @@ Public Class AttiApprovazione
         S22 = CartellaJalraTro + "\ARCHIVI\ApprovazioniTXT\" & UCase(ListBox1.Items(ListBox1.SelectedIndex))
         S22 = Path.ChangeExtension(S22, ".PDF")
         Dim pdf = Process.Start(S22)
-        ' Blocks until the viewer exits, so the reload shows files changed meanwhile.
-        pdf.WaitForExit()
+        ' When a new viewer process is started, blocks until it exits, so the reload shows files changed meanwhile.
+        If pdf IsNot Nothing Then pdf.WaitForExit()
 
         CaricaAtti()
     End Sub
@@ -349,8 +349,8 @@ Public Class AttiApprovazione
             ' FileCopy overwrites a same-named file already in the archive.
             FileCopy(openFileDialog1.FileName, copiadir)
             Dim pdf = Diagnostics.Process.Start(copiadir)
-            ' The list is reloaded only after the viewer is closed.
-            pdf.WaitForExit()
+            ' When a new viewer process is started, the list is reloaded only after it is closed.
+            If pdf IsNot Nothing Then pdf.WaitForExit()
         End If
         ' The reload also runs when the dialog is cancelled.
         CaricaAtti()
