@@ -117,7 +117,10 @@ Public Class NorleTec014
         Dim D As New NorleTec.Ditte
         D.Show()
         D.FolderBrowserDialog1.SelectedPath = Cartella & "\EST"
+        ' A cancelled folder choice imports nothing.
         ChiudendoDialoghi(Sub() D.ToolStripButton2.PerformClick(), DialogResult.Cancel)
+        Assert.Empty(D.ListBox1.Items)
+        ChiudendoDialoghi(Sub() D.ToolStripButton2.PerformClick())
         Assert.Equal({"DITTE-H501-0012.txt"}, D.ListBox1.Items.Cast(Of String).ToArray)
         D.ListBox1.SelectedIndex = 0
         D.ListBox2.SelectedIndex = 0

@@ -38,6 +38,7 @@ Public Class Ditte
 
     Public Sub RicaricaDitte()
         ListBox2.Items.Clear()
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
 
         Me.Text = "Archivio Ditte : " & ListBox1.Items(ListBox1.SelectedIndex)
 
@@ -89,7 +90,7 @@ Public Class Ditte
 
     Public Sub CaricaDitteDaEstratti()
         FolderBrowserDialog1.Description = "Seleziona la cartella EStratti"
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim CartellaEstrazioni = FolderBrowserDialog1.SelectedPath
         If Trim(CartellaEstrazioni) = "" Then Exit Sub
@@ -112,7 +113,7 @@ Public Class Ditte
 
             NuovaDitta = ""
             Spezza = Split(TestoDitta, vbNewLine)
-            Ln = Split(Spezza(0) & "|||", "|")
+            Ln = Split(Spezza(0) & "||||", "|")
 
             If InStr(Spezza(0), "AUTOALLESTITO") > 0 Then GoTo Prossimo
             If Dir$(CartellaDitte & "DITTE-" & Ln(3) & "-" & Ln(4) & ".txt") <> "" Then NuovaDitta = My.Computer.FileSystem.ReadAllText(CartellaDitte & "DITTE-" & Ln(3) & "-" & Ln(4) & ".txt")
@@ -143,9 +144,10 @@ Prossimo:
     End Sub
 
     Private Sub ToolStripButton9_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
-        For k As Long = 0 To ListBox1.Items.Count - 1
-            Dim NomeFile As String = CartellaDitte & ListBox1.Items(k)
-            If FileLen(NomeFile) < 10 Then Kill(NomeFile)
+        For Each NomeFile As String In My.Computer.FileSystem.GetFiles(CartellaDitte)
+            If InStr(UCase(NomeFile), ".TXT") > 0 And InStr(NomeFile, "DITTE-") > 0 Then
+                If FileLen(NomeFile) < 10 Then Kill(NomeFile)
+            End If
         Next
         Call SoloDitte()
         MsgBox("Fatto!")
