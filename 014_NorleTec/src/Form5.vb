@@ -259,6 +259,7 @@ Public Class Form5
         If Not String.IsNullOrEmpty(mainText) Then TextRenderer.DrawText(g, mainText, mainFont, rectMain, btn.ForeColor, flagsLeft)
         If Not String.IsNullOrEmpty(secondaryText) Then TextRenderer.DrawText(g, secondaryText, subFont, rectSub, btn.ForeColor, flagsLeft)
         subFont.Dispose()
+        percorso.Dispose()
     End Sub
 
     Private Sub GestoreBottoni_Invalidate(sender As Object, e As EventArgs)
