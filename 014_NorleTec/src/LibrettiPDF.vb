@@ -334,12 +334,13 @@ Public Class LibrettiPDF
                     PDF_TempLibretto = My.Computer.FileSystem.ReadAllText(FileDat)
                 End If
                 If PDF_TempLibretto <> "" Then
-                    ' Only text containing "0|" is renamed and copied back. Any other file stays
-                    ' only in TEMP.
+                    ' Only text containing "0|" is renamed and copied back. Any other file is
+                    ' copied back under its own name.
                     If InStr(PDF_TempLibretto, "0|") > 0 Then
                         Dim Righe As Object = Split(PDF_TempLibretto, vbCrLf)
                         FileRemoto = FileDat
                         Dim f As Object = Split(Righe(0), "|")
+                        If UBound(f) < 4 Then RicopiaOriginale(FileDat) : Continue For
                         ProvinciaDaComune(Mid(f(3), 1, 4), NomeComune)
                         Dim FileLocaleRCGF As String
                         If Len(f(1)) = 6 Then
@@ -352,17 +353,25 @@ Public Class LibrettiPDF
                             FileLocaleRCGF = Mid(f(1), 5, 4) & Mid(f(1), 3, 2) & Mid(f(1), 1, 2) & "_" & f(2)
                         End If
                         FileLocale = TempProvincia & "_" & Mid(f(3) & "_", 1, 5) & f(4) & "_" & FileLocaleRCGF
-                        ' Names longer than 50 characters are reported and skipped, and that file
-                        ' also stays only in TEMP.
-                        If Len(FileLocale) > 50 Then MsgBox(FileDat & vbCrLf & FileLocale) : Continue For
+                        ' Names longer than 50 characters are reported, and that file is copied
+                        ' back under its own name.
+                        If Len(FileLocale) > 50 Then MsgBox(FileDat & vbCrLf & FileLocale) : RicopiaOriginale(FileDat) : Continue For
                         ' Specifica il percorso completo per il file di destinazione
                         ' Copia il file nella cartella di destinazione
                         FileCopy(FileDat, CartellaJalraTro & "\archivi\librettipdf\" & FileLocale & Path.GetExtension(FileDat))
+                    Else
+                        RicopiaOriginale(FileDat)
                     End If
+                Else
+                    RicopiaOriginale(FileDat)
                 End If
             Next
             AggiornaListaLibretti()
         End If
+    End Sub
+
+    Private Sub RicopiaOriginale(FileDat As String)
+        FileCopy(FileDat, CartellaJalraTro & "\archivi\librettipdf\" & Path.GetFileName(FileDat))
     End Sub
 
 End Class
