@@ -20,7 +20,7 @@ Public Class Modulistica
         Dim i As Long, a As Object, bb As Object, cc As Object
 
 
-        If Trim(ListBox1.Items(i)) = "" Then Exit Sub
+        If ListBox1.SelectedIndex < 0 OrElse Trim(ListBox1.Items(ListBox1.SelectedIndex)) = "" Then Exit Sub
         ListBox2.Items.Clear()
         ListBox4.Items.Clear()
         ListBox5.Items.Clear()
@@ -81,7 +81,7 @@ Public Class Modulistica
         For Each foundFile As String In My.Computer.FileSystem.GetFiles("c:\fiducial\modulistica\")
 
             If UCase(System.IO.Path.GetExtension(UCase(foundFile))) = ".PDF" Then
-                puntatore = (Strings.Right(nome & UCase(System.IO.Path.GetFileName(foundFile)), 50))
+                puntatore = (Strings.Right(nome & UCase(System.IO.Path.GetFileName(foundFile)), Math.Max(50, Len(System.IO.Path.GetFileName(foundFile)))))
                 ListBox3.Items.Add(puntatore)
             End If
         Next
@@ -444,6 +444,7 @@ Public Class Modulistica
             Dim NomeProvincia As String
 
             For Each foundFile As String In System.IO.Directory.GetFiles(cartella1, "*.pdf")
+              Try
                 'SFORBICIA LA PROPOSTA AGGIORNATA
 
                 PDF_Modulistica = My.Computer.FileSystem.ReadAllText(foundFile)
@@ -470,7 +471,12 @@ Public Class Modulistica
                     FileLocale = TempProvincia & "_" & Mid(ff(3) & "_", 1, 5) & ff(4) & "_" & Eredita & ".PDF"
 
                     FileCopy(FileRemoto, CARTELLA & "\" & FileLocale)
+                Else
+                    FileCopy(foundFile, CARTELLA & "\" & Path.GetFileName(foundFile))
                 End If
+              Catch ex As Exception
+                FileCopy(foundFile, CARTELLA & "\" & Path.GetFileName(foundFile))
+              End Try
             Next
         End If
 
