@@ -22,7 +22,7 @@ Public Class Particelle
     Sub CaricaParticelleDaEstratti()
 
         FolderBrowserDialog1.Description = "Seleziona la cartella EStratti"
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim cartellaEstratti As String = FolderBrowserDialog1.SelectedPath
         If Trim(cartellaEstratti) = "" Then Exit Sub
@@ -396,6 +396,7 @@ Public Class Particelle
     Private Sub Particelle_HelpButtonClicked(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
 
         Process.Start("https://www.manuali-geo.example/guida/16_NorleTec_Particelle.pdf")
+        e.Cancel = True
 
 
     End Sub
