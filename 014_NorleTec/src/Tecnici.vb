@@ -34,10 +34,10 @@ Public Class Tecnici
         If Dir(CartellaJalraTroRISORSE & "\TECNICI.TXT") <> "" Then TESTOMERBAN = My.Computer.FileSystem.ReadAllText(CartellaJalraTroRISORSE & "\TECNICI.TXT")
         TESTOMERBAN = UCase(TESTOMERBAN)
         Elenco = Split(TESTOMERBAN, vbCrLf)
-        ' The piece after the final vbCrLf is skipped. SalvaElenco ends every line with vbCrLf, so
-        ' that piece is empty.
-        For Sorgnt = 0 To UBound(Elenco) - 1
-            ListBox2.Items.Add(Elenco(Sorgnt))
+        ' The piece after the final vbCrLf is skipped when empty, as it is after SalvaElenco, which
+        ' ends every line with vbCrLf.
+        For Sorgnt = 0 To UBound(Elenco)
+            If Sorgnt < UBound(Elenco) Or Elenco(Sorgnt) <> "" Then ListBox2.Items.Add(Elenco(Sorgnt))
         Next
         ' ListBox2 is Sorted, so identical lines sit next to each other. Walking backwards keeps
         ' RemoveAt from shifting indexes not yet visited. Text is already uppercased, so
@@ -80,9 +80,9 @@ Public Class Tecnici
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 FileText = .FileName
                 AVV = Process.Start(FileText)
-                ' Waits until the PDF viewer closes, so the technician text copied there is on the
-                ' clipboard when read below.
-                AVV.WaitForExit()
+                ' Waits until the PDF viewer closes, when a new one is started, so the technician
+                ' text copied there is on the clipboard when read below.
+                If AVV IsNot Nothing Then AVV.WaitForExit()
                 MsgBox(Clipboard.GetText)
             Else
                 Exit Sub
@@ -220,7 +220,7 @@ Public Class Tecnici
             Exit Sub
         End If
         ' Extra pipes guarantee a(3) and a(4) exist.
-        a = Split(ListBox2.Items(ListBox2.SelectedIndex) & "||", "|")
+        a = Split(ListBox2.Items(ListBox2.SelectedIndex) & "||||", "|")
         With Form1
             .Intestazione = "Modifica Codice Fiscale"
             .Messaggio = "Codice Fiscale"
@@ -248,12 +248,11 @@ Public Class Tecnici
         If Trim(Risposta) = "" Then Risposta = "-"
         a(4) = Risposta
         Dim b As String
-        ' Padding leaves empty trailing fields, which Join turns into a run of pipes. Two passes
-        ' collapse it: "RM|||" becomes "RM||", then "RM|". Any empty field inside the line
-        ' collapses the same way.
+        ' Padding leaves empty trailing fields, which Join turns into a run of pipes. The trailing
+        ' run is trimmed and one pipe added back: "RM|||" becomes "RM|". Empty fields inside the
+        ' line are kept.
         b = Join(a, "|")
-        b = Replace(b, "||", "|")
-        b = Replace(b, "||", "|")
+        b = b.TrimEnd("|"c) & "|"
 
         ListBox2.Items(ListBox2.SelectedIndex) = b
         SalvaElenco()
