@@ -63,10 +63,10 @@ Public Class VisurePDF
         ListBox1.Items.Clear()
         ListBox1.Items.AddRange(Tmp2)
 
-        Stringa2 = ""
+        Stringa2 = TextBox1.Text
 
 
-        If InStr(Stringa2, "DIRITTI E ONERI REALI") > 9 And InStr(Stringa2, "DATI DERIVANTI DA") > 0 Then
+        If InStr(Stringa2, "DIRITTI E ONERI REALI" & vbCrLf) > 9 And InStr(Stringa2, "DATI DERIVANTI DA") > 0 Then
             Tmp2 = Split(Stringa2, "DIRITTI E ONERI REALI" & vbCrLf)
             Stringa2 = Tmp2(1)
             Tmp2 = Split(Stringa2, "DATI DERIVANTI DA" & vbCrLf)
@@ -132,12 +132,13 @@ Public Class VisurePDF
             ' Keeps only the text between the first "DIRITTI E ONERI REALI" heading and "DATI
             ' DERIVANTI DA".
             Tmp3 = Split(Tmp1, "DIRITTI E ONERI REALI" & vbCrLf)
+            If UBound(Tmp3) < 1 Then Exit Sub
             Stringa2 = Tmp3(1)
             Tmp3 = Split(Stringa2, "DATI DERIVANTI DA")
             Stringa2 = Tmp3(0)
             Tmp3 = Split(Stringa2, vbCrLf)
 
-            For Voce1 = 0 To UBound(Tmp3) - 1 Step 3
+            For Voce1 = 0 To UBound(Tmp3) - 2 Step 3
                 ListBox3.Items.Add(Tmp3(Voce1) & " " & Tmp3(Voce1 + 1) & " " & Tmp3(Voce1 + 2))
             Next
 
@@ -159,12 +160,13 @@ Public Class VisurePDF
             Next
             Tmp1 = TextBox1.Text
             Tmp3 = Split(Tmp1, "DIRITTI E ONERI REALI" & vbCrLf)
+            If UBound(Tmp3) < 1 Then Exit Sub
             Stringa2 = Tmp3(1)
             Tmp3 = Split(Stringa2, "DATI DERIVANTI DA")
             Stringa2 = Tmp3(0)
             Tmp3 = Split(Stringa2, vbCrLf)
 
-            For Voce1 = 0 To UBound(Tmp3) - 1 Step 3
+            For Voce1 = 0 To UBound(Tmp3) - 2 Step 3
                 ListBox3.Items.Add(Tmp3(Voce1) & " " & Tmp3(Voce1 + 1) & " " & Tmp3(Voce1 + 2))
             Next
 
