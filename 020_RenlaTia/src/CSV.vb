@@ -55,8 +55,9 @@ Public Class CSV
         Next
         GoTo LIBRETTO
 DAVVEROCSV:
-        For i = 0 To UBound(Dati) - 1
-            ListBox1.Items.Add(Dati(i))
+        Dati = Split(Replace(frasi, vbCrLf, vbLf), vbLf)
+        For i = 0 To UBound(Dati)
+            If i < UBound(Dati) Or Dati(i) <> "" Then ListBox1.Items.Add(Dati(i))
         Next
 LIBRETTO:
         ' The companion survey book has the same name with a .DAT extension. For a .DAT source it
@@ -82,6 +83,7 @@ LIBRETTO:
             .Proposta = ""
             ' The marker is tested before splitting so that Dati(1) exists. Proposta gets the text
             ' after the updated-extract marker and NomeP2 the text before it.
+            NomeP2 = .Libretto
             If InStr(.Libretto, "6|ESTRATTO DI MAPPA AGGIORNATO|") > 0 Then
                 Dati = Split(.Libretto, "6|ESTRATTO DI MAPPA AGGIORNATO|")
                 .Proposta = Dati(1)
@@ -353,6 +355,7 @@ LIBRETTO:
             frase = ListBox1.Items.Item(i)
             '---
             Dati = Split(frase, ",")
+            If UBound(Dati) < 2 Then Continue For
 
             Dim c As String
             c = Dati(1)
@@ -371,11 +374,11 @@ LIBRETTO:
         ' The reload reads the path in the title and skips the type 8 filter used when a .DAT file
         ' is first loaded.
         frase = My.Computer.FileSystem.ReadAllText(Me.Text)
-        Dati = Split(frase, vbCrLf)
+        Dati = Split(Replace(frase, vbCrLf, vbLf), vbLf)
         ListBox1.Items.Clear()
 
-        For i = 0 To UBound(Dati) - 1
-            ListBox1.Items.Add(Dati(i))
+        For i = 0 To UBound(Dati)
+            If i < UBound(Dati) Or Dati(i) <> "" Then ListBox1.Items.Add(Dati(i))
         Next
     End Sub
 
