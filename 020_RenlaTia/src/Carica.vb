@@ -331,7 +331,11 @@ Module Carica
                         ' that path.
                         Bestia(.CartellaLavoro & "\" & Raster(i).NomeCorto, Color.FromName(Raster(i).Colore))
                         Col_To_Bitmap = CartellaJalraTro & "\temp\temp_modificato.PNG"
+                        Img.Dispose()
                         Raster(i).Immagine = ImageFromFile(Col_To_Bitmap)
+                        If Val(Split_Mappa(6)) >= 1 And Val(Split_Mappa(6)) <= 3 Then
+                            Raster(i).Immagine.RotateFlip(CType(CInt(Val(Split_Mappa(6))), System.Drawing.RotateFlipType))
+                        End If
 
                     End If
 Passa:
