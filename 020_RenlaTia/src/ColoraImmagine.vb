@@ -21,8 +21,8 @@ Module ColoraImmagine
 
         End If
 
-        ' Failures inside this block only reach the console, while a missing file or a wrong
-        ' format is shown to the user.
+        ' Failures inside this block are shown to the user, like a missing file or a wrong
+        ' format.
         Try
             ' Usiamo Using per garantire che le risorse del Bitmap vengano rilasciate correttamente
             Using originalBmp As New Bitmap(InputPath)
@@ -66,7 +66,7 @@ Module ColoraImmagine
 
         Catch ex As Exception
             ' Gestione generica di eventuali errori durante l'elaborazione (permessi, file corrotto, ecc.)
-            Console.WriteLine("Errore durante l'elaborazione: " & ex.Message)
+            MsgBox("Errore durante l'elaborazione: " & ex.Message)
         End Try
 
     End Sub
