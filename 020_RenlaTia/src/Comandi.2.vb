@@ -236,6 +236,7 @@ Partial Module Comandi
             Case EditorNomeCambia
                 '---------------------
                 Form1.Label1.Text = "Editor Cambia Nome" & vbCrLf & "Seleziona un Punto"
+                Form1.Label1.Visible = True
 
 
             Case Edit_Sposta_Nome
