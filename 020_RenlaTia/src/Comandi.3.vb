@@ -23,6 +23,10 @@ Partial Module Comandi
         ' pair is looked up in that one province file.
         Comune = Mid(ArchivioEntita.Punto(KK).Nome, 11, 4)
         ProvinciaDaComune(Comune, "pippo")
+        If Dir("C:\fiducial\dati\" & TempProvincia & ".DDD") = "" Then
+            MsgBox("Il file " & Chr(13) & Chr(10) & "C:\fiducial\dati\" & TempProvincia & ".DDD" & Chr(13) & Chr(10) & "NON è stato trovato!")
+            Exit Sub
+        End If
         NuovaStringa = My.Computer.FileSystem.ReadAllText("C:\fiducial\dati\" & TempProvincia & ".DDD")
         KK = Len(NuovaStringa)
         Lista1.Clear()
@@ -64,6 +68,8 @@ Partial Module Comandi
                 MsgBox(SecondoPuntoNome & " NON trovato!")
             ElseIf ContinuaSiNo = 2 Then
                 MsgBox(PrimoPuntoNome & " NON trovato!")
+            ElseIf ContinuaSiNo = 0 Then
+                MsgBox(PrimoPuntoNome & " e " & SecondoPuntoNome & " NON trovati!")
             Else
                 Configura.D2 = Math.Sqrt(((PrimoPuntoX - SecondoPuntoX) ^ 2) + ((PrimoPuntoY - SecondoPuntoY) ^ 2))
                 ' With the file missing, the coordinates are still the drawing's, so D2 is zeroed
@@ -83,7 +89,11 @@ Partial Module Comandi
                         Testo = Testo & Mid(Lista1(KK), 1, Len(Lista1(KK)) - 2) & Replace(Microsoft.VisualBasic.Right("             " & Format(Configura.D1 - Configura.D3, "##########0.000"), 11), ",", ".") & Chr(13) & Chr(10)
                     End If
                 Next
-                Testo = Testo & Mid(PrimoPuntoNome & "    ", 1, 15) & "- " & Mid(SecondoPuntoNome & "   ", 1, 15) & Replace(Microsoft.VisualBasic.Right("             " & Format(Configura.D4 / I1, "##########0.000"), 13), ",", ".") & "               (MEDIA)" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                If I1 > 0 Then
+                    Testo = Testo & Mid(PrimoPuntoNome & "    ", 1, 15) & "- " & Mid(SecondoPuntoNome & "   ", 1, 15) & Replace(Microsoft.VisualBasic.Right("             " & Format(Configura.D4 / I1, "##########0.000"), 13), ",", ".") & "               (MEDIA)" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                Else
+                    Testo = Testo & Chr(13) & Chr(10)
+                End If
             End If
         Next Puntatore
         My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\temp\MISURATE.TXT", Testo, False, System.Text.Encoding.ASCII)
@@ -121,6 +131,11 @@ Partial Module Comandi
             End If
         Next I2
         ProvinciaFoglio = Split(SecondoPuntoNome, "/")
+        VecchiaStringa = "c:\fiducial\dati\" & ProvinciaFoglio(2) & ".XPF"
+        If Dir(VecchiaStringa) = "" Then
+            MsgBox("Il file " & Chr(13) & Chr(10) & VecchiaStringa & Chr(13) & Chr(10) & "NON è stato trovato!")
+            Exit Sub
+        End If
         VecchiaStringa = My.Computer.FileSystem.ReadAllText("c:\fiducial\dati\" & ProvinciaFoglio(2) & ".XPF")
         NuovaStringa = Split(VecchiaStringa, Chr(13) & Chr(10))
         For I2 = 0 To UBound(NuovaStringa) - 1
@@ -247,7 +262,7 @@ Partial Module Comandi
         ContinuaSiNo = -1
         Dim Grip As String = JalraTro.CartellaJalraTro & "\temp\GRIP.TXT"
         If System.IO.File.Exists(Grip) = True Then
-            If MsgBox("E' presente un Inquadramento!" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Vuoi utilizzare i GRIP per Inquadramento?", vbYesNo + vbQuestion + vbCritical, "Inquadramento con Punti GRIP") = vbYes Then
+            If MsgBox("E' presente un Inquadramento!" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Vuoi utilizzare i GRIP per Inquadramento?", vbYesNo + vbQuestion, "Inquadramento con Punti GRIP") = vbYes Then
                 Dim Punti = My.Computer.FileSystem.ReadAllText(Grip)
                 ElencoGRIP = Split(Punti, Chr(13) & Chr(10))
                 ' The first two lines each hold name|X|Y|Z and become the third and fourth points.
