@@ -50,7 +50,7 @@ Partial Module Comandi
 
                     .AZ3 = .AZ2 - .AZ1
                     ' Heights only shift by this constant, with no rotation applied to Z.
-                    .Z3 = TerzoPuntoZ - PrimoPuntoZ
+                    .Z3 = PrimoPuntoZ - TerzoPuntoZ
 
                 End If
 
@@ -188,7 +188,7 @@ Partial Module Comandi
             ' No scale is applied when pasting, so this distance difference stays in the result
             ' and is shown only as a check.
             .Rows(4).Cells(4).Value = Format(C - A, "##########0.000")
-            .Rows(4).Cells(5).Value = Format(B - D, "##########0.000")
+            .Rows(4).Cells(5).Value = Format(D - B, "##########0.000")
             .Rows(4).Cells(3).Value = "Differenza"
 
         End With
