@@ -157,13 +157,13 @@ Partial Module Comandi
                 ' IndiceOldSpazio + 3 stays within the array.
                 Separatore1 = Split(Separatore(i) + "||||", "|")
                 If Val(Separatore1(0)) = 6 Then
-                    ' The description is set before the pending outline is flushed, so that
-                    ' outline is stored with this new description.
-                    Configura.DescrizioneDefault = Separatore1(1)
+                    ' The pending outline is flushed before the description is set, so that
+                    ' outline is stored with its own description.
                     If s <> "" Then
                         Call AggiungiSette(s, Configura.DescrizioneDefault, Configura.ColoreCatastale, Configura.Figlia, Configura.Madre, Configura.Area)
                         s = ""
                     End If
+                    Configura.DescrizioneDefault = Separatore1(1)
                 ElseIf Val(Separatore1(0)) = 7 Then
                     For j = 2 To UBound(Separatore1) - 1
                         If Not IsNumeric(Separatore1(j)) And Mid(Separatore1(j), 1, 2) <> "PF" Then
@@ -314,7 +314,7 @@ Partial Module Comandi
                                           Punto(i2).X1, Punto(i2).Y1, Punto(i2).Z1,
                                           Punto(ii).X1, Punto(ii).Y1, Punto(ii).Z1,
                                           Punto(jj).X1, Punto(jj).Y1, Punto(jj).Z1,
-                                          QuintoPuntoX, QuintoPuntoX, QuintoPuntoZ)
+                                          QuintoPuntoX, QuintoPuntoY, QuintoPuntoZ)
                             ' When Incrocio leaves both Suretta flags at 0 the pair is treated as
                             ' crossing. If D12 is below D34 the ii-jj segment is dropped,
                             ' otherwise the i1-i2 segment.
@@ -342,7 +342,7 @@ Partial Module Comandi
 
                 ' elimina dalla lista triangoli i segmenti che si incrociano
                 Form5.Label1.Text = "Attendere, Prego ... 4/5"
-                Form1.Refresh()
+                Form5.Refresh()
                 For j = 0 To ListaSegmentiDaEliminare.Count - 1
                     ListaTriangoli.Remove(ListaSegmentiDaEliminare(j))
                 Next
