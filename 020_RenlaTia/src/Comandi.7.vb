@@ -104,6 +104,7 @@ Partial Module Comandi
         Next
         If STRStringa = "" Then
             STRStringa = "Nessuna Ditta nell'Estratto!" & vbCrLf
+            MsgBox(STRStringa)
             Exit Sub
         End If
         RoutineComuni.Configura.VariabileCondivisa = STRStringa
@@ -140,8 +141,9 @@ Partial Module Comandi
             End If
         Next
         STRStringa = STRStringa & "-" & vbCrLf
-        If STRStringa = "" Then
+        If STRStringa = "-" & vbCrLf Then
             STRStringa = "Nessuna Area nell'Estratto!" & vbCrLf
+            MsgBox(STRStringa)
             Exit Sub
         End If
         RoutineComuni.Configura.VariabileCondivisa = STRStringa
@@ -170,6 +172,7 @@ Partial Module Comandi
         Next
         If STRStringa = "" Then
             STRStringa = "Nessuna PF nell'Estratto!" & vbCrLf
+            MsgBox(STRStringa)
             Exit Sub
         End If
         RoutineComuni.Configura.VariabileCondivisa = STRStringa
@@ -203,6 +206,7 @@ Partial Module Comandi
         Next
         If STRStringa = "" Then
             STRStringa = "Nessuna Particella nell'Estratto!" & vbCrLf
+            MsgBox(STRStringa)
             Exit Sub
         End If
         RoutineComuni.Configura.VariabileCondivisa = STRStringa
@@ -248,6 +252,7 @@ Partial Module Comandi
         Next
         If STRStringa = "" Then
             STRStringa = "Nessuna Misurata nell'Estratto!" & vbCrLf
+            MsgBox(STRStringa)
             Exit Sub
         End If
         RoutineComuni.Configura.VariabileCondivisa = STRStringa
