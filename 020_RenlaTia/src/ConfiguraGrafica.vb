@@ -175,14 +175,16 @@ Module ConfiguraGrafica
         NewScalaX = Form1.PictureBox1.Width / Math.Abs(MaggioreX - MinoreX)
         NewScalaY = Form1.PictureBox1.Height / Math.Abs(MaggioreY - MinoreY)
 
-        ' Scale is taken from the height only: pixels per drawing unit. Example: a 200-unit window
+        ' Scale is the smaller of the width and height scales: pixels per drawing unit. Example: a 200-unit window
         ' in a 500 px high box gives Scala 2.5. The default base rectangle and the first-entity
         ' base both give a nonzero extent, so this division stays finite in those cases.
         Scala = NewScalaY
+        If NewScalaX < NewScalaY Then Scala = NewScalaX
 
         ' 6 POSIZIONA IL NUOVO PUNTO CENTRALE
         CentroX = MinoreX - (Form1.PictureBox1.Width / Scala - Math.Abs(Limitex1 - MaggioreX)) / 2
         CentroY = MaggioreY - (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - MaggioreY)) / 2
+        If NewScalaX < NewScalaY Then CentroY = VCentroY + Form1.PictureBox1.Height / Scala / 2
 
         Ridisegna2()
         ZoomTuttoSiNo = 0
@@ -336,7 +338,7 @@ Module ConfiguraGrafica
             For ContaRigenera = 0 To RigeneraTot - 1
                 ' Only point records (Entita 1) are taken from Rigenera here. Lines and contours
                 ' are tested on their own arrays below.
-                If Rigenera(ContaRigenera).Entita = 1 And Rigenera(ContaRigenera).Congelato = 0 Then
+                If Rigenera(ContaRigenera).Entita = 1 And Rigenera(ContaRigenera).Congelato = 0 And Rigenera(ContaRigenera).Eliminato = 0 Then
                     If Rigenera(ContaRigenera).X1 > Vx1 And Rigenera(ContaRigenera).X1 < Vx2 And Rigenera(ContaRigenera).Y1 > Vy1 And Rigenera(ContaRigenera).Y1 < Vy2 Then
                         Punto(Rigenera(ContaRigenera).IndiceEntita).Selezionato = 1
                         Rigenera(ContaRigenera).Selezionato = 1
