@@ -97,7 +97,7 @@ Module DACAD
                 ArgsPt = Split(Args(i), "=")
                 ' Three or more "=" signs mean the line carries X, Y and Z values.
                 If UBound(ArgsPt) > 2 Then
-                    ArgChar = UCase(Args(i - 1))
+                    If i > 0 Then ArgChar = UCase(Args(i - 1)) Else ArgChar = ""
                     ' A vertex following another coordinate line closes a segment; otherwise it
                     ' only sets the start.
                     If InStr(ArgChar, "=") > 0 Then
