@@ -113,7 +113,7 @@ Public Class DXFIN
                             Case "5"
                                 .ColoreDefault = "Blue"
                             Case "6"
-                                .ColoreDefault = "Red"
+                                .ColoreDefault = "Magenta"
                             Case "7"
                                 .ColoreDefault = "Black"
                             Case "8"
@@ -202,7 +202,7 @@ Public Class DXFIN
                     Case "1"
                         Nome2 = Trim(Fileletto(Riga + 1))
                         ' Identifico il punto nel layer dei nomi X agganciare il nome
-                        If EntitaCorrente = "TEXT" And ListBox4.FindString(Layer) >= 0 Then
+                        If EntitaCorrente = "TEXT" And InStr(Layer3, "|" & Layer & "|") > 0 Then
 
                             ' Tuttinomi records names already given to a point, so each text name
                             ' is placed at most once in this pass.
@@ -247,7 +247,7 @@ Public Class DXFIN
                     Case "1"
                         Nome2 = Trim(Fileletto(Riga + 1))
                         ' Identifico il punto nel layer dei nomi X agganciare il nome
-                        If EntitaCorrente = "TEXT" And ListBox4.FindString(Layer) >= 0 Then
+                        If EntitaCorrente = "TEXT" And InStr(Layer3, "|" & Layer & "|") > 0 Then
 
                             ' Names are stored here wrapped in "|", which keeps them apart from
                             ' the bare names of the first pass; texts placed there are therefore
@@ -287,7 +287,7 @@ Public Class DXFIN
                         Libretto = Trim(Fileletto(Riga + 1))
 
                         'Identifico il punto nel layer delle Quote per agganciare con il Nome oramai sistemato il testo
-                        If EntitaCorrente = "TEXT" And ListBox5.FindString(Layer) >= 0 Then
+                        If EntitaCorrente = "TEXT" And InStr(Layer2, "|" & Layer & "|") > 0 Then
                             ' Descriptions run after both name passes. Each matching text
                             ' overwrites the Descrizione of the point at IndiceSelezionato, so
                             ' when several texts pick the same point the last one in the file
@@ -377,7 +377,7 @@ Public Class DXFIN
                 LayerN = Fileletto(Riga)
                 If Trim(LayerN) = "8" Then
                     LayerN = Trim(Fileletto(Riga + 1))
-                    If InStr(Layer, LayerN) < 1 Then
+                    If InStr(vbCrLf & Layer, vbCrLf & LayerN & vbCrLf) < 1 Then
                         Layer = Layer & LayerN & vbCrLf
                     End If
 
