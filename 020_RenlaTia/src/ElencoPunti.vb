@@ -5,7 +5,7 @@ Public Class ElencoPunti
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Call SalvaElencoPunti()
+        If DataGridView1.ColumnCount = 19 Then Call SalvaElencoPunti()
         ' The form is disposed whether or not the user agrees to save, so answering No drops the
         ' edits.
         Close()
@@ -125,7 +125,7 @@ Public Class ElencoPunti
             .Columns(5).Width = 70
             .Columns(6).Width = 70
             .Columns(7).Width = 50
-            .Columns(8).Width = 50
+            If .ColumnCount > 8 Then .Columns(8).Width = 50
 
             ' Keeps the first column in view during horizontal scrolling.
             DataGridView1.Columns(0).Frozen = True
@@ -141,13 +141,13 @@ Public Class ElencoPunti
         Dim i As Integer
 
         ' r holds the answer here and is then reused as the point index for each row.
-        r = MsgBox("Salvare le modifiche?", vbYesNo + vbQuestion + vbCritical, "Salvare modifiche")
+        r = MsgBox("Salvare le modifiche?", vbYesNo + vbQuestion, "Salvare modifiche")
         If r = vbYes Then
             For i = 0 To DataGridView1.RowCount - 2
                 ' The row is matched to its point through the index in column 0, not through the
                 ' row number.
                 r = DataGridView1.Rows(i).Cells(0).Value
-                Punto(r).NomeLayer = Val(DataGridView1.Rows(i).Cells(1).Value)
+                Punto(r).NomeLayer = DataGridView1.Rows(i).Cells(1).Value
                 Punto(r).Nome = DataGridView1.Rows(i).Cells(2).Value
                 ' Val reads only "." as a decimal separator, so "12,5" would give 12. Commas are
                 ' turned into dots first.
@@ -157,7 +157,7 @@ Public Class ElencoPunti
                 Punto(r).Descrizione = DataGridView1.Rows(i).Cells(6).Value
                 Punto(r).HS = Val(Replace(DataGridView1.Rows(i).Cells(7).Value, ",", "."))
                 Punto(r).HP = Val(Replace(DataGridView1.Rows(i).Cells(8).Value, ",", "."))
-                Punto(r).Layer = Val(Replace(DataGridView1.Rows(i).Cells(9).Value, ",", "."))
+                Punto(r).Planimetrico = Val(DataGridView1.Rows(i).Cells(9).Value)
                 Punto(r).ColoreNome = Trim(DataGridView1.Rows(i).Cells(10).Value)
                 Punto(r).HNome = Val(Replace(DataGridView1.Rows(i).Cells(12).Value, ",", "."))
                 Punto(r).Font = DataGridView1.Rows(i).Cells(11).Value
@@ -263,11 +263,12 @@ Public Class ElencoPunti
         For i = 0 To k - 1
             j = DataGridView1.SelectedCells(i).RowIndex
 
-            testo = DataGridView1.Rows(j).Cells(4).Value
+            testo = DataGridView1.Rows(j).Cells(6).Value
             ' Any existing "!P" is removed before one is appended, so repeated clicks leave a
             ' single marker.
             testo = Trim(Replace(testo, "!P", ""))
-            DataGridView1.Rows(j).Cells(4).Value = testo + " !P"
+            DataGridView1.Rows(j).Cells(6).Value = testo + " !P"
+            DataGridView1.Rows(j).Cells(9).Value = "1"
 
         Next i
     End Sub
@@ -281,10 +282,11 @@ Public Class ElencoPunti
         For i = 0 To k - 1
             j = DataGridView1.SelectedCells(i).RowIndex
 
-            testo = DataGridView1.Rows(j).Cells(4).Value
-            ' Removing the "!P" marker alone makes the row altimetric again.
+            testo = DataGridView1.Rows(j).Cells(6).Value
+            ' Removing the "!P" marker makes the row altimetric again.
             testo = Trim(Replace(testo, "!P", ""))
-            DataGridView1.Rows(j).Cells(4).Value = testo
+            DataGridView1.Rows(j).Cells(6).Value = testo
+            DataGridView1.Rows(j).Cells(9).Value = "0"
 
         Next i
     End Sub
