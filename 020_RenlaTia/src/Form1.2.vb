@@ -16,11 +16,15 @@ Partial Public Class Form1
             My.Computer.FileSystem.WriteAllText(percorso_file, txt, False, System.Text.Encoding.ASCII)
         End If
         Form5.Show()
-        appl.StartInfo = New ProcessStartInfo(Application.StartupPath & "\JalraTroMappa.EXE", percorso_file)
-        appl.Start()
-        ' Blocks the UI thread until the program exits, keeping Form5 shown meanwhile.
-        appl.WaitForExit()
-        Form5.Dispose()
+        Try
+            appl.StartInfo = New ProcessStartInfo(Application.StartupPath & "\JalraTroMappa.EXE", Chr(34) & percorso_file & Chr(34))
+            appl.Start()
+            ' Blocks the UI thread until the program exits, keeping Form5 shown meanwhile.
+            appl.WaitForExit()
+        Finally
+            appl.Dispose()
+            Form5.Dispose()
+        End Try
     End Sub
     Private Sub TAFToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Comunidat.ShowDialog()
