@@ -125,7 +125,7 @@ Partial Public Class Form1
                                     OsnapSoloPunto()
                                     ' The "PF" prefix is compared case-sensitively here, while
                                     ' Info_MisurateDa1PF upper-cases the name first.
-                                    If .IndicePunto >= 0 And Mid(Punto(.IndicePunto).Nome, 1, 2) = "PF" Then
+                                    If ContinuaSiNo = 1 AndAlso Mid(Punto(.IndicePunto).Nome, 1, 2) = "PF" Then
                                         CaricaMonografia()
                                     Else
                                         MsgBox("Seleziona un Punto Fiduciale!")
@@ -802,9 +802,9 @@ Partial Public Class Form1
                                     PrimoPunto = 1
                                 Case 1
                                     OsnapPunto()
-                                    PrimoPuntoZ = PuntoMouseZ
-                                    PrimoPuntoX = PuntoMouseX
-                                    PrimoPuntoY = PuntoMouseY
+                                    SecondoPuntoZ = PuntoMouseZ
+                                    SecondoPuntoX = PuntoMouseX
+                                    SecondoPuntoY = PuntoMouseY
                                     SecondoPuntoNome = PuntoMouseNome
                                     Label1.Text = "Inquadra GRIP" + vbCrLf + "Primo Punto=" + PrimoPuntoNome + vbCrLf + "Secondo Punto=" + SecondoPuntoNome
                                     InquadraGrip()
@@ -901,6 +901,7 @@ Partial Public Class Form1
                                         ' and the command is ended only afterwards.
                                         Lancia = Process.Start(Application.StartupPath & "\OK_CALCOLI.exe", "TRACCIAMENTO")
                                         Lancia.WaitForExit()
+                                        Lancia.Dispose()
                                         interrompiComando()
                                     End If
                             End Select
@@ -1113,8 +1114,10 @@ Partial Public Class Form1
                                     ' Stored as the offset between the two picks, not as an
                                     ' absolute position. Picks at (100, 200) then (103, 198) give
                                     ' SpoX = 3 and SpoY = -2.
-                                    Punto(IndiceSelezionato1).SpoX = SecondoPuntoX - PrimoPuntoX
-                                    Punto(IndiceSelezionato1).SpoY = SecondoPuntoY - PrimoPuntoY
+                                    If IndiceSelezionato1 >= 0 Then
+                                        Punto(IndiceSelezionato1).SpoX = SecondoPuntoX - PrimoPuntoX
+                                        Punto(IndiceSelezionato1).SpoY = SecondoPuntoY - PrimoPuntoY
+                                    End If
                                     PrimoPunto = 0
                                     Label1.Text = "Sposta Nome" & vbCrLf & "del Punto"
                             End Select
@@ -1201,10 +1204,11 @@ Partial Public Class Form1
                                         PrimoPuntoX = PuntoMouseX
                                         PrimoPuntoY = PuntoMouseY
                                         PrimoPuntoNome = PuntoMouseNome
+                                        PrimoPuntoZ = PuntoMouseZ
+                                        PrimopuntoD = PuntoMouseD
                                         Label1.Text = "Contorno7" & vbCrLf & vbCrLf & "al Punto"
                                         PrimoPunto = 1
-                                        ' Z and D are not set from the click in this branch; the
-                                        ' values passed are those left by earlier steps.
+                                        ' Z and D are taken from the picked point as well.
                                         AggiungiContorno(PrimoPuntoNome, PrimoPuntoX, PrimoPuntoY, PrimoPuntoZ, PrimopuntoD)
                                         MostraContorno.Show()
                                     Else
@@ -1217,6 +1221,8 @@ Partial Public Class Form1
                                         SecondoPuntoX = PuntoMouseX
                                         SecondoPuntoY = PuntoMouseY
                                         SecondoPuntoNome = PuntoMouseNome
+                                        SecondoPuntoZ = PuntoMouseZ
+                                        SecondoPuntoD = PuntoMouseD
                                         AggiungiContorno(SecondoPuntoNome, SecondoPuntoX, SecondoPuntoY, SecondoPuntoZ, SecondoPuntoD)
                                         MostraContorno.Show()
                                         MostraContorno.TextBox1.SelectAll()
@@ -1240,6 +1246,8 @@ Partial Public Class Form1
                                     PrimoPuntoX = PuntoMouseX
                                     PrimoPuntoY = PuntoMouseY
                                     PrimoPuntoNome = PuntoMouseNome
+                                    PrimoPuntoZ = PuntoMouseZ
+                                    PrimopuntoD = PuntoMouseD
                                     Label1.Text = "Contorno7" & vbCrLf & vbCrLf & "al Punto"
                                     PrimoPunto = 1
                                     AggiungiContorno(PrimoPuntoNome, PrimoPuntoX, PrimoPuntoY, PrimoPuntoZ, PrimopuntoD)
@@ -1249,6 +1257,8 @@ Partial Public Class Form1
                                     SecondoPuntoX = PuntoMouseX
                                     SecondoPuntoY = PuntoMouseY
                                     SecondoPuntoNome = PuntoMouseNome
+                                    SecondoPuntoZ = PuntoMouseZ
+                                    SecondoPuntoD = PuntoMouseD
                                     AggiungiContorno(SecondoPuntoNome, SecondoPuntoX, SecondoPuntoY, SecondoPuntoZ, SecondoPuntoD)
                                     MostraContorno.Show()
                                     MostraContorno.TextBox1.SelectAll()
@@ -1276,7 +1286,7 @@ Partial Public Class Form1
                                 MsgBox("Selezionare un Punto Fiduciale!")
                                 Exit Sub
                             End If
-                            Replace(PuntoMouseNome, "*", "")
+                            PuntoMouseNome = Replace(PuntoMouseNome, "*", "")
                             MisurateDa1PF()
                         Case Scala_Grafica
                             Select Case PrimoPunto
