@@ -569,7 +569,7 @@ Partial Public Class Form1
                 If Punto(s).Selezionato = 1 And Punto(s).Bloccato = 0 Then
                     ' Any existing "!P" is removed before the marker is appended. This keeps the
                     ' description from collecting repeated markers.
-                    Punto(s).Descrizione = Replace(Punto(s).Descrizione, "!P", "")
+                    Punto(s).Descrizione = Replace(Replace(Punto(s).Descrizione, " !P", ""), "!P", "")
                     Punto(s).Descrizione = Punto(s).Descrizione & " !P"
                     ' The "!P" text and the Planimetrico flag are set together. The selection at
                     ' 556 searches the description text, not the flag.
@@ -587,7 +587,7 @@ Partial Public Class Form1
             Dim s As Integer
             For s = 0 To PuntoTot - 1
                 If Punto(s).Selezionato = 1 And Punto(s).Bloccato = 0 Then
-                    Punto(s).Descrizione = Replace(Punto(s).Descrizione, "!P", "")
+                    Punto(s).Descrizione = Replace(Replace(Punto(s).Descrizione, " !P", ""), "!P", "")
                     Punto(s).Planimetrico = 0
                 End If
             Next
@@ -625,6 +625,7 @@ Partial Public Class Form1
         ' MancaImmagine is set to -1 only when a bitmap was loaded.
         If BitMap IsNot Nothing Then
             BitMap.Dispose()
+            BitMap = Nothing
             MancaImmagine = -1
         End If
         With Configura
