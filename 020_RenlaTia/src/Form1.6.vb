@@ -265,6 +265,7 @@ Partial Public Class Form1
                         Case 1
                             Punto(Rigenera(J).IndiceEntita).Layer = .LayerCorrente
                         Case 2
+                            Linea(Rigenera(J).IndiceEntita).Layer = .LayerCorrente
                         Case 7
                             ContornoSette(Rigenera(J).IndiceEntita).Layer = .LayerCorrente
                         Case 70
