@@ -301,14 +301,14 @@ Partial Public Class Form1
                 ' and font (fields 1, 5, 9, 10, 11, 24) are replaced. All other fields keep the
                 ' template values.
                 d = Split("P,11,1,0,1.5,chiodo miniato,1,-1,1.5,15.3325119018555,80.6650257110596,0,0,0,0,2,1,0,1.5,1,-1,1.5,0,0,Arial,0,0", ",")
-                d(1) = Punto(Mi).Nome ' nome punto
+                d(1) = Replace(Punto(Mi).Nome, ",", " ") ' nome punto
                 ' ToString follows the current culture, which can use a comma as the decimal
                 ' separator. The comma is turned into a dot so it does not split the
                 ' comma-separated record.
                 d(9) = Replace(Punto(Mi).X1.ToString, ",", ".") 'coord x
                 d(10) = Replace(Punto(Mi).Y1.ToString, ",", ".") 'coord y
                 d(11) = Replace(Punto(Mi).Z1.ToString, ",", ".") 'coord h
-                d(5) = Punto(Mi).Descrizione ' descrizione
+                d(5) = Replace(Punto(Mi).Descrizione, ",", " ") ' descrizione
                 d(24) = Punto(Mi).Font
                 testo = testo & Join(d, ",") & vbCrLf
             End If
