@@ -144,6 +144,7 @@ Partial Public Class Form1
             Dim openInput As New OpenFileDialog
             If PregeoSiNo = 1 Then
                 CartellaDiPartenza = DrivePregeoProg & "\pregeo\estratti"
+                openInput.InitialDirectory = CartellaDiPartenza
             End If
             openInput.Filter = "All files (*.*)|*.*"
             openInput.FilterIndex = 1
