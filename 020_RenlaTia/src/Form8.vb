@@ -11,6 +11,7 @@ Public Class Form8
         If ArchivioEntita.Comando_Disegno = ConfiguraGrafica.Scala_Raster_Estratto_Manuale Then
             ScalaImmagine -= Val(TextBox1.Text)
             Ridisegna2()
+            Label1.Text = Replace(Format(ScalaImmagine, "##################0.0###############"), ",", ".")
         End If
     End Sub
 
@@ -18,6 +19,7 @@ Public Class Form8
         If ArchivioEntita.Comando_Disegno = ConfiguraGrafica.Scala_Raster_Estratto_Manuale Then
             ScalaImmagine += Val(TextBox1.Text)
             Ridisegna2()
+            Label1.Text = Replace(Format(ScalaImmagine, "##################0.0###############"), ",", ".")
         End If
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
