@@ -158,7 +158,7 @@ Public Class LibrettoDaDisegno
             S = Dati(1)
             For IndiceB = 0 To ListBox4.Items.Count - 1
                 TestoA = ListBox4.Items(IndiceB)
-                If InStr(TestoA, S & "|") > 0 Then
+                If InStr(TestoA, S & "|") = 1 Then
                     Campi = Split(TestoA, "|")
                     ListBox3.Items.Add("2" & "|" & Campi(1) & "|")
                 End If
@@ -203,9 +203,9 @@ Public Class LibrettoDaDisegno
                 CARPO(PrimoPuntoX, PrimoPuntoY, PrimoPuntoZ, SecondoPuntoX, SecondoPuntoY, SecondoPuntoZ)
                 Azimut = Configura.AZCent
                 Distanza = Configura.D
-                ' Height difference seen from the instrument is Z2 - Z1 + HS - HP. Example: Z1 =
-                ' 10, Z2 = 12, HS = 1.50, HP = 1.80 gives 1.70.
-                Dislivello = SecondoPuntoZ - PrimoPuntoZ + AltezzaStrumento - AltezzaPrisma
+                ' Height difference seen from the instrument is Z2 - Z1 - HS + HP. Example: Z1 =
+                ' 10, Z2 = 12, HS = 1.50, HP = 1.80 gives 2.30.
+                Dislivello = SecondoPuntoZ - PrimoPuntoZ - AltezzaStrumento + AltezzaPrisma
                 ' The second call works in the vertical plane, with horizontal distance as X and
                 ' height difference as Y. Its azimuth and slope distance are read back as zenith
                 ' angle and slope distance.
@@ -375,6 +375,7 @@ Public Class LibrettoDaDisegno
                         ' Azimuths are in gon, 400 to a full turn. With d = AzimutTerzo -
                         ' AzimutSecondo: d = 50 leaves both offsets positive, d = 150 negates only
                         ' TestoB, and d = 250 negates both.
+                        If AzimutTerzo < AzimutSecondo Then AzimutTerzo = AzimutTerzo + 400
                         If AzimutTerzo - AzimutSecondo > 200 Or AzimutTerzo - AzimutSecondo < 0 Then TestoA = "-" & TestoA
                         If AzimutTerzo - AzimutSecondo > 100 And AzimutTerzo - AzimutSecondo < 300 Then TestoB = "-" & TestoB
 
