@@ -2,6 +2,8 @@ Imports System.Drawing.Text
 
 Public Class ListaFont
 
+    Private fontAnteprima As Font
+
     Private Sub ListaFont_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim installedFonts As New InstalledFontCollection()
@@ -11,6 +13,7 @@ Public Class ListaFont
             ListBox1.Items.Add(font.Name)
 
         Next
+        installedFonts.Dispose()
 
 
         Dim Index As Integer
@@ -18,9 +21,9 @@ Public Class ListaFont
         ' FontDefault is chosen; setting SelectedIndex raises SelectedIndexChanged, which draws
         ' the preview.
         Index = ListBox1.FindString(Configura.FontDefault)
+        ContinuaSiNo = -1
         If Index >= 0 Then
             ListBox1.SelectedIndex = Index
-            ContinuaSiNo = -1
         End If
 
 
@@ -49,7 +52,16 @@ Public Class ListaFont
         Dim INDICE As Integer = ListBox1.SelectedIndex
         If INDICE < 0 Then Exit Sub
         Label1.Text = ListBox1.Items(INDICE)
-        Label1.Font = New Font(Label1.Text, 14, FontStyle.Regular)
+        Dim stile As FontStyle = FontStyle.Regular
+        Using famiglia As New FontFamily(Label1.Text)
+            If Not famiglia.IsStyleAvailable(stile) Then stile = FontStyle.Bold
+            If Not famiglia.IsStyleAvailable(stile) Then stile = FontStyle.Italic
+            If Not famiglia.IsStyleAvailable(stile) Then stile = FontStyle.Bold Or FontStyle.Italic
+        End Using
+        Dim nuovo As New Font(Label1.Text, 14, stile)
+        Label1.Font = nuovo
+        If fontAnteprima IsNot Nothing Then fontAnteprima.Dispose()
+        fontAnteprima = nuovo
 
     End Sub
 
