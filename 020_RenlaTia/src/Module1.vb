@@ -627,7 +627,7 @@ Module Module1
                 NumeroVertice = Trim(Str(Val(NumeroVertice) + 1))
             End If
         Next
-        SplitZero &= EMP
+        SplitZero = EMP
 
         ' AzzeraEstratto clears EMP, so the text is kept in SplitZero and restored afterwards.
         AzzeraEstratto()
