@@ -57,7 +57,9 @@ Module Module2
 
 
         ' With no matching extract, the default picture is saved and used instead.
+        Dim DaPictureBox As Boolean = False
         If NomeEstratto = "" Then
+            DaPictureBox = True
             Dim DaCopiare As String = CartellaJalraTro & "\Dioptra.PNG"
             Form1.PictureBox5.Image.Save(DaCopiare)
             NomeEstratto = DaCopiare
@@ -68,7 +70,7 @@ Module Module2
         MancaImmagine = -1
 
         If My.Computer.FileSystem.FileExists(NomeBMP) = True Then
-            MancaImmagine = 1
+            If Not DaPictureBox Then MancaImmagine = 1
             BitMap = New Bitmap(NomeBMP)
         Else
             Form1.PictureBox5.Image.Save(NomeBMP)
