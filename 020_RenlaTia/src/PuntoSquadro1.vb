@@ -1,7 +1,8 @@
 Public Class PuntoSquadro1
   Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
 
-    ' The command is stopped before the window is released.
+    ' Close comes first, so Closing saves the window position before the command is stopped.
+    Me.Close()
     Call InterrompiComando()
     Me.Dispose()
   End Sub
@@ -228,7 +229,7 @@ Public Class PuntoSquadro1
         Case Punti_In_Arco
           .NumeroPunti = Int(Val(TextBox2.Text))
         Case Punto_Angolo
-          .AZCent = Val(TextBox4.Text)
+          .AZCent = Val(TextBox2.Text)
         Case Punto_Rototraslazione
           Call PuntoRototraslazione()
         Case Else
@@ -399,7 +400,7 @@ Public Class PuntoSquadro1
           TextBox3.Text = SecondoPuntoNome
           TextBox4.Text = ""
           TextBox3.Focus()
-        Case Punto_Apertura, Punto_Bilatera, Punto_Parallela, Punto_Parallela_Sghemba, Serie_Allineata, Serie_Lineare, Serie_Rettangolare
+        Case Punto_Apertura, Punto_Bilatera, Punto_Parallela, Punto_Parallela_Sghemba, Serie_Allineata, Serie_Lineare
           Call Anteprima2Punti()
         Case Serie_Rettangolare
           PuntoSquadro.ShowDialog()
