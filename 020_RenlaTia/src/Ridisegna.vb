@@ -50,6 +50,7 @@ Module Ridisegna
         Dim Numerodistringhe As Long
 
         Dim Timer As Stopwatch
+        Dim ImmagineVecchia As Bitmap
 
         Timer = Stopwatch.StartNew()
 
@@ -74,6 +75,7 @@ Module Ridisegna
             ConfiguraGrafica.PennaIngombroDisegno.DashStyle = DashStyle.DashDotDot
             ConfiguraGrafica.PennaIngombroDisegno.Width = 2
             ConfiguraGrafica.PennaSelezione.DashStyle = DashStyle.Solid
+            ImmagineVecchia = ImmagineDisegno
             ImmagineDisegno = New Bitmap(Form1.PictureBox1.Width, Form1.PictureBox1.Height)
             ImmagineDisegno.MakeTransparent(System.Drawing.Color.FromName(.ColoreFondo))
 
@@ -234,7 +236,7 @@ Module Ridisegna
                         If ContinuaSiNo = 1 Then
                             colore = Rigenera(I).Colore
                             If colore = "" Then colore = "Red"
-                            ConfiguraGrafica.PennaLinea.Color = System.Drawing.Color.FromName(Rigenera(I).Colore)
+                            ConfiguraGrafica.PennaLinea.Color = System.Drawing.Color.FromName(colore)
                             ' Tratteggio is used directly as a DashStyle value: 0 Solid, 1 Dash, 2
                             ' Dot, 3 DashDot.
                             ConfiguraGrafica.PennaLinea.DashStyle = Rigenera(I).Tratteggio
@@ -249,8 +251,10 @@ Module Ridisegna
                         colore = Rigenera(I).Colore
                         If colore = "" Then colore = "Red"
 
-                        ConfiguraGrafica.PennaNomiPunti = New SolidBrush(System.Drawing.Color.FromName(Rigenera(I).Colore))
+                        If ConfiguraGrafica.PennaNomiPunti IsNot Nothing Then ConfiguraGrafica.PennaNomiPunti.Dispose()
+                        ConfiguraGrafica.PennaNomiPunti = New SolidBrush(System.Drawing.Color.FromName(colore))
 
+                        If ConfiguraGrafica.drawPunti IsNot Nothing Then ConfiguraGrafica.drawPunti.Dispose()
                         ConfiguraGrafica.drawPunti = New Font(Rigenera(I).Font, Rigenera(I).HFont, FontStyle.Regular)
                         ' Zecche is half the arm length of the point cross. Height is an integer
                         ' and the division is rounded to even, so a font 18 px high gives 4.5,
@@ -334,6 +338,7 @@ Module Ridisegna
                                         ElseIf Configura.ColoreFondo = "White" And colore = Configura.ColoreFondo Then
                                             colore = "Black"
                                         End If
+                                        ConfiguraGrafica.PennaDescrizioniPunti.Dispose() : ConfiguraGrafica.drawPunti.Dispose()
                                         ConfiguraGrafica.PennaDescrizioniPunti = New SolidBrush(System.Drawing.Color.FromName(colore))
                                         ' drawPunti is replaced with the description height here.
                                         ' The elevation then sets its own font, and the next point
@@ -356,6 +361,7 @@ Module Ridisegna
                                         ElseIf Configura.ColoreFondo = "White" And colore = Configura.ColoreFondo Then
                                             colore = "Black"
                                         End If
+                                        ConfiguraGrafica.PennaQuotePunti.Dispose() : ConfiguraGrafica.drawPunti.Dispose()
                                         ConfiguraGrafica.PennaQuotePunti = New SolidBrush(System.Drawing.Color.FromName(colore))
                                         ConfiguraGrafica.drawPunti = New Font(Rigenera(I).Font, ArchivioEntita.Punto(Rigenera(I).IndiceEntita).HQuota, FontStyle.Regular)
                                         Zecche = ConfiguraGrafica.drawPunti.Height / 4
@@ -474,6 +480,7 @@ Module Ridisegna
         ' The background colour shows through the transparent parts of the drawing bitmap.
         Form1.PictureBox1.BackColor = System.Drawing.Color.FromName(Configura.ColoreFondo)
         Form1.PictureBox1.Image = ImmagineDisegno
+        If ImmagineVecchia IsNot Nothing Then ImmagineVecchia.Dispose()
 
         Form1.Text = "RenlaTia - " & NomeLavoro
 
@@ -557,6 +564,7 @@ Module Ridisegna
 
             For CS = 0 To SetteTot - 1
 
+                C1 = ""
                 If ContornoSette(CS).Eliminato = 0 And ContornoSette(CS).Congelato = 0 Then
                     If ContornoSette(CS).Descrizione <> "SQUADRO" Then
                         colore = "RC"
