@@ -110,7 +110,7 @@ Public Class Scalla
     Private Sub TextBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox1.KeyDown
 
         ' Runs before the key is applied, so it checks the text as it was before this key press.
-        If Val(TextBox1.Text) = 0 Then TextBox1.Text = "1"
+        If e.KeyCode = Keys.Enter AndAlso Val(TextBox1.Text) = 0 Then TextBox1.Text = "1"
         If e.KeyCode = Keys.Enter Then
             ' Enter only moves focus to Button1; the scale is applied when that button is clicked.
             Button1.Focus()
