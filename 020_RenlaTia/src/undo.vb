@@ -91,7 +91,7 @@ errore:
             ' from the start of the string, and the closing pipe leaves a last line holding only
             ' <CFG>.
             GEOTGC = Replace(GEOTGC, "|", vbCrLf + "<CFG>")
-            XDP = XDP + GEOTGC
+            XDP = XDP + GEOTGC + vbCrLf
             IO.Directory.CreateDirectory(CartellaJalraTro + "\RenlaTia\")
             My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\RenlaTia\TMGCFG.TXT", GEOTGC, False, System.Text.Encoding.ASCII)
 
