@@ -390,6 +390,7 @@ Public Class Form5
                 FileCopy(FileRemoto, CartellaJalraTro & "\ARCHIVI\P7M\" & Path.GetFileName(FileRemoto))
                 Listafile = Listafile & FileRemoto & vbCrLf
             Next
+            Dim CartellaEstratto As String = Path.GetDirectoryName(FileRemoto)
             ' WaitForExit blocks the UI thread until the tool ends. The folder scan below must
             ' come after it, or it would miss the extracted files.
             Dim proc1 As Process = Process.Start(Application.StartupPath & "\P7mTOTUS.EXE")
@@ -447,19 +448,18 @@ Public Class Form5
                     ' from TempProvincia, which becomes the prefix of the archived name.
                     ProvinciaDaComune(Mid(Path.GetFileName(Elemento), 1, 4), DxfP7m)
                     FileCopy(Elemento, CartellaJalraTro & "\ARCHIVI\CMF\" & TempProvincia & "_" & Path.GetFileName(Elemento))
-                    ' FileRemoto is not set per file here. It holds the last CXF or DXF handled
-                    ' earlier in this scan, or else the last selected p7m, so this copy lands in
-                    ' that file's folder.
-                    FileCopy(Elemento, Path.GetDirectoryName(FileRemoto) & "\" & TempProvincia & "_" & Path.GetFileName(Elemento))
+                    ' CartellaEstratto is the folder of the last selected p7m, so the copy lands
+                    ' beside it whatever the file order.
+                    FileCopy(Elemento, CartellaEstratto & "\" & TempProvincia & "_" & Path.GetFileName(Elemento))
                 ElseIf Path.GetExtension(UCase(Elemento)) = ".CMB" Then
                     ProvinciaDaComune(Mid(Path.GetFileName(Elemento), 1, 4), DxfP7m)
                     ' CMB files share the CMF archive folder.
                     FileCopy(Elemento, CartellaJalraTro & "\ARCHIVI\CMF\" & TempProvincia & "_" & Path.GetFileName(Elemento))
-                    FileCopy(Elemento, Path.GetDirectoryName(FileRemoto) & "\" & TempProvincia & "_" & Path.GetFileName(Elemento))
+                    FileCopy(Elemento, CartellaEstratto & "\" & TempProvincia & "_" & Path.GetFileName(Elemento))
                 ElseIf Path.GetExtension(UCase(Elemento)) = ".GEOJSON" Then
                     ProvinciaDaComune(Mid(Path.GetFileName(Elemento), 1, 4), DxfP7m)
                     FileCopy(Elemento, CartellaJalraTro & "\ARCHIVI\GEOJSON\" & TempProvincia & "_" & Path.GetFileName(Elemento))
-                    FileCopy(Elemento, Path.GetDirectoryName(FileRemoto) & "\" & TempProvincia & "_" & Path.GetFileName(Elemento))
+                    FileCopy(Elemento, CartellaEstratto & "\" & TempProvincia & "_" & Path.GetFileName(Elemento))
                 ElseIf Path.GetExtension(UCase(Elemento)) = ".XML" Then
                     ' XML, CMF, CMB and GEOJSON files are archived but not added to the summary.
                     FileCopy(Elemento, CartellaJalraTro & "\ARCHIVI\XML\" & Path.GetFileName(Elemento))
