@@ -582,6 +582,6 @@ Public Class Form3
     End Sub
 
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class
