@@ -79,8 +79,7 @@ Partial Public Class All2All
         For i = 0 To ListBox1.Items.Count - 1
             If Trim(ListBox1.Items.Item(i)) <> "" Then MioFile = MioFile & ListBox1.Items.Item(i) & vbCrLf
         Next
-        ' With ASCII encoding, characters outside ASCII are written as "?".
-        My.Computer.FileSystem.WriteAllText(JalraTro.FileRemoto, MioFile, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(JalraTro.FileRemoto, MioFile, False, System.Text.Encoding.UTF8)
         Dim p As Process = Process.Start("Notepad.exe", JalraTro.FileRemoto)
         ' The form waits here until Notepad is closed, then reloads whatever was saved.
         p.WaitForExit()
