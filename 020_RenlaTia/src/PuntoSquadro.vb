@@ -1,7 +1,7 @@
 Public Class PuntoSquadro
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        ConfiguraGrafica.InterrompiComando()
         Me.Close()
+        ConfiguraGrafica.InterrompiComando()
         Me.Dispose()
 
     End Sub
