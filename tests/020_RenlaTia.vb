@@ -28,6 +28,27 @@ Public Class RenlaTia020
         Assert.Equal(1, ContinuaSiNo)
     End Sub
 
+    <Fact>
+    Sub LibrettoDaDisegnoMiraDaStrumentoAPrisma()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("100", 1000, 2000, 10, "", "0")
+        RenlaTia.ArchivioEntita.AggiungiPunto("101", 1000, 2030, 12, "", "0")
+        RenlaTia.ArchivioEntita.Punto(0).HS = 1.5 : RenlaTia.ArchivioEntita.Punto(1).HP = 1.8
+        Dim L = Mostra(RenlaTia.My.MyProject.Forms.LibrettoDaDisegno)
+        ' The sight rises from 11.50 to 13.80 over 30 m, so the slope distance is 30.088.
+        Assert.Contains("|30.088|1.800|", CStr(L.ListBox3.Items(1)))
+        L.Dispose()
+    End Sub
+
+    <Fact>
+    Sub OgniContornoSetteDaISuoiSoliSegmenti()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiSette("1,2,", "FABBRICATO", "RC", "", "", "")
+        RenlaTia.ArchivioEntita.AggiungiSette("2,3,", "STRADA", "RC", "", "", "")
+        RenlaTia.Rigenerazione.RigeneraTutto()
+        Assert.Equal({0L, 1L}, RenlaTia.ArchivioEntita.Rigenera.Take(CInt(RenlaTia.ArchivioEntita.RigeneraTot)).Where(Function(R) R.Entita = 7).Select(Function(R) R.IndiceEntita))
+    End Sub
+
     ''' <summary>A lower-case folder of the test's own, as a user picks it in a file dialog.</summary>
     Private Shared Function Cartella() As String
         Dim C = Path.Combine(Path.GetTempPath(), "prova-" & Guid.NewGuid().ToString("N"))
