@@ -289,6 +289,7 @@ Public Class Form1
 
     Private Sub Form1_HelpButtonClicked(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         Process.Start("https://www.okgeomappa.example/guida/DXF2WEGIS.pdf")
+        e.Cancel = True
 
     End Sub
 

@@ -361,6 +361,7 @@ Public Class AttiApprovazione
 
         NomeGuida = "50_GeoArchivio_CensuarioDaApprovazione.pdf"
         ScaricaGuida()
+        e.Cancel = True
     End Sub
 
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs)

@@ -211,6 +211,7 @@ Prossimo:
     Private Sub Ditte_HelpButtonClicked(sender As Object, e As CancelEventArgs) Handles Me.HelpButtonClicked
         NomeGuida = "16_NorleTec_Ditte.pdf"
         ScaricaGuida()
+        e.Cancel = True
     End Sub
 
     Private Sub ToolStripButton8_Click_1(sender As Object, e As EventArgs)

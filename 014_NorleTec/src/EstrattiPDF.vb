@@ -104,6 +104,7 @@ Public Class EstrattiPDF
 
     Private Sub EstrattiPDF_HelpButtonClicked(sender As Object, e As CancelEventArgs) Handles MyBase.HelpButtonClicked
         MsgBox("Per alcuni file potrebbe essere necessario eliminare il Blocco dovuto alla provenienza!")
+        e.Cancel = True
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click

@@ -169,6 +169,7 @@ Public Class LibrettiPDF
 
     Private Sub LibrettiPDF_HelpButtonClicked(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         NomeGuida = "51_GeoArchivio_LibrettoPDF.pdf" : ScaricaGuida()
+        e.Cancel = True
     End Sub
 
     Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
