@@ -27,6 +27,22 @@ Public Class Pregeo002
             ' The proposal takes its own point and the extract's point 1 that its row names.
             Assert.Equal("8|3|5020.000|1020.000|" & vbCrLf & "8|1|5000.000|1000.000|" & vbCrLf, .PuntiProposta)
         End With
+        ' A booklet without a row 0 is split all the same.
+        LibrettoSplit.Libretto = "9|5|10|20|1010|10.6|TF|STAZIONE|" & vbCrLf
+        EsplodiLibretto()
+        Assert.Equal("TF", LibrettoSplit.LibrettoTipologiaPregeo)
+    End Sub
+
+    <Fact>
+    Sub VerificaLibrettoSegnalaIPuntiNonConformiCirc288()
+        NuovaCasa()
+        ' From station 300, point 200 is an earlier station; point 150 breaks the numbering.
+        LibrettoSplit.Libretto = Join({"0|15012021|1234|A001|0010|101|ROSSI MARIO|GEOMETRA|", "9|0|10|20|1010|10.6|TF|GPS|",
+            "1|300|1.500|", "2|200|0.0000|90.0000|30.000|1.500|", "2|150|0.0000|90.0000|30.000|1.500|", ""}, vbCrLf)
+        VerificaLibrettoMisure()
+        Dim Report = File.ReadAllText(CartellaJalraTro & "\TEMP\Report.TXT")
+        Assert.Contains("circ. 2/88 : 2|150|", Report)
+        Assert.DoesNotContain("circ. 2/88 : 2|200|", Report)
     End Sub
 
     <Fact>
