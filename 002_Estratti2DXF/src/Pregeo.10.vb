@@ -4,7 +4,7 @@ Partial Module Pregeo
 Public Sub CalcolaNuovoNomeFoglioCXF()
 'PROVINCIA_COMUNE_FOGLIO_YYYYMMDD.CXF
 Dim DataOra_S As String
-DataOra_S = IO.File.GetLastWriteTime(FileRemoto).ToString("dd/MM/yyyy HH:mm:ss")
+DataOra_S = IO.File.GetLastWriteTime(FileRemoto).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
 DataOra_S = Replace(DataOra_S, "/", "")
 'DataOra_S=DDMMYYYY HH:MM:SS
 Dim DateTime() As String
