@@ -162,6 +162,7 @@ Partial Public Class Form1
                                 Immagine = CartellaJalraTro & "\temp\temp_modificato.PNG"
                                 Raster(xxx).Immagine = ImageFromFile(Immagine)
                         End Select
+                        If Raster(xxx).Rotazione >= 1 And Raster(xxx).Rotazione <= 3 Then Raster(xxx).Immagine.RotateFlip(CType(Raster(xxx).Rotazione, System.Drawing.RotateFlipType))
 
                     End If
                 Next
