@@ -304,4 +304,36 @@ Public Class RenlaTia020
         F.GetType().GetMethod("PictureBox1_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
         Assert.Equal("Arial", RenlaTia.ArchivioEntita.Punto(0).Font)
     End Sub
+
+    <Fact>
+    Sub ImportaCSVConACapoLFESenzaACapoFinaleCaricaOgniPunto()
+        NuovoLavoro()
+        Dim Csv = Path.Combine(Cartella(), "punti.csv")
+        File.WriteAllText(Csv, "1,1000,2000,10,PICCHETTO" & vbLf & "2,1050,2000,10.5,SPIGOLO")
+        Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {{"CSV", Sub(F)
+                                                                                    CType(F, RenlaTia.CSV).CheckBox1.Checked = False
+                                                                                    CType(F, RenlaTia.CSV).ToolStripButton1.PerformClick()
+                                                                                End Sub}}
+        ChiudendoDialoghi(Sub() RenlaTia.Module1.ApriEstrattoCSV(), File:={Csv}, Risposte:=Risposte)
+        Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
+        Assert.Equal({"1", "2", "SPIGOLO"}, {RenlaTia.ArchivioEntita.Punto(0).Nome, RenlaTia.ArchivioEntita.Punto(1).Nome, RenlaTia.ArchivioEntita.Punto(1).Descrizione})
+    End Sub
+
+    <Fact>
+    Sub ElencoPuntiSalvatoTieneLayerEPuntoPlanimetrico()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("1", 1000, 2000, 10, "SPIGOLO", "MURI")
+        RenlaTia.ArchivioEntita.Punto(0).Layer = 3
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Info_ElencoPunti
+        Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {{"ElencoPunti", Sub(F)
+                                                                                            Dim E = CType(F, RenlaTia.ElencoPunti)
+                                                                                            E.DataGridView1.ClearSelection()
+                                                                                            E.DataGridView1.Rows(0).Cells(2).Selected = True
+                                                                                            Clic(E.PlanimetricoToolStripMenuItem)
+                                                                                            Clic(E.ToolStripButton1)
+                                                                                        End Sub}}
+        ChiudendoDialoghi(Sub() RenlaTia.My.MyProject.Forms.ElencoPunti.ShowDialog(), Risposta:=DialogResult.Yes, Risposte:=Risposte)
+        Dim P = RenlaTia.ArchivioEntita.Punto(0)
+        Assert.Equal({"MURI", "3", "SPIGOLO !P", "1", "1000"}, {P.NomeLayer, CStr(P.Layer), P.Descrizione, CStr(P.Planimetrico), CStr(P.X1)})
+    End Sub
 End Class
