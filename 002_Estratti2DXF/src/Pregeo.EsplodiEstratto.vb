@@ -28,11 +28,11 @@ Partial Module Pregeo
             .PuntiSEstratto = ""
             .EstrattoZona = ""
             Dim i As Long, J As Long, X As String, Pt
-            Dim Bkik As Long
+            Dim UltimaRiga As Long
             ' The last element of the split is skipped. This assumes the text ends with vbCrLf, so
             ' that element is the empty piece after it.
-            Bkik = UBound(Est) - 1
-            For i = 0 To Bkik
+            UltimaRiga = UBound(Est) - 1
+            For i = 0 To UltimaRiga
                 X = Est(i)
                 ' This test must come before the Val = 8 test so that fiducial-point lines go only
                 ' to EstrattoPF8 and never to Estratto8.
@@ -141,9 +141,9 @@ Partial Module Pregeo
                 .Ingombro8Y1 = Val(Pt(2))
                 .Ingombro8X2 = Val(Pt(3))
                 .Ingombro8Y2 = Val(Pt(2))
-                Dim Bkik1 As Long
-                Bkik1 = UBound(Est) - 1
-                For J = 0 To Bkik1
+                Dim UltimaRiga1 As Long
+                UltimaRiga1 = UBound(Est) - 1
+                For J = 0 To UltimaRiga1
                     Pt = Split(Est(J), "|")
                     If Val(Pt(3)) < .EStrattoEstMin Then .EStrattoEstMin = Val(Pt(3))
                     If Val(Pt(3)) > .EstrattoEstMax Then .EstrattoEstMax = Val(Pt(3))
@@ -165,9 +165,9 @@ Partial Module Pregeo
 
             Est = Split(.PuntiLEstratto, vbCrLf)
             .PuntiInterniLEstratto = ""
-            Dim Bkik2 As Long
-            Bkik2 = UBound(Est) - 1
-            For i = 0 To Bkik2
+            Dim UltimaRiga2 As Long
+            UltimaRiga2 = UBound(Est) - 1
+            For i = 0 To UltimaRiga2
                 Pt = Split(Est(i), "|")
                 ' The comparisons are strict, so an L point lying exactly on the bounding box edge
                 ' is not counted as inside.
@@ -180,11 +180,11 @@ Partial Module Pregeo
             .RigheLEStrattoUniche = ""
             Ctrs = ""
             Dim u As String
-            Dim Bkik3 As Long, Bkik4 As Long
-            Bkik3 = UBound(Est) - 1
+            Dim UltimaRiga3 As Long, UltimoVertice As Long
+            UltimaRiga3 = UBound(Est) - 1
             ' The loop runs backwards so that "7|0|" continuation pieces are gathered in Ctrs
             ' before the head line they extend is reached.
-            For i = Bkik3 To 0 Step -1
+            For i = UltimaRiga3 To 0 Step -1
                 If Mid(Est(i), 1, 4) = "7|0|" Then
                     ' This drops the 4-character "7|0|" prefix and the last 3 characters of each
                     ' continuation piece.
@@ -195,8 +195,8 @@ Partial Module Pregeo
                     u = Mid(Est(i), 1, Len(Est(i)) - 3) + Ctrs + Right(Est(i), 3)
                     Pt = Split(u, "|")
                     ContinuaSiNo = 1
-                    Bkik4 = UBound(Pt) - 2
-                    For J = 2 To Bkik4
+                    UltimoVertice = UBound(Pt) - 2
+                    For J = 2 To UltimoVertice
                         ' The "8|" and "|" around the number stop point 12 from matching inside
                         ' 112. The line is kept only if every one of its points is inside the box.
                         If InStr(.PuntiInterniLEstratto, "8|" & Pt(J) & "|") = 0 Then
@@ -230,18 +230,18 @@ Partial Module Pregeo
             Est = Split(.EstrattoPARTICELLA, vbCrLf)
             .EstrattoReport = .EstrattoReport + "N° Particelle               " + UBound(Est).ToString + vbCrLf
             Est = Split(.Righe7Estratto, vbCrLf)
-            Dim Gle As Long = 0, Gmi As Long = 0, Gpt As Long = 0
-            Dim Bkik5 As Long
-            Bkik5 = UBound(Est) - 1
-            For J = 0 To Bkik5
+            Dim Fabbricati As Long = 0, Isole As Long = 0, ParticelleGrafiche As Long = 0
+            Dim UltimaRiga5 As Long
+            UltimaRiga5 = UBound(Est) - 1
+            For J = 0 To UltimaRiga5
                 ' Nothing compares as 0 here, so this means "contains a +".
-                If InStr(Est(J), "+") > Nothing Then Gle += 1
-                If InStr(Est(J), "-") > Nothing Then Gmi += 1
-                If InStr(Est(J), "+") <= Nothing And InStr(Est(J), "-") <= Nothing And Mid(Est(J), 1, 4) <> "7|0|" Then Gpt += 1
+                If InStr(Est(J), "+") > Nothing Then Fabbricati += 1
+                If InStr(Est(J), "-") > Nothing Then Isole += 1
+                If InStr(Est(J), "+") <= Nothing And InStr(Est(J), "-") <= Nothing And Mid(Est(J), 1, 4) <> "7|0|" Then ParticelleGrafiche += 1
             Next
-            .EstrattoReport = .EstrattoReport + "N° Particelle Grafiche      " + Gpt.ToString + vbCrLf
-            .EstrattoReport = .EstrattoReport + "N° Fabbricati (+)           " + Gle.ToString + vbCrLf
-            .EstrattoReport = .EstrattoReport + "N° Isole      (-)           " + Gmi.ToString + vbCrLf
+            .EstrattoReport = .EstrattoReport + "N° Particelle Grafiche      " + ParticelleGrafiche.ToString + vbCrLf
+            .EstrattoReport = .EstrattoReport + "N° Fabbricati (+)           " + Fabbricati.ToString + vbCrLf
+            .EstrattoReport = .EstrattoReport + "N° Isole      (-)           " + Isole.ToString + vbCrLf
             .EstrattoReport = .EstrattoReport + "---------------------" + vbCrLf + "Lista Errori " + vbCrLf
             .EstrattoReport = .EstrattoReport + "Caratteri non ammessi" + vbCrLf
             ' This is reported once, however many times the character occurs.
@@ -254,19 +254,19 @@ Partial Module Pregeo
             Dim rX As String
             Dim EstrattoX As String, EstrattoELX As String
             Dim PX2 As Double, PY2 As Double, ELY2 As Double, ELX2 As Double
-            Dim Bkik6 As Long
+            Dim PenultimoPunto As Long
             ' The outer loop stops one element before the inner one, so each pair of points is
             ' compared exactly once. The trailing empty element is skipped.
-            Bkik6 = UBound(ElencoX) - 2
-            For i = 0 To Bkik6
+            PenultimoPunto = UBound(ElencoX) - 2
+            For i = 0 To PenultimoPunto
                 rX = ElencoX(i)
                 Pt = Split(ElencoX(i), "|")
                 PX2 = Val(Pt(3))
                 PY2 = Val(Pt(2))
                 EstrattoX = Pt(1)
-                Dim Bkik7 As Long
-                Bkik7 = UBound(ElencoX) - 1
-                For J = i + 1 To Bkik7
+                Dim UltimoPunto As Long
+                UltimoPunto = UBound(ElencoX) - 1
+                For J = i + 1 To UltimoPunto
                     Pt = Split(ElencoX(J), "|")
                     ELX2 = Val(Pt(3))
                     ELY2 = Val(Pt(2))
