@@ -192,16 +192,12 @@ Module RoutineComuni
     Public Sub EStraiPNGDAPDF(ByRef NOmeFilePDF As String)
         ' The path keeps its case (names are case-sensitive outside Windows). Only the last
         ' extension is replaced: "C:\X\Mappa.pdf" becomes "C:\X\Mappa.PNG".
-        Dim NOmeFilePDF0 = NOmeFilePDF
         Dim ECCEPNG As String = ""
-        Dim ALTROPNG = NOmeFilePDF0
-        Dim NOmeFilePDEF = NOmeFilePDF0
-        Dim NomeIntero1 = Split(NOmeFilePDF0, ".")
+        Dim NomeIntero1 = Split(NOmeFilePDF, ".")
 
         NomeIntero1(UBound(NomeIntero1)) = "PNG"
         ECCEPNG = Join(NomeIntero1, ".")
 
-        NOmeFilePDEF = ECCEPNG
         ' From here on, any failure resumes at the next line. A converter that produced nothing
         ' therefore ends at the existence check below instead of raising.
         On Error Resume Next
@@ -217,7 +213,7 @@ Module RoutineComuni
 
         ' The converter is started with no arguments, so the PDF is passed to it through fixed
         ' file names in Documents.
-        IO.File.Copy(ALTROPNG, My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\OK_pdftopng.PDF", True)
+        IO.File.Copy(NOmeFilePDF, My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\OK_pdftopng.PDF", True)
         Dim processPDFtoPNG As Process = Process.Start(Application.StartupPath + "\OK_pdftopng.exe")
         ' The PNG must be fully written before MakeTrasparent opens it.
         processPDFtoPNG.WaitForExit()
@@ -229,7 +225,7 @@ Module RoutineComuni
         If Not IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\OK_pdftopng1.PNG") Then
             MsgBox("Il file " + My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\OK_pdftopng1.PNG" + vbNewLine + "Non è stato trovato!")
         Else
-            IO.File.Copy(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\OK_pdftopng1.PNG", NOmeFilePDEF, True)
+            IO.File.Copy(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\OK_pdftopng1.PNG", ECCEPNG, True)
         End If
     End Sub
 
