@@ -829,7 +829,7 @@ Public Class Form1
     Public Sub TipologieBase()
         SalvaArch2()
         Dim Boh As String
-        Dim Winter As Object
+        Dim CampiRiga As Object
         Dim aIntero As Long
         Dim nGioco As Integer
         Dim NomeLayer As String
@@ -976,13 +976,13 @@ Public Class Form1
                 .Riga8 = ""
                 For aIntero = 0 To ListBox3.Items.Count - 1
 
-                    ' "SF|" becomes the last field, so Winter(UBound - 1) is "SF".
+                    ' "SF|" becomes the last field, so CampiRiga(UBound - 1) is "SF".
                     ' "8|3|100.00|200.00|" becomes "8|3|100.00|200.00|SF|", and then
                     ' "8|3|100.00|200.00|Punto Mappa|" when point 3 belongs to an NC, NP or NT
                     ' outline.
                     ListBox3.Items(aIntero) = ListBox3.Items(aIntero) & "SF|"
 
-                    Winter = Split(ListBox3.Items(aIntero), "|")
+                    CampiRiga = Split(ListBox3.Items(aIntero), "|")
 
                     For nGioco = 0 To ListBox4.Items.Count - 1
 
@@ -995,11 +995,11 @@ Public Class Form1
                             UBoxEst(0) = ""
                             UBoxEst(1) = ""
                             Espu1 = Join(UBoxEst, "|")
-                            If InStr(Espu1, "|" & Winter(1) & "|") > 0 Then
+                            If InStr(Espu1, "|" & CampiRiga(1) & "|") > 0 Then
                                 Boh = UBoxEst(UBound(UBoxEst) - 1)
                                 If Boh = "NC" Or Boh = "NP" Or Boh = "NT" Then
-                                    Winter(UBound(Winter) - 1) = "Punto Mappa"
-                                    ListBox3.Items(aIntero) = Join(Winter, "|")
+                                    CampiRiga(UBound(CampiRiga) - 1) = "Punto Mappa"
+                                    ListBox3.Items(aIntero) = Join(CampiRiga, "|")
                                 End If
 
                             End If
@@ -1271,7 +1271,7 @@ Public Class Form1
         Dim FoglioDLibretto, NumeroParticella, QualitàParticella, QualitàLibretto, CodiceQualita As String
         Dim UBoxLibretto As Long
         Dim EstrattoOriginale As Object
-        Dim Winter As Object
+        Dim CampiRiga As Object
 
         ModelloCensuario = ""
 
@@ -1288,22 +1288,22 @@ Public Class Form1
         EstrattoOriginale = Split(LibrettoSplit.Estratto, vbCrLf)
 
         ' Takes the extract line holding "6|PARTICELLA|" and the chosen parcel. With no Exit For
-        ' the last match wins. If no line matches, Winter stays Nothing and reading its fields
+        ' the last match wins. If no line matches, CampiRiga stays Nothing and reading its fields
         ' throws.
         Primavera = "6|PARTICELLA|" & MappaliDaStralciare & "|"
         For aIntero = 0 To UBound(EstrattoOriginale) - 1
             If InStr(EstrattoOriginale(aIntero), Primavera) > 0 Then
-                Winter = Split(EstrattoOriginale(aIntero), "|")
+                CampiRiga = Split(EstrattoOriginale(aIntero), "|")
             End If
         Next
         ' Field 2 fills the sheet column of the lines below, 5 the area, 3 and 4 the quality
         ' columns, and the field before the trailing "|" the number column.
-        FoglioDLibretto = Winter(2)
-        UBoxLibretto = Val(Winter(5))
+        FoglioDLibretto = CampiRiga(2)
+        UBoxLibretto = Val(CampiRiga(5))
 
-        QualitàParticella = Winter(3)
-        CodiceQualita = Winter(4)
-        NumeroParticella = Winter(UBound(Winter) - 1)
+        QualitàParticella = CampiRiga(3)
+        CodiceQualita = CampiRiga(4)
+        NumeroParticella = CampiRiga(UBound(CampiRiga) - 1)
 
 
         'Controllo Qualit dell' oringine dell'estratto
@@ -1360,8 +1360,8 @@ Public Class Form1
                 For aIntero = 0 To UBound(EstrattoOriginale) - 1
                     If InStr(EstrattoOriginale(aIntero), MappaliDaStralciare & "+") > 0 Then
 
-                        Winter = Split(EstrattoOriginale(aIntero), "|")
-                        UBoxEst = Val(Winter(UBound(Winter) - 1))
+                        CampiRiga = Split(EstrattoOriginale(aIntero), "|")
+                        UBoxEst = Val(CampiRiga(UBound(CampiRiga) - 1))
                         Exit For
 
                     End If
@@ -1379,8 +1379,8 @@ Public Class Form1
                 For aIntero = 0 To UBound(EstrattoOriginale) - 1
                     If InStr(EstrattoOriginale(aIntero), MappaliDaStralciare & "+") > 0 Then
 
-                        Winter = Split(EstrattoOriginale(aIntero), "|")
-                        UBoxEst = Val(Winter(UBound(Winter) - 1))
+                        CampiRiga = Split(EstrattoOriginale(aIntero), "|")
+                        UBoxEst = Val(CampiRiga(UBound(CampiRiga) - 1))
                         Exit For
 
                     End If

@@ -385,21 +385,21 @@ Public Class Form1
     End Sub
 
     Private Sub RegisterProgram()
-        Dim dotnet As RegistryKey = Registry.ClassesRoot.OpenSubKey(".emp")
+        Dim Chiave As RegistryKey = Registry.ClassesRoot.OpenSubKey(".emp")
         Dim rightAccess As Microsoft.Win32.RegistryKeyPermissionCheck = _
         RegistryKeyPermissionCheck.ReadWriteSubTree
 
-        If Not dotnet Is Nothing Then
+        If Not Chiave Is Nothing Then
             Return
         End If
-        dotnet = Registry.ClassesRoot.CreateSubKey(".emp", rightAccess)
-        dotnet.SetValue("", "JalraTroMappa")
-        dotnet = Registry.ClassesRoot.CreateSubKey("JalraTroMappa", rightAccess)
-        dotnet.SetValue("", "JalraTroMappa")
-        dotnet = Registry.ClassesRoot.OpenSubKey("JalraTroMappa", True)
-        dotnet = dotnet.CreateSubKey("shell\open\command", rightAccess)
+        Chiave = Registry.ClassesRoot.CreateSubKey(".emp", rightAccess)
+        Chiave.SetValue("", "JalraTroMappa")
+        Chiave = Registry.ClassesRoot.CreateSubKey("JalraTroMappa", rightAccess)
+        Chiave.SetValue("", "JalraTroMappa")
+        Chiave = Registry.ClassesRoot.OpenSubKey("JalraTroMappa", True)
+        Chiave = Chiave.CreateSubKey("shell\open\command", rightAccess)
         ' Windows replaces %1 with the path of the file being opened when the association is used.
-        dotnet.SetValue("", String.Format("""JalraTroMappa.EXE"" ""%1""", _
+        Chiave.SetValue("", String.Format("""JalraTroMappa.EXE"" ""%1""", _
         System.Windows.Forms.Application.ExecutablePath))
 
     End Sub
