@@ -59,8 +59,8 @@ Public Partial Class All2All
     Friend WithEvents CompresoToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents UndoRedo As ListBox
     Friend WithEvents RedoToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents GfgToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents RrToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RipristinaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GuidaToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SpaziInVirgolaToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents TabiInVirgolaToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator10 As ToolStripSeparator

@@ -77,7 +77,7 @@ Partial Class All2All
         Me.TrimSuCampiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RicomponiDEscrizioneToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RedoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.GfgToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RipristinaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.AggiungiVirgolaASXToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AggiungiVirgolaADXToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -101,7 +101,7 @@ Partial Class All2All
         Me.ToponimiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EliminaSimboliToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RrToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GuidaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ListBox1 = New System.Windows.Forms.ListBox()
         Me.ListBox3 = New System.Windows.Forms.ListBox()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
@@ -276,7 +276,7 @@ Partial Class All2All
         '
         Me.MenuStrip1.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.MenuStrip1.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.FontToolStripMenuItem, Me.DisassociaLibrettoToolStripMenuItem, Me.EstrattoToolStripMenuItem, Me.RiordinoToolStripMenuItem, Me.IncollaPuntiToolStripMenuItem, Me.TrovaESostituisciToolStripMenuItem, Me.RedoToolStripMenuItem, Me.GfgToolStripMenuItem, Me.ToolStripMenuItem2, Me.EliminaToolStripMenuItem, Me.ToolStripMenuItem6, Me.RrToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.FontToolStripMenuItem, Me.DisassociaLibrettoToolStripMenuItem, Me.EstrattoToolStripMenuItem, Me.RiordinoToolStripMenuItem, Me.IncollaPuntiToolStripMenuItem, Me.TrovaESostituisciToolStripMenuItem, Me.RedoToolStripMenuItem, Me.RipristinaToolStripMenuItem, Me.ToolStripMenuItem2, Me.EliminaToolStripMenuItem, Me.ToolStripMenuItem6, Me.GuidaToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Padding = New System.Windows.Forms.Padding(10, 3, 0, 3)
@@ -605,13 +605,13 @@ Partial Class All2All
         Me.RedoToolStripMenuItem.Text = "Annulla"
         Me.RedoToolStripMenuItem.ToolTipText = "Annulla"
         '
-        'GfgToolStripMenuItem
+        'RipristinaToolStripMenuItem
         '
-        Me.GfgToolStripMenuItem.Image = CType(resources.GetObject("GfgToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.GfgToolStripMenuItem.Name = "GfgToolStripMenuItem"
-        Me.GfgToolStripMenuItem.Size = New System.Drawing.Size(95, 21)
-        Me.GfgToolStripMenuItem.Text = "Ripristina"
-        Me.GfgToolStripMenuItem.ToolTipText = "Ripristina"
+        Me.RipristinaToolStripMenuItem.Image = CType(resources.GetObject("RipristinaToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.RipristinaToolStripMenuItem.Name = "RipristinaToolStripMenuItem"
+        Me.RipristinaToolStripMenuItem.Size = New System.Drawing.Size(95, 21)
+        Me.RipristinaToolStripMenuItem.Text = "Ripristina"
+        Me.RipristinaToolStripMenuItem.ToolTipText = "Ripristina"
         '
         'ToolStripMenuItem2
         '
@@ -750,12 +750,12 @@ Partial Class All2All
         Me.ToolStripMenuItem6.Size = New System.Drawing.Size(67, 21)
         Me.ToolStripMenuItem6.Text = "MACRO"
         '
-        'RrToolStripMenuItem
+        'GuidaToolStripMenuItem
         '
-        Me.RrToolStripMenuItem.Image = CType(resources.GetObject("RrToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.RrToolStripMenuItem.Name = "RrToolStripMenuItem"
-        Me.RrToolStripMenuItem.Size = New System.Drawing.Size(28, 21)
-        Me.RrToolStripMenuItem.ToolTipText = "Guida"
+        Me.GuidaToolStripMenuItem.Image = CType(resources.GetObject("GuidaToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.GuidaToolStripMenuItem.Name = "GuidaToolStripMenuItem"
+        Me.GuidaToolStripMenuItem.Size = New System.Drawing.Size(28, 21)
+        Me.GuidaToolStripMenuItem.ToolTipText = "Guida"
         '
         'ListBox1
         '

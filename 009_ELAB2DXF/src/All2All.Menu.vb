@@ -8,7 +8,7 @@ Partial Public Class All2All
         CaricaUndoRedo()
     End Sub
 
-    Private Sub GfgToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GfgToolStripMenuItem.Click
+    Private Sub RipristinaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RipristinaToolStripMenuItem.Click
         ' Moves the undo index up one step and loads that step.
         IndiceNumeroUnivoco += 1
         CaricaUndoRedo()
@@ -236,7 +236,7 @@ Partial Public Class All2All
         Next
     End Sub
 
-    Private Sub RrToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RrToolStripMenuItem.Click
+    Private Sub GuidaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GuidaToolStripMenuItem.Click
         System.Diagnostics.Process.Start("https://docs.example/guida/All2All.pdf")
     End Sub
 

@@ -135,7 +135,7 @@ Partial Class Form1
         Me.ToolStripSeparator32 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem26 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator33 = New System.Windows.Forms.ToolStripSeparator()
-        Me.PpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AssociaEstrattoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripSeparator34 = New System.Windows.Forms.ToolStripSeparator()
         Me.PropostaDaLibrettoDATToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -429,7 +429,7 @@ Partial Class Form1
         Me.FattoreDiZoomToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuFree = New System.Windows.Forms.MenuStrip()
-        Me.MenustrippeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuEBarreToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AliasingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AreaParticelleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CongelaRasterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -472,17 +472,17 @@ Partial Class Form1
         '
         'MenuFree
         '
-        Me.MenuFree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenustrippeToolStripMenuItem, Me.AliasingToolStripMenuItem, Me.AreaParticelleToolStripMenuItem, Me.CongelaRasterToolStripMenuItem, Me.ToolStripMenuItem17, Me.ToolStripMenuItem55})
+        Me.MenuFree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuEBarreToolStripMenuItem, Me.AliasingToolStripMenuItem, Me.AreaParticelleToolStripMenuItem, Me.CongelaRasterToolStripMenuItem, Me.ToolStripMenuItem17, Me.ToolStripMenuItem55})
         Me.MenuFree.Dock = System.Windows.Forms.DockStyle.Top
         Me.MenuFree.Location = New System.Drawing.Point(0, 0)
         Me.MenuFree.Name = "MenuFree"
         Me.MenuFree.TabIndex = 1
         Me.MenuFree.Text = "MenuFree"
         '
-        'MenustrippeToolStripMenuItem
+        'MenuEBarreToolStripMenuItem
         '
-        Me.MenustrippeToolStripMenuItem.Name = "MenustrippeToolStripMenuItem"
-        Me.MenustrippeToolStripMenuItem.Text = "Menu e Barre"
+        Me.MenuEBarreToolStripMenuItem.Name = "MenuEBarreToolStripMenuItem"
+        Me.MenuEBarreToolStripMenuItem.Text = "Menu e Barre"
         '
         'AliasingToolStripMenuItem
         '
@@ -1669,14 +1669,14 @@ Partial Class Form1
         '
         'ToolStripMenuItem2
         '
-        Me.ToolStripMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PpToolStripMenuItem, Me.ToolStripMenuItem23, Me.DISAssociaToolStripMenuItem, Me.RIAssociaToolStripMenuItem, Me.ToolStripMenuItem65, Me.ToolStripSeparator31, Me.InquadraEStrattoToolStripMenuItem, Me.GeoRefMappaToolStripMenuItem, Me.ToolStripSeparator32, Me.EsplodiPFNelDisegnoToolStripMenuItem, Me.EsplodiEstrattoToolStripMenuItem, Me.ToolStripSeparator33, Me.ToolStripMenuItem5})
+        Me.ToolStripMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AssociaEstrattoToolStripMenuItem, Me.ToolStripMenuItem23, Me.DISAssociaToolStripMenuItem, Me.RIAssociaToolStripMenuItem, Me.ToolStripMenuItem65, Me.ToolStripSeparator31, Me.InquadraEStrattoToolStripMenuItem, Me.GeoRefMappaToolStripMenuItem, Me.ToolStripSeparator32, Me.EsplodiPFNelDisegnoToolStripMenuItem, Me.EsplodiEstrattoToolStripMenuItem, Me.ToolStripSeparator33, Me.ToolStripMenuItem5})
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
         Me.ToolStripMenuItem2.Text = "Estratto"
         '
-        'PpToolStripMenuItem
+        'AssociaEstrattoToolStripMenuItem
         '
-        Me.PpToolStripMenuItem.Name = "PpToolStripMenuItem"
-        Me.PpToolStripMenuItem.Text = "Associa Estratto"
+        Me.AssociaEstrattoToolStripMenuItem.Name = "AssociaEstrattoToolStripMenuItem"
+        Me.AssociaEstrattoToolStripMenuItem.Text = "Associa Estratto"
         '
         'ToolStripMenuItem23
         '
@@ -2957,7 +2957,7 @@ Partial Class Form1
     Friend WithEvents ToolStripSeparator32 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem26 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator33 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents PpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AssociaEstrattoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator34 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PropostaDaLibrettoDATToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -3251,7 +3251,7 @@ Partial Class Form1
     Friend WithEvents FattoreDiZoomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuFree As System.Windows.Forms.MenuStrip
-    Friend WithEvents MenustrippeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuEBarreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AliasingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AreaParticelleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CongelaRasterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -115,7 +115,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PpToolStripMenuItem.Click
+    Private Sub AssociaEstrattoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AssociaEstrattoToolStripMenuItem.Click
         ' A new job is created first when NomeLavoro is empty.
         If NomeLavoro = "" Then NuovoLavoro()
         Comando_Disegno = Associa_Estratto

@@ -10,7 +10,7 @@ Partial Public Class Form1
         PictureBox1.Focus()
     End Sub
 
-    ' Menu items that had no code joined: each to the routine its name asks for.
+    ' Menu items that call the routine their name asks for.
 
     Private Sub ToolStripButton35_Click(sender As Object, e As EventArgs) Handles ToolStripButton35.Click
         SnapLiberoSiNo()
@@ -72,7 +72,7 @@ Partial Public Class Form1
 
     ' Menus and toolbars shown (ToolBar = 0) or hidden (1), saved with the other settings;
     ' MenuFree stays to bring them back.
-    Private Sub MenustrippeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MenustrippeToolStripMenuItem.Click
+    Private Sub MenuEBarreToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MenuEBarreToolStripMenuItem.Click
         ToolBar = If(ToolBar = 0, 1, 0)
         ApplicaToolBar()
         DP_SalvaGeoTGC()
