@@ -7,15 +7,15 @@ Partial Public Class Form9
     Private Sub CopiaEstrattoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaEstrattoToolStripMenuItem.Click
         If ListBox1.SelectedIndex < 0 Then MsgBox("Seleziona un Estratto!") : Exit Sub
         Dim EstrattoX As String
-        Dim semp As Object
+        Dim PartiPercorso As Object
         EstrattoX = Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex)
         ' Dropping four characters assumes a dot plus a three-letter extension, so "A1.EMP"
         ' becomes "A1".
         EstrattoX = Mid(EstrattoX, 1, Len(EstrattoX) - 4)
 
-        semp = Split(EstrattoX, "\")
-        FileCopy(EstrattoX & ".PNG", CartellaJalraTroRISORSE & "\COPIA\" & semp(UBound(semp)) & ".PNG")
-        FileCopy(EstrattoX & ".EMP", CartellaJalraTroRISORSE & "\COPIA\" & semp(UBound(semp)) & ".EMP")
+        PartiPercorso = Split(EstrattoX, "\")
+        FileCopy(EstrattoX & ".PNG", CartellaJalraTroRISORSE & "\COPIA\" & PartiPercorso(UBound(PartiPercorso)) & ".PNG")
+        FileCopy(EstrattoX & ".EMP", CartellaJalraTroRISORSE & "\COPIA\" & PartiPercorso(UBound(PartiPercorso)) & ".EMP")
         MsgBox("Estratto copiato in " & CartellaJalraTroRISORSE & "\COPIA")
         Exit Sub
     End Sub

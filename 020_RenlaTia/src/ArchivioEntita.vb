@@ -744,13 +744,13 @@ Module ArchivioEntita
         Contorno(ContornoTot).Descrizione = Descrizione
         ContornoTot = ContornoTot + 1
         Dim I As Long
-        Dim JKL As String
+        Dim RigaContorno As String
         MostraContorno.ListBox1.Items.Clear()
         For I = 0 To ContornoTot - 1
-            JKL = Contorno(I).Nome & " " & Format(Contorno(I).X1, "##########0.000") & " " & Format(Contorno(I).Y1, "#########0.000")
+            RigaContorno = Contorno(I).Nome & " " & Format(Contorno(I).X1, "##########0.000") & " " & Format(Contorno(I).Y1, "#########0.000")
             ' Format follows the current culture. With a comma decimal separator, 1234.5 formats
             ' as "1234,500" and is shown as "1234.500". Any comma in the name is replaced as well.
-            MostraContorno.ListBox1.Items.Add(Replace(JKL, ",", "."))
+            MostraContorno.ListBox1.Items.Add(Replace(RigaContorno, ",", "."))
         Next
         If ContornoTot > 1 Then
             CalcoloAreaContorno()

@@ -284,9 +284,9 @@ Partial Module Comandi
 
     Sub SelezionaLineePiccole()
         Dim i As Integer
-        Dim sgmP As String
-        sgmP = InputBox("Lunghezza massima linee", "Seleziona Linee Piccole", "1")
-        If sgmP = "" Then
+        Dim LunghezzaMassima As String
+        LunghezzaMassima = InputBox("Lunghezza massima linee", "Seleziona Linee Piccole", "1")
+        If LunghezzaMassima = "" Then
             ' Cancelling also ends the drawing command.
             ArchivioEntita.Comando_Disegno = False
             Exit Sub
@@ -294,7 +294,7 @@ Partial Module Comandi
             With Configura
                 ' Val returns 0 for text that is not a number, which selects only zero-length
                 ' lines.
-                .D = Val(sgmP)
+                .D = Val(LunghezzaMassima)
                 For i = 0 To LineaTot - 1
                     If Linea(i).Eliminato = 0 And Linea(i).Congelato = 0 Then
                         ' Length is measured in plan only, ignoring Z. The limit is inclusive, and

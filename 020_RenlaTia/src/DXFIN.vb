@@ -404,9 +404,9 @@ Public Class DXFIN
         If Dir(System.IO.Path.ChangeExtension(FileRemoto, "DAT")) <> "" Then
 
 
-            Dim adu() As String = System.IO.File.ReadAllLines(System.IO.Path.ChangeExtension(FileRemoto, "DAT"))
+            Dim RigheDAT() As String = System.IO.File.ReadAllLines(System.IO.Path.ChangeExtension(FileRemoto, "DAT"))
             ListBox7.Items.Clear()
-            For Each li As String In adu
+            For Each li As String In RigheDAT
                 ' ListBox7 is sorted, so field book lines show in sorted order, not file order.
                 ' ToolStripButton3 uses its count.
                 ListBox7.Items.Add(li)
