@@ -1,6 +1,6 @@
 ''' <summary>
-''' The members of All2All that the other pieces call and do not hold (the list edits that MACRO runs
-''' as All2All.X(), TextFile), its Load, the start commands, and the menu events with no code joined.
+''' All2All's Load and start commands, the list edits that MACRO runs as All2All.X() (with TextFile),
+''' and the menu events that open, copy, paste and save the list.
 ''' </summary>
 Partial Public Class All2All
     Inherits System.Windows.Forms.Form

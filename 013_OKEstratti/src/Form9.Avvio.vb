@@ -1,4 +1,4 @@
-' The start of Form9 and the events of its controls that had no code: the licence check, the caller's command,
+' The start of Form9 and the events of its controls: the licence check, the caller's command,
 ' the list of the extracts of the folder in Label1 and the display of the chosen one.
 Partial Public Class Form9
     Inherits System.Windows.Forms.Form
