@@ -184,7 +184,7 @@ Public Class Estratti2DXF002
         Dim NomePDF = Path.Combine(Lavoro, "Vax2.pdf")
         File.WriteAllText(NomePDF, FilePDF(2))
         DecoMappa.ParolaEst = "1000" : DecoMappa.ParolaNord = "5000" : DecoMappa.ScalaMappa = 0.1
-        Dim Dialoghi = InLavoro2(Sub() EseguiComandoEstratti("VAXPDF2DXF"), NomePDF)
+        Dim Dialoghi = InLavoroScegliendo(Sub() EseguiComandoEstratti("VAXPDF2DXF"), NomePDF)
         Assert.Contains(Dialoghi, Function(D) D.Contains("OK_pdftopng-2.PNG"))
         Assert.Equal(2, DecoMappa.MosaicatoSiNo)
         For Each Pagina In {"Vax2_1", "Vax2_2"}
@@ -193,7 +193,7 @@ Public Class Estratti2DXF002
         Assert.Empty(Directory.GetFiles(Path.Combine(Lavoro, "c:", "docs")))
     End Sub
 
-    Private Function InLavoro2(Azione As Action, Nome As String) As List(Of String)
+    Private Function InLavoroScegliendo(Azione As Action, Nome As String) As List(Of String)
         Dim Dialoghi As List(Of String) = Nothing
         InLavoro(Sub() Dialoghi = ChiudendoDialoghi(Azione, File:={Nome}))
         Return Dialoghi
@@ -207,7 +207,7 @@ Public Class Estratti2DXF002
             Process.Start(New ProcessStartInfo("openssl", Comando) With {.WorkingDirectory = Lavoro, .UseShellExecute = False}).WaitForExit()
         Next
         File.Delete(Path.Combine(Lavoro, "A001_000100.CXF"))
-        InLavoro2(Sub() EseguiComandoEstratti("P7MTODXF"), Path.Combine(Lavoro, "A001_000100.CXF.p7m"))
+        InLavoroScegliendo(Sub() EseguiComandoEstratti("P7MTODXF"), Path.Combine(Lavoro, "A001_000100.CXF.p7m"))
         Assert.Equal(FoglioCXF, File.ReadAllLines(CartellaJalraTro & "\ARCHIVI\CXF\A001_000100.CXF"))
         Assert.Equal(2, Quante(LeggiDXF(CartellaJalraTro & "\ARCHIVI\DXF\A001_000100.DXF"), "LWPOLYLINE", "ESTRATTO_L"))
     End Sub

@@ -46,36 +46,36 @@ Module DocfaDiProva
     Function Form6ConPratiche() As DrabeNix.Form6
         NuovaCasa()
         OK_ArchiviDocfa.CartellaDocfa = NuovaCartellaDocfa()
-        Dim Omnia As New DrabeNix.Form6
-        Omnia.DataGridView1.ColumnCount = 5   ' come Form6_Load prima di CaricaDocfa
-        Omnia.CaricaDocfa()
-        Return Omnia
+        Dim Pratiche As New DrabeNix.Form6
+        Pratiche.DataGridView1.ColumnCount = 5   ' come Form6_Load prima di CaricaDocfa
+        Pratiche.CaricaDocfa()
+        Return Pratiche
     End Function
 End Module
 
 Public Class DrabeNix005
     <Fact>
     Sub CaricaDocfaElencaLePratiche()
-        Dim Omnia = Form6ConPratiche()
-        Assert.Equal("DF00123", Omnia.DataGridView1.Rows(0).Cells(0).Value)
+        Dim Pratiche = Form6ConPratiche()
+        Assert.Equal("DF00123", Pratiche.DataGridView1.Rows(0).Cells(0).Value)
     End Sub
 
     <Fact>
     Sub SelezionaGrigliaElencaLePlanimetrie()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Assert.Equal("DF00123", Omnia.NomePratica)
-        Assert.Equal({"P000001.001"}, Omnia.ListBox2.Items.Cast(Of String)())
-        Assert.Equal({"A4  200"}, Omnia.ListBox7.Items.Cast(Of String)())
-        Assert.Equal({"NP000001.001"}, Omnia.ListBox6.Items.Cast(Of String)())
-        Assert.Equal("EP00123.DAT", Omnia.Button1.Text)
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
+        Assert.Equal("DF00123", Pratiche.NomePratica)
+        Assert.Equal({"P000001.001"}, Pratiche.ListBox2.Items.Cast(Of String)())
+        Assert.Equal({"A4  200"}, Pratiche.ListBox7.Items.Cast(Of String)())
+        Assert.Equal({"NP000001.001"}, Pratiche.ListBox6.Items.Cast(Of String)())
+        Assert.Equal("EP00123.DAT", Pratiche.Button1.Text)
     End Sub
 
     <Fact>
     Sub PlanimetriaScrivePlaniEmpDaiPoligoni()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Assert.Equal(120, Omnia.PictureBox1.Image.Width)
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
+        Assert.Equal(120, Pratiche.PictureBox1.Image.Width)
         Assert.Equal({"0|AUTOALLESTITO|0|0|0|0|0|0|0|PLANIMETRIA|", "8|1|20.000|20.000|", "8|2|20.000|40.000|",
                       "8|3|40.000|40.000|", "8|4|40.000|20.000|", "7|4|1|2|3|4|NC|0|0|0|",
                       "6|INQUADRAMENTO|59.40|0|0.02539298669|0|0|0|", ""},
@@ -84,9 +84,9 @@ Public Class DrabeNix005
 
     <Fact>
     Sub EsportaPraticaArchiviaInPraticheDocfa()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Omnia.EsportaPratica()
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
+        Pratiche.EsportaPratica()
         Dim Archivio = CartellaJalraTro & "\PRATICHEDOCFA\DF00123\"
         Assert.Equal(120, Image.FromFile(Archivio.Replace("\", "/") & "P000001.001.PNG").Width)
         Assert.True(File.Exists(Archivio & "P000001.001.TIF") And File.Exists(Archivio & "NP000001.001.NTF"))
@@ -97,43 +97,43 @@ Public Class DrabeNix005
 
     <Fact>
     Sub ListaCartelleElencaLeArchiviate()
-        Dim Omnia = Form6ConPratiche()
+        Dim Pratiche = Form6ConPratiche()
         Directory.CreateDirectory(CartellaJalraTro & "\PRATICHEDOCFA\DF00123")
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Omnia.ToolStripMenuItem1.PerformClick())
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Pratiche.ToolStripMenuItem1.PerformClick())
         Assert.Equal({"Archivio Pratiche|"}, Dialoghi)
         Assert.Equal({"DF00123"}, DrabeNix.My.MyProject.Forms.ListaCartelle.ListBox1.Items.Cast(Of String)())
     End Sub
 
     <Fact>
     Sub CartellaDocfaScelta()
-        Dim Omnia = Form6ConPratiche()
+        Dim Pratiche = Form6ConPratiche()
         Dim Altra = NuovaCartellaDocfa()
         File.Move(Path.Combine(Altra, "doc", "DF00123ATT.DAT"), Path.Combine(Altra, "doc", "DF00777ATT.DAT"))
-        Omnia.FolderBrowserDialog1.SelectedPath = Altra
-        ChiudendoDialoghi(Sub() Omnia.ToolStripMenuItem3.PerformClick())
+        Pratiche.FolderBrowserDialog1.SelectedPath = Altra
+        ChiudendoDialoghi(Sub() Pratiche.ToolStripMenuItem3.PerformClick())
         Assert.Equal(Altra, File.ReadAllText(CartellaJalraTro & "\JalraTroPlan.TXT"))
-        Assert.Equal("DF00777", Omnia.DataGridView1.Rows(0).Cells(0).Value)
+        Assert.Equal("DF00777", Pratiche.DataGridView1.Rows(0).Cells(0).Value)
     End Sub
 
     <Fact>
     Sub CopiaDiBackupDiDocfa()
-        Dim Omnia = Form6ConPratiche()
+        Dim Pratiche = Form6ConPratiche()
         Directory.CreateDirectory(CartellaJalraTro & "/RISORSE/DocfaBackup")
         Directory.Move(NuovaCartellaDocfa(), CartellaJalraTro & "/RISORSE/DocfaBackup/COPIA")
-        Omnia.ToolStripComboBox1.Items.Add("COPIA")
-        Omnia.ToolStripComboBox1.SelectedIndex = 0
+        Pratiche.ToolStripComboBox1.Items.Add("COPIA")
+        Pratiche.ToolStripComboBox1.SelectedIndex = 0
         Assert.Equal(CartellaJalraTro & "\risorse\DocfaBackup\COPIA", OK_ArchiviDocfa.CartellaDocfa)
-        Assert.Equal("DF00123", Omnia.DataGridView1.Rows(0).Cells(0).Value)
+        Assert.Equal("DF00123", Pratiche.DataGridView1.Rows(0).Cells(0).Value)
     End Sub
 
     <Fact>
     Sub TabelleDiDocfaInTesto()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.ProvinceToolStripMenuItem.PerformClick()
-        Omnia.ComuniToolStripMenuItem.PerformClick()
-        Omnia.Comuni1ToolStripMenuItem.PerformClick()
-        Omnia.TecniciToolStripMenuItem.PerformClick()
-        Omnia.StradarioToolStripMenuItem.PerformClick()
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.ProvinceToolStripMenuItem.PerformClick()
+        Pratiche.ComuniToolStripMenuItem.PerformClick()
+        Pratiche.Comuni1ToolStripMenuItem.PerformClick()
+        Pratiche.TecniciToolStripMenuItem.PerformClick()
+        Pratiche.StradarioToolStripMenuItem.PerformClick()
         Dim Testo = Function(Nome As String) File.ReadAllText(CartellaJalraTro & "\temp\" & Nome)
         Assert.Equal("0042 " & "GENOVA".PadRight(54) & "GE1 " & vbCrLf, Testo("Province.TXT"))
         Assert.Equal("D969 GENOVA              GE" & vbCrLf, Testo("Comunt.TXT"))
@@ -144,17 +144,17 @@ Public Class DrabeNix005
 
     <Fact>
     Sub EsportaListaPratiche()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.EsportaListaPraticheToolStripMenuItem.PerformClick()
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.EsportaListaPraticheToolStripMenuItem.PerformClick()
         Assert.StartsWith("DF00123 " & Space(30) & " " & Space(5) & " " & Format(Date.Today, "dd/MM/yyyy"),
                           File.ReadAllText(CartellaJalraTro & "\temp\ListaPratiche.TXT"))
     End Sub
 
     <Fact>
     Sub ModificaConPaintRisalvaLaPlanimetria()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Omnia.ToolStripButton2.PerformClick(), DialogResult.Yes)
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Pratiche.ToolStripButton2.PerformClick(), DialogResult.Yes)
         Assert.Equal({"Ricarica Immagine modificata con Paint|Ricaricare l'Immagine Modificata?"}, Dialoghi)
         Dim Doc = Path.Combine(OK_ArchiviDocfa.CartellaDocfa, "doc")
         Assert.Equal(File.ReadAllBytes(Path.Combine(Doc, "P000001.TIF")), File.ReadAllBytes(Path.Combine(Doc, "P000001.001")))
@@ -162,10 +162,10 @@ Public Class DrabeNix005
 
     <Fact>
     Sub ElencoSubalterniAlCES()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
         Directory.CreateDirectory(CartellaJalraTro & "/CES")
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Chiama(Omnia, "Button1_Click"))
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Chiama(Pratiche, "Button1_Click"))
         Assert.Empty(Dialoghi)
         Assert.Equal("subalterni", File.ReadAllText(CartellaJalraTro & "\CES\EP00123.DAT"))
         Assert.True(Avviato("CES.EXE"))
@@ -173,24 +173,24 @@ Public Class DrabeNix005
 
     <Fact>
     Sub DoppioClicOffreDiArchiviareLaPratica()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Chiama(Omnia, "DataGridView1_DoubleClick"), DialogResult.Yes)
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Chiama(Pratiche, "DataGridView1_DoubleClick"), DialogResult.Yes)
         Assert.Equal({"Archiviazione pratiche Docfa|Pratica non archiviata." & vbCrLf & "Vuoi archiviarla?"}, Dialoghi)
         Assert.True(File.Exists(CartellaJalraTro & "\PRATICHEDOCFA\DF00123\P000001.001.TIF"))
-        Assert.Empty(ChiudendoDialoghi(Sub() Chiama(Omnia, "DataGridView1_DoubleClick")))
+        Assert.Empty(ChiudendoDialoghi(Sub() Chiama(Pratiche, "DataGridView1_DoubleClick")))
         Assert.True(Avviato("PRATICHEDOCFA"))
     End Sub
 
     <Fact>
     Sub CopiaImmagineNegliAppunti()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
         ' OK_SalvaIstantanea, che il lavoro avvia, fa le sue cartelle nella casa di questo test, non in quella degli altri.
         Dim Casa = Environment.GetEnvironmentVariable("HOME")
         Environment.SetEnvironmentVariable("HOME", Path.GetDirectoryName(CartellaJalraTro))
         Try
-            Omnia.CopiaImmagineToolStripMenuItem.PerformClick()
+            Pratiche.CopiaImmagineToolStripMenuItem.PerformClick()
         Finally
             Environment.SetEnvironmentVariable("HOME", Casa)
         End Try
@@ -199,18 +199,18 @@ Public Class DrabeNix005
 
     <Fact>
     Sub FileDeiPoligoniInTesto()
-        Dim Omnia = Form6ConPratiche()
-        Omnia.DataGridView1.CurrentCell = Omnia.DataGridView1.Rows(0).Cells(0)
-        Omnia.ListBox6.SelectedIndex = 0
+        Dim Pratiche = Form6ConPratiche()
+        Pratiche.DataGridView1.CurrentCell = Pratiche.DataGridView1.Rows(0).Cells(0)
+        Pratiche.ListBox6.SelectedIndex = 0
         Assert.True(Avviato("NP000001.001"))
     End Sub
 
     <Fact>
     Sub RecuperaNomeDocfaDalPdf()
-        Dim Omnia = Form6ConPratiche()
+        Dim Pratiche = Form6ConPratiche()
         Dim Pdf = Path.Combine(OK_ArchiviDocfa.CartellaDocfa, "stampa.pdf")
         File.WriteAllText(Pdf, "%PDF-1.4 /T (x) /NM (GE0123456) /F 4")
-        Dim Dialoghi = ChiudendoDialoghi(Sub() Omnia.RecuperaNomeDocfaToolStripMenuItem.PerformClick(), File:={Pdf})
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Pratiche.RecuperaNomeDocfaToolStripMenuItem.PerformClick(), File:={Pdf})
         Assert.Equal("DrabeNix|GE0123456.PDF", Dialoghi.Last())
     End Sub
 End Class
