@@ -62,13 +62,7 @@ Public Class Relazione_Tecnica
         For RigaI = 1 To UBound(LibrettoSplit) - 2
             ' Technician lines are dropped here because Omogeneizzarelaz rebuilds them from the
             ' check boxes. Keeping them would duplicate them in the text.
-            If InStr(LibrettoSplit(RigaI), "Dati Tecnico") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "Codice Fiscale Tecnico =") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "Telefono =") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "E-Mail =") > 0 Then LibrettoSplit(RigaI) = ""
-
-            If InStr(LibrettoSplit(RigaI), "Nome Estratto =") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "Numero Iscrizione =") > 0 Then LibrettoSplit(RigaI) = ""
+            If RigaDelTecnico(LibrettoSplit(RigaI)) Then LibrettoSplit(RigaI) = ""
             If Trim(LibrettoSplit(RigaI)) <> "" Then
                 Testo1 = Testo1 & LibrettoSplit(RigaI) & vbCrLf
             End If
@@ -441,6 +435,14 @@ Public Class Relazione_Tecnica
 
     End Sub
 
+    ''' <summary>A technician line, which Omogeneizzarelaz rebuilds from the check boxes.</summary>
+    Private Function RigaDelTecnico(Riga As String) As Boolean
+        For Each Voce In {"Dati Tecnico", "Codice Fiscale Tecnico =", "Telefono =", "E-Mail =", "Nome Estratto =", "Numero Iscrizione ="}
+            If InStr(Riga, Voce) > 0 Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         Dim RigaI As Long
         Dim Libretto As String
@@ -454,12 +456,7 @@ Public Class Relazione_Tecnica
         ' As in Load, technician lines are dropped here because Omogeneizzarelaz rebuilds them from
         ' the check boxes.
         For RigaI = 1 To UBound(LibrettoSplit) - 2
-            If InStr(LibrettoSplit(RigaI), "Dati Tecnico") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "Codice Fiscale Tecnico =") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "Telefono =") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "E-Mail =") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "Nome Estratto =") > 0 Then LibrettoSplit(RigaI) = ""
-            If InStr(LibrettoSplit(RigaI), "Numero Iscrizione =") > 0 Then LibrettoSplit(RigaI) = ""
+            If RigaDelTecnico(LibrettoSplit(RigaI)) Then LibrettoSplit(RigaI) = ""
             Testo1 = Testo1 & LibrettoSplit(RigaI) & vbCrLf
         Next RigaI
 
