@@ -160,7 +160,7 @@ Public Class Estratti2DXF002
         DecoMappa.ParolaEst = "1000" : DecoMappa.ParolaNord = "5000" : DecoMappa.ScalaMappa = 0.5
         Dim Dialoghi = ChiudendoDialoghi(Sub() EseguiComandoEstratti("VAXPNGDXF"), File:={NomePNG})
         Assert.Equal(4, Dialoghi.Count)
-        Assert.Equal({"0.5", "0.00000000000", "0.00000000000", "0.5", "1000.000", "5000.000"}, File.ReadAllLines(Path.ChangeExtension(NomePNG, "PGW")))
+        Assert.Equal({"0.5", "0.00000000000", "0.00000000000", "-0.5", "1000.000", "5000.000"}, File.ReadAllLines(Path.ChangeExtension(NomePNG, "PGW")))
         Dim Coppie = LeggiDXF(Path.ChangeExtension(NomePNG, "DXF"))
         Assert.Equal(4, Quante(Coppie, "LINE", "CONTORNO"))
         Assert.Contains({"11", "1100.0000000000000"}, Coppie)

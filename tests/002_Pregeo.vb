@@ -66,6 +66,10 @@ Public Class Pregeo002
             Assert.Contains("N° Fabbricati (+)           1", .EstrattoReport)
             Assert.Contains("1-4=0.0500", .EstrattoReport)
         End With
+        ' Only the rows 7 of an associated parcel stay: 101 is not 1010.
+        ParticelleAssociate = "1010,12"
+        SplitEstrattoSette()
+        Assert.Equal("", LibrettoSplit.Estratto7)
     End Sub
 
     <Fact>

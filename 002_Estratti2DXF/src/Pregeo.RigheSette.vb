@@ -140,11 +140,12 @@ Partial Module Pregeo
                 M3 = Split(SplitEstratto7(i), "|")
                 Mappale = M3(UBound(M3) - 3)
                 Mappale = Replace(Mappale, "+", "")
-                If InStr(ParticelleAssociate, Mappale) > 0 Then Estratto7 = Estratto7 & SplitEstratto7(i) & vbCrLf
+                ' ParticelleAssociate is a comma list ("12,15"), so a whole number is matched.
+                If InStr("," & ParticelleAssociate & ",", "," & Mappale & ",") > 0 Then Estratto7 = Estratto7 & SplitEstratto7(i) & vbCrLf
             Else
                 ' Continuation rows reuse the parcel of the preceding row, so they follow its keep
                 ' or drop decision.
-                If InStr(ParticelleAssociate, Mappale) > 0 Then Estratto7 = Estratto7 & SplitEstratto7(i) & vbCrLf
+                If InStr("," & ParticelleAssociate & ",", "," & Mappale & ",") > 0 Then Estratto7 = Estratto7 & SplitEstratto7(i) & vbCrLf
             End If
         Next i
         LibrettoSplit.Estratto7 = Estratto7

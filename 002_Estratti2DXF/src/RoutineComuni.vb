@@ -654,8 +654,9 @@ Module RoutineComuni
         ' second to last is the data line. It must have at least five "|" fields.
         Dim Righe2 = Split(Righe1(UBound(Righe1) - 1), "|")
         ' Six world-file lines: pixel size in X, two rotation terms fixed at zero, pixel size in
-        ' Y, then the X and Y of the reference corner. Field 4 supplies both pixel sizes.
-        EMP = Righe2(4) + vbNewLine + "0.00000000000" + vbNewLine + "0.00000000000" + vbNewLine + Righe2(4) + vbNewLine + Righe2(3) + vbNewLine + Righe2(2) + vbNewLine
+        ' Y, then the X and Y of the reference corner. Field 4 supplies both pixel sizes; the Y
+        ' size is negative, as rows run south from the upper left corner.
+        EMP = Righe2(4) + vbNewLine + "0.00000000000" + vbNewLine + "0.00000000000" + vbNewLine + "-" + Righe2(4) + vbNewLine + Righe2(3) + vbNewLine + Righe2(2) + vbNewLine
         My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(EMPFILE, "PGW"), EMP, False, System.Text.Encoding.ASCII)
     End Sub
 
@@ -806,9 +807,10 @@ minutato:
 
     Public Function ImageFromFile(ByVal ImageName As String) As Bitmap
         Dim img As Bitmap
-        Dim f As New FileStream(ImageName, FileMode.Open, FileAccess.Read)
+        ' The bitmap reads its stream for as long as it lives, so the stream is one in memory that
+        ' holds no lock on the file.
+        Dim f As New MemoryStream(File.ReadAllBytes(ImageName))
         img = New Bitmap(f)
-        f.Close()
         Return img
     End Function
 
