@@ -80,6 +80,11 @@ Public Class DrabeNix005
                       "8|3|40.000|40.000|", "8|4|40.000|20.000|", "7|4|1|2|3|4|NC|0|0|0|",
                       "6|INQUADRAMENTO|59.40|0|0.02539298669|0|0|0|", ""},
                      File.ReadAllText(CartellaJalraTro & "\temp\plani.emp").Split({vbCrLf}, StringSplitOptions.None))
+        ' A plan whose image is missing still gets its plani.emp.
+        File.Delete(Path.Combine(OK_ArchiviDocfa.CartellaDocfa, "doc", "P000001.001"))
+        File.Delete(CartellaJalraTro & "\temp\plani.emp")
+        Chiama(Pratiche, "ListBox2_SelectedIndexChanged")
+        Assert.True(File.Exists(CartellaJalraTro & "\temp\plani.emp"))
     End Sub
 
     <Fact>
@@ -212,5 +217,8 @@ Public Class DrabeNix005
         File.WriteAllText(Pdf, "%PDF-1.4 /T (x) /NM (GE0123456) /F 4")
         Dim Dialoghi = ChiudendoDialoghi(Sub() Pratiche.RecuperaNomeDocfaToolStripMenuItem.PerformClick(), File:={Pdf})
         Assert.Equal("DrabeNix|GE0123456.PDF", Dialoghi.Last())
+        File.WriteAllText(Pdf, "%PDF-1.4 /T (x) /F 4")
+        Dialoghi = ChiudendoDialoghi(Sub() Pratiche.RecuperaNomeDocfaToolStripMenuItem.PerformClick(), File:={Pdf})
+        Assert.Equal("DrabeNix|Nome Docfa non trovato!", Dialoghi.Last())
     End Sub
 End Class

@@ -85,8 +85,11 @@ Public Class Form6
     Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
         Dim AA = ImageFromFile(CartellaDocfa & "\doc\" & ListBox2.Items(ListBox2.SelectedIndex))
         PictureBox1.Image = AA
-        ToolStripLabel6.Text = PictureBox1.Image.Width.ToString + " x " + PictureBox1.Image.Height.ToString
-        ToolStripLabel5.Text = PictureBox1.Image.PixelFormat.ToString
+        ' A plan whose image is missing still gets its plani.emp below.
+        If AA IsNot Nothing Then
+            ToolStripLabel6.Text = PictureBox1.Image.Width.ToString + " x " + PictureBox1.Image.Height.ToString
+            ToolStripLabel5.Text = PictureBox1.Image.PixelFormat.ToString
+        End If
 
         ScalaPla = 0.3
         XPLA = 0
@@ -472,9 +475,10 @@ Public Class Form6
     End Sub
 
     Private Sub ScaricoDocfaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScaricoDocfaToolStripMenuItem.Click
+        ' Ping answers False for a host that does not reply, and throws when there is no network.
         Try
-            My.Computer.Network.Ping("www.google.it")
-        Catch ex As System.Net.NetworkInformation.PingException
+            If Not My.Computer.Network.Ping("www.google.it") Then MsgBox("NON sei connesso alla rete!") : Exit Sub
+        Catch ex As Exception
             MsgBox("NON sei connesso alla rete!")
             Exit Sub
         End Try
@@ -640,9 +644,10 @@ Public Class Form6
     Public Function ImageFromFile(ByVal ImageName As String) As Bitmap
         Dim NewBitMap As Bitmap
         If Dir(ImageName) <> "" Then
-            Dim FS As New System.IO.FileStream(ImageName, IO.FileMode.Open, IO.FileAccess.Read)
+            ' The bitmap reads its stream for as long as it lives, so the stream is one in memory
+            ' that holds no lock on the file.
+            Dim FS As New System.IO.MemoryStream(IO.File.ReadAllBytes(ImageName))
             NewBitMap = New Bitmap(FS)
-            FS.Close()
             Return NewBitMap
         Else
             Return Nothing
@@ -676,6 +681,7 @@ Public Class Form6
             Dim stringa$ = My.Computer.FileSystem.ReadAllText(ApriPdfDialog.FileName)
             Dim Comunt
             Comunt = Split(stringa, "/NM (")
+            If UBound(Comunt) < 1 Then MsgBox("Nome Docfa non trovato!") : Exit Sub
             stringa = Comunt(1)
             Comunt = Split(stringa, ")")
             MsgBox(IO.Path.ChangeExtension(Comunt(0), "PDF"))
