@@ -21,6 +21,9 @@ Public Class Calcoli007
         Assert.Equal("2|102|59.0334|61.8377|7.267|2.000|sf|", F.ListBox1.Items(2))
         Assert.Equal("5|102|3.600|4.800|sf|", F.ListBox2.Items(2))
         Assert.Equal("8|102|3.600|4.800|sf|", F.ListBox4.Items(2))
+        ' The button beside the alignment list exports that list.
+        Clic(F.Button5)
+        Assert.Contains("5|102|3.600|4.800|sf|", File.ReadAllText(CartellaJalraTro & "\provviso.txt"))
     End Sub
 
     <Fact>
@@ -30,6 +33,7 @@ Public Class Calcoli007
         Dim Dialoghi = ChiudendoDialoghi(Sub() F.CalcolaBilatera())
         Assert.Contains(Dialoghi, Function(D) D.Contains("Alcune Soluzioni non sono possibili!"))
         Assert.Equal(4, OK_Calcoli.Calcoli.A0)
+        Assert.Equal(0, F.ListBox1.Items.Count)
     End Sub
 
     <Fact>

@@ -49,7 +49,8 @@ Public Class Form3
         HS = Val(TextBox5.Text)
         HP1 = Val(TextBox11.Text) : HP2 = Val(TextBox17.Text)
         DD1 = Val(TextBox13.Text) : DD2 = Val(TextBox14.Text)
-        Bilatera()
+        ' A0 = 4: the sides cannot close a triangle, so nothing is computed after the warning.
+        Bilatera() : If A0 = 4 Then Exit Sub
         ' Must follow Bilatera, which still reads X1..Y2 as plan coordinates. From here they
         ' describe a vertical section: X is the horizontal distance and Y an elevation plus
         ' instrument or prism height, so the angle CARPO returns is taken from the vertical.
@@ -515,9 +516,9 @@ Public Class Form3
     End Sub
 
     Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
-        EsportaInGeoLibretti()
+        EsportaInGeoLibretti(ListBox1)
     End Sub
-    Sub EsportaInGeoLibretti()
+    Sub EsportaInGeoLibretti(Lista As ListBox)
         Dim DataOdierna As String
         ' Today becomes text in the current culture's short date format. Only "/" is removed, so
         ' other separators stay in LibrettoData.
@@ -534,9 +535,9 @@ Public Class Form3
 
         Dim NewLib1 As String : NewLib1 = LibrettoSplit.RigaZero & LibrettoSplit.RigaNove
         Dim X As Long
-        ' Only ListBox1 is exported, whichever of the four export buttons called this.
-        For X = 0 To ListBox1.Items.Count - 1
-            NewLib1 = NewLib1 & ListBox1.Items(X) & vbCrLf
+        ' Each export button passes the list beside it.
+        For X = 0 To Lista.Items.Count - 1
+            NewLib1 = NewLib1 & Lista.Items(X) & vbCrLf
         Next
 
         My.Computer.FileSystem.WriteAllText(JalraTro.CartellaJalraTro & "\provviso.txt", NewLib1, False, System.Text.Encoding.ASCII)
@@ -546,17 +547,17 @@ Public Class Form3
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        EsportaInGeoLibretti()
+        EsportaInGeoLibretti(ListBox2)
 
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        EsportaInGeoLibretti()
+        EsportaInGeoLibretti(ListBox3)
 
     End Sub
 
     Private Sub Button7_Click_1(sender As Object, e As EventArgs) Handles Button7.Click
-        EsportaInGeoLibretti()
+        EsportaInGeoLibretti(ListBox4)
 
     End Sub
 
