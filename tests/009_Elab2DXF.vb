@@ -97,7 +97,7 @@ Public Class Elab2DXF009
 
     <Fact>
     Sub EsportaPerDP2000()
-        Dim F = Editor("1,100.5,200.25,10,spigolo" & vbCrLf & "noncsv" & vbCrLf)
+        Dim F = Editor("noncsv" & vbCrLf & "1,100.5,200.25,10,spigolo" & vbCrLf)
         F.ToolStripLabel1.Text = "Estratto"
         Dim Dialoghi = ChiudendoDialoghi(Sub() F.CopiaPerDioptraToolStripMenuItem.PerformClick())
         Assert.Contains(Dialoghi, Function(D) D.Contains("CopiaInFile.TXT creato"))

@@ -291,19 +291,19 @@ Partial Public Class All2All
         Refresh()
         ' One row is the empty state that EspDXF checks for.
         DataGridView1.RowCount = 1
-        Dim i As Integer
+        Dim i, Riga As Integer
         For i = 0 To ListBox1.Items.Count - 1
-            ' Lines without a comma get no table row. Appending "," lets a four-field line split
-            ' into five items, leaving an empty fifth cell; a line with fewer than four fields
-            ' raises an index error.
+            ' Lines without a comma get no table row; the cells go to the row just added.
+            ' Appending "," lets a four-field line split into five items, leaving an empty fifth
+            ' cell; a line with fewer than four fields raises an index error.
             If InStr(ListBox1.Items(i), ",") Then
-                DataGridView1.Rows.Add()
+                Riga = DataGridView1.Rows.Add()
                 Dim Elementi = Split(ListBox1.Items(i) & ",", ",")
-                DataGridView1.Rows.Item(i).Cells(0).Value = Elementi(0)
-                DataGridView1.Rows.Item(i).Cells(1).Value = Elementi(1)
-                DataGridView1.Rows.Item(i).Cells(2).Value = Elementi(2)
-                DataGridView1.Rows.Item(i).Cells(3).Value = Elementi(3)
-                DataGridView1.Rows.Item(i).Cells(4).Value = Elementi(4)
+                DataGridView1.Rows.Item(Riga).Cells(0).Value = Elementi(0)
+                DataGridView1.Rows.Item(Riga).Cells(1).Value = Elementi(1)
+                DataGridView1.Rows.Item(Riga).Cells(2).Value = Elementi(2)
+                DataGridView1.Rows.Item(Riga).Cells(3).Value = Elementi(3)
+                DataGridView1.Rows.Item(Riga).Cells(4).Value = Elementi(4)
             End If
         Next
         Label1.Visible = False
