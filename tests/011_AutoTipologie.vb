@@ -94,6 +94,13 @@ Public Class AutoTipologie011
     End Sub
 
     <Fact>
+    Sub RelazioneClicSenzaRigaScelta()
+        Dim R As New OK_AutoTipologie6.Relazione_Tecnica
+        Chiama(R, "ListBox1_Click")
+        Assert.Equal("", R.TextBox2.Text)
+    End Sub
+
+    <Fact>
     Sub SenzaTecnicoNonScriveIlLibretto()
         Dim Emp = EstrattoEPregeo()
         Dim Visti = ChiudendoDialoghi(Sub() Chiama(OK_AutoTipologie6.My.MyProject.Forms.Form1, "Button6_Click"), DialogResult.Yes, {Emp})

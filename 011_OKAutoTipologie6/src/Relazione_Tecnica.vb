@@ -248,6 +248,7 @@ Public Class Relazione_Tecnica
 
     Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.Click
         Dim A As String
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
         A = ListBox1.Items(ListBox1.SelectedIndex)
         A = Trim(A)
         TextBox2.Text = TextBox2.Text + A + vbCrLf
