@@ -89,7 +89,7 @@ Module RoutineComuni
         Dim CreationTime As Date
         Dim versione As FileVersionInfo
 
-        A = (System.Windows.Forms.Application.StartupPath + "\" + System.Windows.Forms.Application.ProductName)
+        A = System.Windows.Forms.Application.ExecutablePath
         CreationTime = System.IO.File.GetCreationTime(A)
 
         versione = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.IO.Path.Combine({A}))
