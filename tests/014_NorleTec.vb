@@ -174,6 +174,11 @@ Public Class NorleTec014
         E.ToolStripButton6.PerformClick()
         E.ListBox1.SelectedItem = "H501.PNG"
         Assert.Equal(New Size(3, 2), E.PictureBox1.Image.Size)
+        ' A DXF is shown in the browser, in place of the picture.
+        File.WriteAllText(Cartella & "\ARCHIVI\EstrattiPDF\H501.DXF", "0" & vbCrLf & "EOF" & vbCrLf)
+        E.ToolStripButton6.PerformClick()
+        E.ListBox1.SelectedItem = "H501.DXF"
+        Assert.Equal({True, False}, {E.WebBrowser1.Visible, E.PictureBox1.Visible})
         E.Close()
     End Sub
 

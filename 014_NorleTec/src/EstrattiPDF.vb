@@ -96,6 +96,9 @@ Public Class EstrattiPDF
                 Next Elemento
 
             Case "DXF"
+                WebBrowser1.Visible = True
+                ListBox2.Visible = False
+                PictureBox1.Visible = False
                 NFile = Join(FormatoFile, ".")
                 WebBrowser1.Navigate(NFile)
         End Select
@@ -229,7 +232,7 @@ Public Class EstrattiPDF
                 Call Process.Start(Application.StartupPath & "\JalraTroMappa.EXE", NFile)
             Case "DXF"
                 NFile = Join(FormatoFile, ".")
-                Call Process.Start(Application.StartupPath & "\", NFile)
+                Call Process.Start(Application.StartupPath & "\JalraTroMappa.EXE", NFile)
         End Select
     End Sub
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
