@@ -121,6 +121,47 @@ Public Class RenlaTia020
         PrimoPuntoY = 1
         RenlaTia.IlPiuvicinoTutto.CalcolaDisDaRetta()
         Assert.Equal(-1, RenlaTia.ArchivioEntita.Linea(0).Eliminato)
+        ' Past the second end the distance is to that end.
+        RenlaTia.Calcolo.DistDaRetta(0, 0, 10, 0, 12, 1)
+        Assert.Equal(Math.Sqrt(5), Configura.DisDaLinea, 6)
+    End Sub
+
+    <Fact>
+    Sub BilateraConUnaDistanzaOltreLeAltreDueAvvisaENonAggiungePunti()
+        NuovoLavoro()
+        PrimoPuntoX = 0 : PrimoPuntoY = 0 : PrimoPuntoZ = 0 : SecondoPuntoX = 0 : SecondoPuntoY = 10 : SecondoPuntoZ = 0
+        Configura.Distanza1 = 20 : Configura.Distanza2 = 5
+        Dim Dialoghi = ChiudendoDialoghi(Sub() RenlaTia.Calcolo.PuntoBilatera())
+        Assert.Contains(Dialoghi, Function(D) D.Contains("Calcolo impossibile!"))
+        Assert.Equal(0, RenlaTia.ArchivioEntita.PuntoTot)
+    End Sub
+
+    <Fact>
+    Sub GrigliaSenzaPassoAvvisaELasciaIlPrimoPunto()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Serie_Griglia
+        PrimoPuntoX = 5 : PrimoPuntoY = 7 : Configura.Distanza1 = 0
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Call New RenlaTia.PuntoSquadro().ConfermaEsegui())
+        Assert.Contains(Dialoghi, Function(D) D.Contains("Inserire la Distanza!"))
+        Assert.Equal({5.0, 7.0}, {PrimoPuntoX, PrimoPuntoY})
+    End Sub
+
+    <Fact>
+    Sub LayerNonSiRinominaColNomeDiUnAltro()
+        NuovoLavoro()
+        Dim L = Mostra(RenlaTia.My.MyProject.Forms.Layers)
+        Clic(L.ToolStripButton4)
+        Dim Nuovo = RenlaTia.ArchivioEntita.Layer(RenlaTia.ArchivioEntita.LayerTot - 1).Nome
+        L.DataGridView1.ClearSelection()
+        L.DataGridView1.Rows(0).Cells(0).Selected = True
+        ' The runtime's InputBox is a plain Form.
+        Dim Rinomina As New Dictionary(Of String, Action(Of Form)) From {{"Form", Sub(F)
+                                                                                    Controlli(F).OfType(Of TextBox).First().Text = Nuovo
+                                                                                    Controlli(F).OfType(Of Button).First(Function(B) B.Text = "OK").PerformClick()
+                                                                                End Sub}}
+        Dim Dialoghi = ChiudendoDialoghi(Sub() Clic(L.NomeLayerToolStripMenuItem), Risposte:=Rinomina)
+        Assert.Contains(Dialoghi, Function(D) D.Contains("Nome esistente : " & Nuovo))
+        L.Close()
     End Sub
 
     <Fact>
@@ -178,13 +219,26 @@ Public Class RenlaTia020
     Sub EstrattoEMPPNGSceltoNelDialogoVaNelLavoro()
         Dim Lavoro = NuovoLavoro()
         Dim Emp = Path.Combine(Cartella(), "estratto.EMP")
-        File.WriteAllText(Emp, "0|F123|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf)
+        File.WriteAllText(Emp, "0|F123|0|0|0|0|0|0|0|0|" & vbCrLf & "8|1|2000|1000|" & vbCrLf & "8|2|2010|1000|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf)
         Using B As New Bitmap(4, 4)
             B.Save(Path.ChangeExtension(Emp, "PNG"))
         End Using
         ChiudendoDialoghi(Sub() RenlaTia.Module1.ApriEstratto(), File:={Emp})
         Assert.Equal(File.ReadAllText(Emp), RenlaTia.Module1.EMP)
         Assert.True(File.Exists(Lavoro & "\ESTRATTO.PNG"))
+        ' Every point of the extract is drawn locked.
+        RenlaTia.Carica.CaricaEstrattoOriginale()
+        Configura.EstrattoSiNo = 1 : Configura.PuntiEstrattoSiNo = 1
+        RenlaTia.Rigenerazione.RigeneraTutto()
+        Dim Punti = RenlaTia.ArchivioEntita.Rigenera.Take(RenlaTia.ArchivioEntita.RigeneraTot).Where(Function(R) R.NomeLayer = "PUNTIESTRATTO").ToList()
+        Assert.Equal(2, Punti.Count)
+        Assert.All(Punti, Sub(R) Assert.Equal(1, R.Bloccato))
+        ' A filing PDF chosen in the same dialog gives its booklet.
+        DrivePregeoProg = "c:"
+        Dim Pdf = Path.Combine(Cartella(), "pratica.PDF")
+        File.WriteAllText(Pdf, "%PDF-1.4 [TAG1000]|0|PRATICA|[/TAG1000]")
+        ChiudendoDialoghi(Sub() RenlaTia.Module1.ApriEstratto(), File:={Pdf})
+        Assert.Equal("0|PRATICA|" & vbCrLf, LibrettoSplit.Libretto)
     End Sub
 
     <Fact>
@@ -309,14 +363,23 @@ Public Class RenlaTia020
     Sub ImportaCSVConACapoLFESenzaACapoFinaleCaricaOgniPunto()
         NuovoLavoro()
         Dim Csv = Path.Combine(Cartella(), "punti.csv")
-        File.WriteAllText(Csv, "1,1000,2000,10,PICCHETTO" & vbLf & "2,1050,2000,10.5,SPIGOLO")
+        File.WriteAllText(Csv, "1,1000,2000,10,PICCHETTO" & vbLf & "2,1050,2000,10.5,SPIGOLÒ")
+        Dim Salva As Boolean
         Dim Risposte As New Dictionary(Of String, Action(Of Form)) From {{"CSV", Sub(F)
+                                                                                    Salva = CType(F, RenlaTia.CSV).ToolStripButton8.Enabled
+                                                                                    If Salva Then CType(F, RenlaTia.CSV).ToolStripButton8.PerformClick()
                                                                                     CType(F, RenlaTia.CSV).CheckBox1.Checked = False
                                                                                     CType(F, RenlaTia.CSV).ToolStripButton1.PerformClick()
                                                                                 End Sub}}
         ChiudendoDialoghi(Sub() RenlaTia.Module1.ApriEstrattoCSV(), File:={Csv}, Risposte:=Risposte)
         Assert.Equal(2, RenlaTia.ArchivioEntita.PuntoTot)
-        Assert.Equal({"1", "2", "SPIGOLO"}, {RenlaTia.ArchivioEntita.Punto(0).Nome, RenlaTia.ArchivioEntita.Punto(1).Nome, RenlaTia.ArchivioEntita.Punto(1).Descrizione})
+        Assert.Equal({"1", "2", "SPIGOLÒ"}, {RenlaTia.ArchivioEntita.Punto(0).Nome, RenlaTia.ArchivioEntita.Punto(1).Nome, RenlaTia.ArchivioEntita.Punto(1).Descrizione})
+        ' Salva keeps the accents; a booklet, whose rows the list strips, is not saved over.
+        Assert.Contains("SPIGOLÒ", File.ReadAllText(Csv))
+        Dim Dat = Path.ChangeExtension(Csv, "DAT")
+        File.WriteAllText(Dat, "0|LIBRETTO|" & vbCrLf & "8|101|2000|1000|" & vbCrLf)
+        ChiudendoDialoghi(Sub() RenlaTia.Module1.ApriEstrattoCSV(), File:={Dat}, Risposte:=Risposte)
+        Assert.False(Salva)
     End Sub
 
     <Fact>

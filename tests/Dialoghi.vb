@@ -75,7 +75,7 @@ Module Dialoghi
         Return Controlli(C).Where(Function(Figlio) Figlio.Text <> "").Select(Function(Figlio) Figlio.Text)
     End Function
 
-    Private Function Controlli(C As Control) As List(Of Control)
+    Function Controlli(C As Control) As List(Of Control)
         Dim Tutti As New List(Of Control)
         For Each Figlio As Control In C.Controls
             Tutti.Add(Figlio)

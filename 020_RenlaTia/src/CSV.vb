@@ -34,7 +34,7 @@ Public Class CSV
         Tip = Replace(UCase(Path.GetExtension(NomeDelFile)), ".", "")
         ' Survey book files are always read with the pipe separator and name, north, east order,
         ' and the user cannot change either.
-        If Tip = "DAT" Then RadioButton5.Checked = True : GroupBox1.Enabled = False : CheckBox1.Checked = True : CheckBox1.Enabled = False
+        If Tip = "DAT" Then RadioButton5.Checked = True : GroupBox1.Enabled = False : CheckBox1.Checked = True : CheckBox1.Enabled = False : ToolStripButton8.Enabled = False
 
         ' If the file is missing, the form returns with empty lists and ContinuaSiNo set.
         If File.Exists(NomeDelFile) = False Then ContinuaSiNo = True : Exit Sub
@@ -272,9 +272,9 @@ LIBRETTO:
         For i = 0 To ListBox1.Items.Count - 1
             s = s & ListBox1.Items(i) & vbCrLf
         Next
-        ' This overwrites the loaded file, and characters outside ASCII become '?'. For a .DAT
-        ' source only the stripped type 8 rows are written back.
-        My.Computer.FileSystem.WriteAllText(Me.Text, s, False, System.Text.Encoding.ASCII)
+        ' This overwrites the loaded file, in UTF-8 as it is read. A .DAT source cannot be saved
+        ' (Load disables the button), since the list holds only its stripped type 8 rows.
+        My.Computer.FileSystem.WriteAllText(Me.Text, s, False, System.Text.Encoding.UTF8)
         MsgBox("Fatto!")
     End Sub
 

@@ -321,8 +321,9 @@ Module Calcolo
             .DD2 = Configura.Distanza2
             Bilatera(PrimoPuntoX, PrimoPuntoY, PrimoPuntoZ, SecondoPuntoX, SecondoPuntoY, SecondoPuntoZ, .DD1, .DD2)
             ' Bilatera has already run with the same points, so .D here is the base length.
-            ' Distances that cannot meet show a message and add no point.
-            If .D > .DD1 + .DD2 Then
+            ' Distances that cannot meet, too short or one longer than the other two, show a
+            ' message and add no point.
+            If .D > .DD1 + .DD2 Or .DD1 > .D + .DD2 Or .DD2 > .D + .DD1 Then
                 MsgBox("Calcolo impossibile!")
             Else
                 AggiungiEstremoLinea(.X5, .Y5, .Z5)
@@ -506,11 +507,12 @@ Module Calcolo
             A1 = Math.Sqrt(B ^ 2 - .DisDaRetta ^ 2)
             B1 = Math.Sqrt(C1 ^ 2 - .DisDaRetta ^ 2)
             ' A1 and B1 are the distances along the line from each end to the foot. If either is
-            ' longer than the segment, the foot lies outside it and an end-point distance is used.
+            ' longer than the segment, the foot lies outside it and the nearer end's distance is
+            ' used: A1 > A puts the foot past end 2.
             If A1 > A Then
-                .DisDaLinea = .DisDaLinea1
-            ElseIf B1 > A Then
                 .DisDaLinea = .DisDaLinea2
+            ElseIf B1 > A Then
+                .DisDaLinea = .DisDaLinea1
             Else
                 .DisDaLinea = .DisDaRetta
             End If

@@ -274,7 +274,7 @@ Public Class Layers
 
             ' Any match with an existing layer name stops the rename before any layer changes.
             For I = 0 To LayerTot - 1
-                If UCase(.Nome) = Layer(I).Nome Then
+                If UCase(.Nome) = UCase(Layer(I).Nome) Then
                     MsgBox("Nome esistente : " & .Nome)
                     Exit Sub
                 End If

@@ -162,9 +162,9 @@ Module Module1
             Exit Sub
         End If
 
-        If Path.GetExtension(QualeIniz) = "PDF" Then '// Manca
-            If My.Computer.FileSystem.FileExists(NomeDelFile) Then
-                Modulistica = My.Computer.FileSystem.ReadAllText(QualeIniz)
+        If UCase(Path.GetExtension(QualeIniz)) = ".PDF" Then
+            If My.Computer.FileSystem.FileExists(QualeIniz) Then
+                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(QualeIniz)
             End If
             EsplodiPDFPubblico()
             CaricaEstrattoOriginale()

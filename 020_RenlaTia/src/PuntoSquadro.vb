@@ -127,6 +127,8 @@ Private Sub TextBox1_Enter(sender As Object, e As EventArgs) Handles TextBox1.En
                 Calcolo.SerieRettangolare()
 
             Case Serie_Griglia
+                    ' The grid step divides below, so an empty or zero first distance stops here.
+                    If Configura.Distanza1 = 0 Then MsgBox("Inserire la Distanza!") : Exit Sub
                     'Arrotondo il primoPunto a una coordinata compresa nella griglia
                     PrimoPuntoX = Int(PrimoPuntoX / Configura.Distanza1) * Configura.Distanza1
                     PrimoPuntoY = Int(PrimoPuntoY / Configura.Distanza1) * Configura.Distanza1

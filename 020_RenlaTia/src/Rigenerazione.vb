@@ -323,8 +323,10 @@ Module Rigenerazione
 				If .ColorePuntiEstratto = "" Then
 					.ColorePuntiEstratto = "Black"
 				End If
-				.Bloccato = 1
 				For n = 0 To PuntoEstrattoTot - 1 Step 1
+					' Set inside the loop because AggiungiRigenera clears Bloccato after each
+					' entry.
+					.Bloccato = 1
 					.X1 = PuntoEstratto(n).X1 + .Spostamentox
 					.Y1 = PuntoEstratto(n).Y1 + .SpostamentoY
 					.Z1 = PuntoEstratto(n).Z1
