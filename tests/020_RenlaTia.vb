@@ -279,6 +279,12 @@ Public Class RenlaTia020
         Dim M = Mostra(RenlaTia.My.MyProject.Forms.MostraContorno)
         Assert.Equal("Area = 400.000", M.ListBox1.Items(6))
         M.Button1.PerformClick()
+        ' A polyline drawn far from that area is still caught by a window around it alone.
+        RenlaTia.ArchivioEntita.AggiungiPolilinea("0=0,10=0,10=5,")
+        RenlaTia.Rigenerazione.RigeneraTutto()
+        PrimoPuntoX = -1 : PrimoPuntoY = -1 : SecondoPuntoX = 11 : SecondoPuntoY = 6
+        RenlaTia.ConfiguraGrafica.SelezionaFinestra()
+        Assert.Equal(1, RenlaTia.ArchivioEntita.Polilinea(0).Selezionato)
     End Sub
     <Fact>
     Sub AnnullaRiportaIlPuntoEliminato()
@@ -327,10 +333,27 @@ Public Class RenlaTia020
     Sub SquadroOffreIlNomeSeguente()
         NuovoLavoro()
         Configura.NuovoNomePunto = "500" : Configura.Incrementa = 1
-        PrimoPuntoX = 0 : PrimoPuntoY = 0 : PrimoPuntoZ = 0 : SecondoPuntoX = 0 : SecondoPuntoY = 10 : SecondoPuntoZ = 0
+        PrimoPuntoX = 0 : PrimoPuntoY = 0 : PrimoPuntoZ = 10 : SecondoPuntoX = 0 : SecondoPuntoY = 10 : SecondoPuntoZ = 12
         Configura.Distanza1 = 4 : Configura.Distanza2 = 3
         RenlaTia.Calcolo.CalcolaPuntoSquadro()
-        Assert.Equal({"500", "3", "4", "501"}, {RenlaTia.ArchivioEntita.Punto(0).Nome, CStr(RenlaTia.ArchivioEntita.Punto(0).X1), CStr(RenlaTia.ArchivioEntita.Punto(0).Y1), Configura.NuovoNomePunto})
+        Assert.Equal({"500", "3", "4", "10.8", "501"}, {RenlaTia.ArchivioEntita.Punto(0).Nome, CStr(RenlaTia.ArchivioEntita.Punto(0).X1), CStr(RenlaTia.ArchivioEntita.Punto(0).Y1), CStr(Math.Round(RenlaTia.ArchivioEntita.Punto(0).Z1, 3)), Configura.NuovoNomePunto})
+    End Sub
+
+    <Fact>
+    Sub PuntiInquadramentoScrivonoUnRecordPerPuntoConGliStessiCampi()
+        NuovoLavoro()
+        RenlaTia.ArchivioEntita.AggiungiPunto("1", 1000, 2000, 10, "SPIGOLO", "0")
+        RenlaTia.ArchivioEntita.AggiungiPunto("2", 1040, 2000, 11, "PALO", "0")
+        RenlaTia.Rigenerazione.RigeneraTutto()
+        Configura.Intorno = 4
+        RenlaTia.ArchivioEntita.Comando_Disegno = RenlaTia.ArchivioEntita.Punti_Inquadramento
+        RenlaTia.ArchivioEntita.PrimoPunto = 0
+        RenlaTia.Module1.CentroX = 1000 : RenlaTia.Module1.CentroY = 2000 : RenlaTia.Module1.Scala = 1
+        Dim F = RenlaTia.My.MyProject.Forms.Form1
+        For Each X In {0, 40}
+            F.GetType().GetMethod("PictureBox1_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, X, 0, 0)})
+        Next
+        Assert.Equal({"1|1000|2000|10|0|0|0|SPIGOLO|0|", "2|1040|2000|11|0|0|0|PALO|0|"}, File.ReadAllLines(CartellaJalraTro & "\TEMP\Inquadramento.TXT"))
     End Sub
 
     <Fact>

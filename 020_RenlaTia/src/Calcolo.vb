@@ -1004,8 +1004,8 @@ Module Calcolo
                 App2 = Split(App1(0), "=")
                 Polilinea(NIT).Ingombrox1 = Val(App2(0))
                 Polilinea(NIT).IngombroY1 = Val(App2(1))
-                Polilinea(NIT).Ingombrox2 = .IngombroX1
-                Polilinea(NIT).IngombroY2 = .IngombroY1
+                Polilinea(NIT).Ingombrox2 = Polilinea(NIT).Ingombrox1
+                Polilinea(NIT).IngombroY2 = Polilinea(NIT).IngombroY1
                 .Z1 = 0
                 For NIT1 = 0 To UBound(App1) - 1
                     App2 = Split(App1(NIT1), "=")

@@ -1420,6 +1420,7 @@ Partial Public Class Form1
                                     PrimoPuntoY = PuntoMouseY
                                     PrimoPuntoZ = PuntoMouseZ
                                     PrimoPuntoNome = PuntoMouseNome
+                                    PrimopuntoD = PuntoMouseD
                                     Label1.Text = "Inquadramento" & PrimoPuntoNome + vbCrLf + "Secondo Punto"
                                     PrimoPunto = 1
                                 Case 1
@@ -1428,6 +1429,7 @@ Partial Public Class Form1
                                     SecondoPuntoY = PuntoMouseY
                                     SecondoPuntoZ = PuntoMouseZ
                                     SecondoPuntoNome = PuntoMouseNome
+                                    SecondoPuntoD = PuntoMouseD
                                     PrimoPunto = 0
                                     Dim RecordInquadramento As String
                                     ' Two records, one per pick, with "|" separators and CRLF
@@ -1436,7 +1438,7 @@ Partial Public Class Form1
                                     RecordInquadramento = PrimoPuntoNome & "|" & PrimoPuntoX.ToString & "|" & PrimoPuntoY.ToString & _
                                     "|" & PrimoPuntoZ.ToString & "|0|0|0|" & PrimopuntoD & "|0|" & vbCrLf & _
                                     SecondoPuntoNome & "|" & SecondoPuntoX.ToString & "|" & SecondoPuntoY.ToString & _
-                                    "|" & SecondoPuntoZ.ToString & "||0|0|0|" & SecondoPuntoD & "|0|" & vbCrLf
+                                    "|" & SecondoPuntoZ.ToString & "|0|0|0|" & SecondoPuntoD & "|0|" & vbCrLf
                                     ' Overwritten on every run and written as ASCII.
                                     My.Computer.FileSystem.WriteAllText(CartellaJalraTro + "\TEMP\Inquadramento.TXT", RecordInquadramento, False, System.Text.Encoding.Ascii)
                             End Select
